@@ -49,7 +49,8 @@ Module Install_Tab_in_ToolBox
             ' saving the temporary solution and its COM object is released.
             applicationObject.Solution.Close(False)
             applicationObject.Quit()
-            Marshal.ReleaseComObject(applicationObject)
+            ' Only a COM object is released: the stand-in for Visual Studio off Windows is none.
+            If Marshal.IsComObject(applicationObject) Then Marshal.ReleaseComObject(applicationObject)
             GC.Collect()
             GC.WaitForPendingFinalizers()
         End Try
@@ -98,11 +99,20 @@ Module Install_Tab_in_ToolBox
 
     End Function
 
+    ' Under Mono GetTypeFromProgID throws (no unmanaged activation); CreateObject finds the class carrying the ProgID.
+    Private Function TypeFromProgID(ByVal progID As String) As Type
+        Try
+            Return Type.GetTypeFromProgID(progID)
+        Catch ex As NotImplementedException
+            Return CreateObject(progID).GetType()
+        End Try
+    End Function
+
     Sub Main(ByVal Args As String())
 
         ' Any error in the install or removal ends up in the warning message below.
         On Error GoTo ErrLarge
-        Dim typ1 As Type = Type.GetTypeFromProgID("VisualStudio.DTE.9.0")
+        Dim typ1 As Type = TypeFromProgID("VisualStudio.DTE.9.0")
 
         Dim s As String
         If Not IsNothing(typ1) Then
