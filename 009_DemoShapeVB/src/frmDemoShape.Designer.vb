@@ -107,7 +107,7 @@ Partial Public Class frmDemoShape
         Me.Shape1.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape1.Location = New System.Drawing.Point(0, 32)
         Me.Shape1.Name = "Shape1"
-        Me.Shape1.Shape = DraleVik.Shapes.Rounded
+        Me.Shape1.Shape = DraleVik.Shapes.RoundedRectangle
         Me.Shape1.Size = New System.Drawing.Size(145, 145)
         Me.Shape1.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape1.TabIndex = 0
@@ -137,7 +137,7 @@ Partial Public Class frmDemoShape
         Me.Shape2.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape2.Location = New System.Drawing.Point(155, 32)
         Me.Shape2.Name = "Shape2"
-        Me.Shape2.Shape = DraleVik.Shapes.Circle
+        Me.Shape2.Shape = DraleVik.Shapes.Ellipse
         Me.Shape2.Size = New System.Drawing.Size(145, 145)
         Me.Shape2.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape2.TabIndex = 1
@@ -167,7 +167,7 @@ Partial Public Class frmDemoShape
         Me.Shape3.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape3.Location = New System.Drawing.Point(264, 32)
         Me.Shape3.Name = "Shape3"
-        Me.Shape3.Shape = DraleVik.Shapes.Square
+        Me.Shape3.Shape = DraleVik.Shapes.Rectangle
         Me.Shape3.Size = New System.Drawing.Size(145, 145)
         Me.Shape3.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape3.TabIndex = 2
@@ -197,7 +197,7 @@ Partial Public Class frmDemoShape
         Me.Shape4.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape4.Location = New System.Drawing.Point(400, 32)
         Me.Shape4.Name = "Shape4"
-        Me.Shape4.Shape = DraleVik.Shapes.Rectangle90
+        Me.Shape4.Shape = DraleVik.Shapes.Diamond
         Me.Shape4.Size = New System.Drawing.Size(145, 145)
         Me.Shape4.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape4.TabIndex = 3
@@ -227,7 +227,7 @@ Partial Public Class frmDemoShape
         Me.Shape5.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape5.Location = New System.Drawing.Point(560, 32)
         Me.Shape5.Name = "Shape5"
-        Me.Shape5.Shape = DraleVik.Shapes.Star
+        Me.Shape5.Shape = DraleVik.Shapes.Star5Points
         Me.Shape5.Size = New System.Drawing.Size(145, 145)
         Me.Shape5.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape5.TabIndex = 4
@@ -260,7 +260,7 @@ Partial Public Class frmDemoShape
         Me.Shape6.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape6.Location = New System.Drawing.Point(712, 32)
         Me.Shape6.Name = "Shape6"
-        Me.Shape6.Shape = DraleVik.Shapes.Triangle
+        Me.Shape6.Shape = DraleVik.Shapes.TriangleUp
         Me.Shape6.Size = New System.Drawing.Size(145, 145)
         Me.Shape6.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape6.TabIndex = 5
@@ -292,7 +292,7 @@ Partial Public Class frmDemoShape
         Me.Shape7.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape7.Location = New System.Drawing.Point(867, 32)
         Me.Shape7.Name = "Shape7"
-        Me.Shape7.Shape = DraleVik.Shapes.Poly
+        Me.Shape7.Shape = DraleVik.Shapes.Pentagon
         Me.Shape7.Size = New System.Drawing.Size(145, 145)
         Me.Shape7.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape7.TabIndex = 6
@@ -325,7 +325,7 @@ Partial Public Class frmDemoShape
         Me.Shape8.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape8.Location = New System.Drawing.Point(870, 237)
         Me.Shape8.Name = "Shape8"
-        Me.Shape8.Shape = DraleVik.Shapes.SmallPath
+        Me.Shape8.Shape = DraleVik.Shapes.TriangleLeft
         Me.Shape8.Size = New System.Drawing.Size(145, 145)
         Me.Shape8.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape8.TabIndex = 13
@@ -355,7 +355,7 @@ Partial Public Class frmDemoShape
         Me.Shape10.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape10.Location = New System.Drawing.Point(615, 264)
         Me.Shape10.Name = "Shape10"
-        Me.Shape10.Shape = DraleVik.Shapes.Bubbles
+        Me.Shape10.Shape = DraleVik.Shapes.Hexagon
         Me.Shape10.Size = New System.Drawing.Size(145, 132)
         Me.Shape10.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape10.TabIndex = 11
@@ -386,7 +386,7 @@ Partial Public Class frmDemoShape
         Me.Shape11.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape11.Location = New System.Drawing.Point(443, 239)
         Me.Shape11.Name = "Shape11"
-        Me.Shape11.Shape = DraleVik.Shapes.FunkyEgg
+        Me.Shape11.Shape = DraleVik.Shapes.Star4PointsDiagonal
         Me.Shape11.Size = New System.Drawing.Size(145, 145)
         Me.Shape11.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape11.TabIndex = 10
@@ -419,7 +419,7 @@ Partial Public Class frmDemoShape
         Me.Shape12.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape12.Location = New System.Drawing.Point(296, 236)
         Me.Shape12.Name = "Shape12"
-        Me.Shape12.Shape = DraleVik.Shapes.SharpStar
+        Me.Shape12.Shape = DraleVik.Shapes.Star4Points
         Me.Shape12.Size = New System.Drawing.Size(145, 145)
         Me.Shape12.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape12.TabIndex = 9
@@ -450,7 +450,7 @@ Partial Public Class frmDemoShape
         Me.Shape13.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape13.Location = New System.Drawing.Point(149, 231)
         Me.Shape13.Name = "Shape13"
-        Me.Shape13.Shape = DraleVik.Shapes.Spiral
+        Me.Shape13.Shape = DraleVik.Shapes.Star6Points
         Me.Shape13.Size = New System.Drawing.Size(145, 145)
         Me.Shape13.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape13.TabIndex = 8
@@ -482,7 +482,7 @@ Partial Public Class frmDemoShape
         Me.Shape15.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape15.Location = New System.Drawing.Point(869, 433)
         Me.Shape15.Name = "Shape15"
-        Me.Shape15.Shape = DraleVik.Shapes.Studio1
+        Me.Shape15.Shape = DraleVik.Shapes.BalloonSW
         Me.Shape15.Size = New System.Drawing.Size(145, 145)
         Me.Shape15.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape15.TabIndex = 20
@@ -514,7 +514,7 @@ Partial Public Class frmDemoShape
         Me.Shape16.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape16.Location = New System.Drawing.Point(720, 432)
         Me.Shape16.Name = "Shape16"
-        Me.Shape16.Shape = DraleVik.Shapes.Studio2
+        Me.Shape16.Shape = DraleVik.Shapes.BalloonSE
         Me.Shape16.Size = New System.Drawing.Size(145, 145)
         Me.Shape16.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape16.TabIndex = 19
@@ -547,7 +547,7 @@ Partial Public Class frmDemoShape
         Me.Shape17.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape17.Location = New System.Drawing.Point(573, 428)
         Me.Shape17.Name = "Shape17"
-        Me.Shape17.Shape = DraleVik.Shapes.Studio3
+        Me.Shape17.Shape = DraleVik.Shapes.BalloonNE
         Me.Shape17.Size = New System.Drawing.Size(145, 145)
         Me.Shape17.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape17.TabIndex = 18
@@ -579,7 +579,7 @@ Partial Public Class frmDemoShape
         Me.Shape18.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape18.Location = New System.Drawing.Point(427, 432)
         Me.Shape18.Name = "Shape18"
-        Me.Shape18.Shape = DraleVik.Shapes.Studio4
+        Me.Shape18.Shape = DraleVik.Shapes.BalloonNW
         Me.Shape18.Size = New System.Drawing.Size(145, 145)
         Me.Shape18.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape18.TabIndex = 17
@@ -611,7 +611,7 @@ Partial Public Class frmDemoShape
         Me.Shape19.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape19.Location = New System.Drawing.Point(269, 433)
         Me.Shape19.Name = "Shape19"
-        Me.Shape19.Shape = DraleVik.Shapes.Studio5
+        Me.Shape19.Shape = DraleVik.Shapes.Heart
         Me.Shape19.Size = New System.Drawing.Size(145, 145)
         Me.Shape19.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape19.TabIndex = 16
@@ -644,7 +644,7 @@ Partial Public Class frmDemoShape
         Me.Shape20.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape20.Location = New System.Drawing.Point(124, 428)
         Me.Shape20.Name = "Shape20"
-        Me.Shape20.Shape = DraleVik.Shapes.Cloud
+        Me.Shape20.Shape = DraleVik.Shapes.Plate
         Me.Shape20.Size = New System.Drawing.Size(145, 145)
         Me.Shape20.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape20.TabIndex = 15
@@ -677,7 +677,7 @@ Partial Public Class frmDemoShape
         Me.Shape21.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape21.Location = New System.Drawing.Point(1, 432)
         Me.Shape21.Name = "Shape21"
-        Me.Shape21.Shape = DraleVik.Shapes.Stopped
+        Me.Shape21.Shape = DraleVik.Shapes.Octagon
         Me.Shape21.Size = New System.Drawing.Size(145, 145)
         Me.Shape21.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape21.TabIndex = 14
@@ -708,7 +708,7 @@ Partial Public Class frmDemoShape
         Me.Shape22.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape22.Location = New System.Drawing.Point(0, 232)
         Me.Shape22.Name = "Shape22"
-        Me.Shape22.Shape = DraleVik.Shapes.Volcano
+        Me.Shape22.Shape = DraleVik.Shapes.TriangleDown
         Me.Shape22.Size = New System.Drawing.Size(145, 145)
         Me.Shape22.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape22.TabIndex = 21
@@ -741,7 +741,7 @@ Partial Public Class frmDemoShape
         Me.Shape14.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape14.Location = New System.Drawing.Point(753, 233)
         Me.Shape14.Name = "Shape14"
-        Me.Shape14.Shape = DraleVik.Shapes.MovieClip
+        Me.Shape14.Shape = DraleVik.Shapes.TriangleRight
         Me.Shape14.Size = New System.Drawing.Size(145, 145)
         Me.Shape14.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape14.TabIndex = 22
@@ -773,7 +773,7 @@ Partial Public Class frmDemoShape
         Me.Shape9.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape9.Location = New System.Drawing.Point(591, 238)
         Me.Shape9.Name = "Shape9"
-        Me.Shape9.Shape = DraleVik.Shapes.Bubbles
+        Me.Shape9.Shape = DraleVik.Shapes.Hexagon
         Me.Shape9.Size = New System.Drawing.Size(145, 145)
         Me.Shape9.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape9.TabIndex = 23
@@ -803,7 +803,7 @@ Partial Public Class frmDemoShape
         Me.Shape23.Language = DraleVik.Shape.LocalLanguage.VisualBasic
         Me.Shape23.Location = New System.Drawing.Point(416, 424)
         Me.Shape23.Name = "Shape23"
-        Me.Shape23.Shape = DraleVik.Shapes.Studio4
+        Me.Shape23.Shape = DraleVik.Shapes.BalloonNW
         Me.Shape23.Size = New System.Drawing.Size(145, 145)
         Me.Shape23.SmoothMode = System.Drawing.Drawing2D.SmoothingMode.Default
         Me.Shape23.TabIndex = 24

@@ -151,7 +151,7 @@ Bindable(False)> _
     End Sub
 
     ' Shape Proprieties
-    <EditorAttribute(GetType(ShapeTypeEditor), GetType(System.Drawing.Design.UITypeEditor)), _
+    <EditorAttribute(GetType(LedTypeEditor), GetType(System.Drawing.Design.UITypeEditor)), _
     DescriptionAttribute("ShapeShape"), _
     Category("Appearance"), _
     Browsable(True), _
@@ -220,6 +220,8 @@ Bindable(False)> _
         English = 0
         Italian
         Chinese
+        ' The name the demo forms were saved with.
+        VisualBasic = English
     End Enum
     ''' <summary>
     ''' Inside Shape the name DescriptionAttribute binds to the nested class below, so every
@@ -1000,9 +1002,9 @@ DescriptionAttribute("BackgroundTransparent")> _
         Dim path As New GraphicsPath
         Dim Ris_Region As New Region(DrawShape(path))
 
+        ' The control keeps this Region, so it is not disposed here.
         Me.Region = Ris_Region
         path.Dispose()
-        Ris_Region.Dispose()
 
     End Sub
 

@@ -631,9 +631,9 @@ Partial Friend Class ShapeControlDesigner
         Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(ThisControl)
         Dim [property] As PropertyDescriptor = properties.Find("Shape", True)
         RaiseComponentChanging(TryCast([property], MemberDescriptor))
-        Dim OldValue As Byte = ThisControl.bhd
-        ThisControl.bhd = Value
-        RaiseComponentChanged(TryCast([property], MemberDescriptor), OldValue, ThisControl.bhd)
+        Dim OldValue As Byte = ThisControl.Shape
+        ThisControl.Shape = Value
+        RaiseComponentChanged(TryCast([property], MemberDescriptor), OldValue, ThisControl.Shape)
     End Sub
     Private Sub SetModoGradiente(ByVal Value As Boolean)
         Dim ThisControl As Shape = DirectCast(Me.Control, Shape)
@@ -643,6 +643,15 @@ Partial Friend Class ShapeControlDesigner
         Dim OldValue As Boolean = ThisControl.BackgroundTransparent
         ThisControl.BackgroundTransparent = Value
         RaiseComponentChanged(TryCast([property], MemberDescriptor), OldValue, ThisControl.BackgroundTransparent)
+    End Sub
+    Private Sub SetSmoothingMode(ByVal Value As Drawing2D.SmoothingMode)
+        Dim ThisControl As Shape = DirectCast(Me.Control, Shape)
+        Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(ThisControl)
+        Dim [property] As PropertyDescriptor = properties.Find("SmoothMode", True)
+        RaiseComponentChanging(TryCast([property], MemberDescriptor))
+        Dim OldValue As Drawing2D.SmoothingMode = ThisControl.SmoothMode
+        ThisControl.SmoothMode = Value
+        RaiseComponentChanged(TryCast([property], MemberDescriptor), OldValue, ThisControl.SmoothMode)
     End Sub
     Public Sub SetDefaultProperties(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error Resume Next

@@ -404,7 +404,7 @@ Namespace DraleVik
             End Set
         End Property
 
-        <BrowsableAttribute(True), EditorBrowsableAttribute(EditorBrowsableState.Always), Description("ShapeTextColor")> _
+        <BrowsableAttribute(True), EditorBrowsableAttribute(EditorBrowsableState.Always), Shape.Description("ShapeTextColor")> _
         <NotifyParentProperty(True), Editor(GetType(SetColorEditor), GetType(System.Drawing.Design.UITypeEditor))> _
       Public Property TextColor() As Color
             Get
@@ -671,7 +671,7 @@ Namespace DraleVik
             End Set
         End Property
 
-        <BrowsableAttribute(True), EditorBrowsableAttribute(EditorBrowsableState.Always), Shape.Description("ShapeBorderWidth"), NotifyParentPropertyAttribute(True), Editor(GetType(BorderWidthEditor2), GetType(System.Drawing.Design.UITypeEditor))> _
+        <BrowsableAttribute(True), EditorBrowsableAttribute(EditorBrowsableState.Always), Shape.Description("ShapeBorderWidth"), NotifyParentPropertyAttribute(True), Editor(GetType(BorderWidthEditor), GetType(System.Drawing.Design.UITypeEditor))> _
         Public Property BorderWidth() As Int16
             Get
                 'Return lWidth
@@ -765,6 +765,96 @@ Namespace DraleVik
         Public Overloads Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes As System.Attribute()) As PropertyDescriptorCollection
             Return TypeDescriptor.GetProperties(GetType(BorderOptions))
         End Function
+
+    End Class
+
+    ''' <summary>
+    ''' The texture switch and its picture, shown as an expandable group in the grid.
+    ''' </summary>
+    <TypeConverter(GetType(ExpandableObjectConverter))> _
+    Public Class TextureOptions
+
+        'Specifies whether to fill with the texture
+        Private bTexture As Boolean
+        'Specifies the picture tiled inside the shape
+        Private bmpTexture As Bitmap
+
+        Event TextureOptionsPropertyChanged(ByVal str As String)
+
+        <Category("Appearance"), Shape.Description("ShapeTexture"), DefaultValue(False), BrowsableAttribute(True)> _
+        Public Property Texture() As Boolean
+            Get
+                Return bTexture
+            End Get
+            Set(ByVal Value As Boolean)
+                bTexture = Value
+                RaiseEvent TextureOptionsPropertyChanged("Texture")
+            End Set
+        End Property
+
+        <Category("Appearance"), Shape.Description("ShapeBackgroundTexture"), BrowsableAttribute(True)> _
+        Public Property BackgroundTexture() As Bitmap
+            Get
+                Return bmpTexture
+            End Get
+            Set(ByVal Value As Bitmap)
+                bmpTexture = Value
+                RaiseEvent TextureOptionsPropertyChanged("BackgroundTexture")
+            End Set
+        End Property
+
+        Sub New(ByVal mTexture As Boolean, ByVal Background_Texture As Bitmap)
+            bTexture = mTexture
+            bmpTexture = Background_Texture
+        End Sub
+
+    End Class
+
+    ''' <summary>
+    ''' The colour drop-down of the Shape properties: the SetColor editor of the core.
+    ''' </summary>
+    Public Class SetColorEditor
+        Inherits LedColorEditor
+    End Class
+
+    ''' <summary>
+    ''' Drops down a DashStyleControl and returns the dash style picked in it.
+    ''' </summary>
+    Public Class DashStyleEditor
+        Inherits System.Drawing.Design.UITypeEditor
+
+        Private WithEvents dsc As DashStyleControl
+        Private esc As IWindowsFormsEditorService
+
+        Public Overrides Function GetEditStyle(ByVal context As System.ComponentModel.ITypeDescriptorContext) As System.Drawing.Design.UITypeEditorEditStyle
+            If context IsNot Nothing AndAlso context.Instance IsNot Nothing Then
+                Return System.Drawing.Design.UITypeEditorEditStyle.DropDown
+            End If
+            Return MyBase.GetEditStyle(context)
+        End Function
+
+        Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal Value As Object) As Object
+            If context Is Nothing OrElse context.Instance Is Nothing OrElse provider Is Nothing Then
+                Return Value
+            End If
+            esc = CType(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
+            If esc Is Nothing Then
+                Return Value
+            End If
+
+            dsc = New DashStyleControl
+            esc.DropDownControl(dsc)
+            Dim ds As Object = dsc.DashStyleSelect
+            dsc.Dispose()
+            dsc = Nothing
+            Return ds
+        End Function
+
+        Private Sub OnSelected(ByVal o As Object, ByVal e As MouseEventArgs) Handles dsc.MouseUp
+            If esc IsNot Nothing Then
+                esc.CloseDropDown()
+            End If
+        End Sub
 
     End Class
 

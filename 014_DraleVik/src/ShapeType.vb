@@ -39,7 +39,7 @@ Partial Friend Class ShapeType
 
     Private Sub ShapeType_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
 
-        If e.Button.Equals(MouseButtons.Right) Then
+        If e.Button.Equals(MouseButtons.Left) Then
 
             Dim right As Integer = 0
             Dim column As Integer
