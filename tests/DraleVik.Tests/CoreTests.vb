@@ -3,6 +3,9 @@ Imports System.IO
 Imports DraleVik
 Imports Xunit
 
+' Tests share Varie's state (cl, Lingua): they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class CoreTests
 
     ' A licence context that hands back the key its caller gives it (as the Register dialogs store it).
