@@ -487,7 +487,7 @@ Partial Class frmDemoSlider
         Me.HSlider1.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.HSlider1.ScaleProperties.Format = "G"
         Me.HSlider1.ScaleProperties.OffsetFromBar = CType(7, Short)
-        Me.HSlider1.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Left
+        Me.HSlider1.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Both
         Me.HSlider1.ScaleProperties.Unit = ""
         Me.HSlider1.Size = New System.Drawing.Size(258, 132)
         Me.HSlider1.TabIndex = 8
@@ -540,7 +540,7 @@ Partial Class frmDemoSlider
         Me.HSlider2.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.HSlider2.ScaleProperties.Format = "G"
         Me.HSlider2.ScaleProperties.OffsetFromBar = CType(7, Short)
-        Me.HSlider2.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Left
+        Me.HSlider2.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Both
         Me.HSlider2.ScaleProperties.Unit = "K"
         Me.HSlider2.Size = New System.Drawing.Size(258, 132)
         Me.HSlider2.TabIndex = 9
@@ -594,7 +594,7 @@ Partial Class frmDemoSlider
         Me.HSlider3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.HSlider3.ScaleProperties.Format = "Default"
         Me.HSlider3.ScaleProperties.OffsetFromBar = CType(7, Short)
-        Me.HSlider3.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Left
+        Me.HSlider3.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Both
         Me.HSlider3.ScaleProperties.Unit = ""
         Me.HSlider3.Size = New System.Drawing.Size(258, 132)
         Me.HSlider3.TabIndex = 10
@@ -648,7 +648,7 @@ Partial Class frmDemoSlider
         Me.HSlider4.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.HSlider4.ScaleProperties.Format = "G"
         Me.HSlider4.ScaleProperties.OffsetFromBar = CType(7, Short)
-        Me.HSlider4.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Left
+        Me.HSlider4.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Both
         Me.HSlider4.ScaleProperties.Unit = ""
         Me.HSlider4.Size = New System.Drawing.Size(258, 132)
         Me.HSlider4.TabIndex = 11
@@ -755,7 +755,7 @@ Partial Class frmDemoSlider
         Me.hsDraleVik.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.hsDraleVik.ScaleProperties.Format = "Default"
         Me.hsDraleVik.ScaleProperties.OffsetFromBar = CType(7, Short)
-        Me.hsDraleVik.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Left
+        Me.hsDraleVik.ScaleProperties.ScalePosition = DraleVik.HSliderScaleMeasurement.ScalePositions.Both
         Me.hsDraleVik.ScaleProperties.Unit = ""
         Me.hsDraleVik.Size = New System.Drawing.Size(239, 33)
         Me.hsDraleVik.TabIndex = 13

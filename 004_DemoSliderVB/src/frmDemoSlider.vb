@@ -46,12 +46,12 @@ Public Class frmDemoSlider
         grPath.StartFigure()
         grPath.AddString("DraleVik", Button1.Font.FontFamily, 0, g.MeasureString("DraleVik", Button1.Font).Height, New PointF(0, 0), StringFormat.GenericTypographic)
         grPath.CloseFigure()
-        Dim r As Region = New Region
-        ' A new Region is infinite, so excluding the text leaves the button everywhere except the
-        ' letters, where the slider beneath shows through.
+        ' The button's own rectangle, not an infinite Region, which Mono cannot paint through.
+        Dim r As Region = New Region(Button1.ClientRectangle)
+        ' Excluding the text leaves the button everywhere except the letters, where the slider
+        ' beneath shows through.
         r.Exclude(grPath)
         Button1.Region = r
         grPath.Dispose()
-        r.Dispose()
     End Sub
 End Class

@@ -517,6 +517,15 @@ Public Class HSliderScaleMeasurement
         Up
         Down
         Both
+        ' Names of the control body (Lic_HSlider.vb), of VSlider, whose scale sides these are, and
+        ' of demo 004's VSliders.
+        AbovePosition = Up
+        BelowPosition = Down
+        TwoSides = Both
+        Left = Up
+        Right = Down
+        Bottom = Both
+        Top = Up
     End Enum
 
     <HSlider.Description("Unit"), _

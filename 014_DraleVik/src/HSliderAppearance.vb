@@ -20,6 +20,14 @@ Namespace DraleVik
             Left = 1
             Right = 2
             Both = 3
+            ' Names of the control body (Lic_HSlider.vb) and of demo 004.
+            EXTERNAL = Left
+            INTERNAL = Right
+            TOTAL = Both
+            NoRound = None
+            Linear = None
+            Circular = Both
+            SliderEnds = Both
         End Enum
 
         Public Delegate Sub HSliderAppearancePropertyChangedEventHandler(ByVal str As String)

@@ -218,7 +218,7 @@ Inherits System.Windows.Forms.UserControl
         English = 0
         Italian = 1
         Chinese = 2
-
+        English_US = English
     End Enum
 
     Dim mylinguaX As Byte
@@ -1057,7 +1057,6 @@ error_avoidance:
         ' lets cursor2Method redraw an image cursor on top.
         cursor2Method(ScaleRegionRet, e)
         Me.Region = ScaleRegionRet
-        ScaleRegionRet.Dispose()
     End Sub
 #End Region
 
@@ -1607,6 +1606,8 @@ error_avoidance:
 End Class
 
 
+' A bare second copy of HSliderControlDesigner: the full one is in HSliderControlDesigner.vb.
+#If False Then
 Public Class HSliderControlDesigner
     Inherits System.Windows.Forms.Design.ControlDesigner
     Public Overrides Sub Initialize(ByVal Component As System.ComponentModel.IComponent)
@@ -1622,5 +1623,6 @@ Public Class HSliderControlDesigner
 
 
 End Class
+#End If
 
 End Namespace

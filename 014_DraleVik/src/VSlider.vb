@@ -181,6 +181,7 @@ Partial Public Class VSlider
         English = 0
         Italian = 1
         Chinese = 2
+        English_US = English
     End Enum
 
     <Category("Design"), VSlider.Description("Language"), RefreshProperties(RefreshProperties.All), MergableProperty(True), Browsable(True), EditorBrowsable(EditorBrowsableState.Always)> _
@@ -1030,7 +1031,6 @@ err_:
         ' The cursor is added last, matching its place on top in DrawSlider.
         Me.AddCursorRegion(ret, e)
         Me.Region = ret
-        ret.Dispose()
     End Sub
 
     ''' <summary>

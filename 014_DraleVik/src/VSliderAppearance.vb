@@ -94,6 +94,14 @@ Public Class VSliderAppearance
         Bottom
         Up
         Both
+        ' Names of the control body (VSlider.vb) and of demo 004.
+        Nessuno = None
+        UnSemicerchio = Bottom
+        UnSemicerchio1 = Up
+        UnRettangolo = Both
+        NoRound = None
+        Circular = Both
+        SliderEnds = Both
     End Enum
 
     Private _EndsRound As EndRound

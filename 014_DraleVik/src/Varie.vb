@@ -914,6 +914,13 @@ Err:
         Led
         Value
         Image
+        ' Names of VSlider.vb and of demo 004.
+        Rectangular = Led
+        Circolare = Value
+        Immagine = Image
+        PointerTriangle = Led
+        Arrow_Rectangle_Interno = Value
+        Bar = None
     End Enum
 
 End Module

@@ -1,0 +1,122 @@
+Imports System.Reflection
+Imports Xunit
+Imports H = DraleVik.HSlider
+Imports V = DraleVik.VSlider
+
+Public Class SliderTests
+
+    Private Shared Sub Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
+    Private Shared Function Shot(ByVal c As Control) As Bitmap
+        Dim bmp As New Bitmap(c.Width, c.Height)
+        c.DrawToBitmap(bmp, New Rectangle(0, 0, c.Width, c.Height))
+        Return bmp
+    End Function
+
+    <Fact>
+    Public Sub HSliderValueFillsTheBarToItAndRaisesValueChanged()
+        Dim s As New H()
+        s.Appearance.Style3D = False
+        Dim got As DraleVik.ControlEventArgs = Nothing
+        AddHandler s.ValueChanged, Sub(o, e) got = e
+        s.Values.Value = 75
+        Assert.Equal(0, got.DeviceInput)
+        ' The bar runs from x 10 to 284 at mid-height: red up to 215.5, grey after it.
+        Using bmp As Bitmap = Shot(s)
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(150, 68).ToArgb())
+            Assert.Equal(Color.Gray.ToArgb(), bmp.GetPixel(260, 68).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HSliderDragAndKeysMoveTheValueWithinMinAndMax()
+        Dim s As New H()
+        Dim scrolls As Integer = 0
+        AddHandler s.Scroll, Sub(o, e) scrolls += 1
+        Shot(s).Dispose()
+        Fire(s, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 147, 68, 0))
+        Assert.Equal(50.0!, s.Values.Value)
+        Fire(s, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 400, 68, 0))
+        Assert.Equal(100.0!, s.Values.Value)
+        Fire(s, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 400, 68, 0))
+        Fire(s, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 10, 68, 0))
+        Assert.Equal(100.0!, s.Values.Value)
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(100.0!, s.Values.Value)
+        s.KeyInput.KeyInput = True
+        s.KeyInput.Increment = 30
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(70.0!, s.Values.Value)
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+        Assert.Equal(100.0!, s.Values.Value)
+        Assert.Equal(4, scrolls)
+    End Sub
+
+    <Fact>
+    Public Sub VSliderDragAndKeysMoveTheValueWithMaxAtTheTop()
+        Dim s As New V()
+        s.Appearance.Style3D = False
+        Dim scrolls As Integer = 0
+        AddHandler s.Scroll, Sub(o, e) scrolls += 1
+        Shot(s).Dispose()
+        ' The bar runs from y 10 to 201: y 58 is three quarters up it.
+        Fire(s, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 64, 58, 0))
+        Fire(s, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 64, 58, 0))
+        Assert.InRange(s.Values.Value, 74.0!, 76.0!)
+        Using bmp As Bitmap = Shot(s)
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(64, 150).ToArgb())
+            Assert.Equal(Color.Gray.ToArgb(), bmp.GetPixel(64, 30).ToArgb())
+        End Using
+        Fire(s, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 64, 300, 0))
+        Assert.Equal(0.0!, s.Values.Value)
+        s.KeyInput.KeyInput = True
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(0.0!, s.Values.Value)
+        Fire(s, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+        Assert.Equal(1.0!, s.Values.Value)
+        Assert.Equal(4, scrolls)
+    End Sub
+
+    <Fact>
+    Public Sub ScaleTextFollowsUnitAndFormat()
+        Dim s As New V()
+        s.Values.Value = 40
+        s.ScaleProperties.Unit = "K"
+        Assert.Equal("40K", s.Values.ValueInString)
+        s.ScaleProperties.Format = "<Time>"
+        Assert.Equal("Long Time", s.ScaleProperties.Format)
+        Assert.Equal(DraleVik.Varie.FormatOutput(40, "K", "Long Time"), s.Values.ValueInString)
+        s.ScaleProperties.Format = "<Numeric>"
+        Assert.Equal("40K", s.Values.ValueInString)
+    End Sub
+
+    <Fact>
+    Public Sub ValueCursorIsAtLeast24Wide()
+        Dim s As New V()
+        s.Appearance.CursorProperties.CursorWidth = 10
+        s.Appearance.CursorProperties.CursorType = DraleVik.Varie.SliderCursors.Circolare
+        Assert.Equal(24.0!, s.Appearance.CursorProperties.CursorWidth)
+        s.Appearance.CursorProperties.CursorWidth = 30
+        s.Appearance.CursorProperties.CursorType = DraleVik.Varie.SliderCursors.Circolare
+        Assert.Equal(30.0!, s.Appearance.CursorProperties.CursorWidth)
+    End Sub
+
+    <Fact>
+    Public Sub DemoTimerRaisesTheThermometerAndTheLettering()
+        Dim form As New DemoSlider_VB.frmDemoSlider()
+        form.Show()
+        Dim t As Date = Now.AddMilliseconds(800)
+        While Now < t
+            Application.DoEvents()
+        End While
+        Dim thermo As V = CType(form.Controls.Find("vsThermometer", True)(0), V)
+        Dim letters As H = CType(form.Controls.Find("hsDraleVik", True)(0), H)
+        form.Close()
+        Assert.InRange(thermo.Values.Value, 0.1!, 2.0!)
+        Assert.Equal(thermo.Values.Value, letters.Values.Value)
+    End Sub
+
+End Class
