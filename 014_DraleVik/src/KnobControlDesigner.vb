@@ -156,7 +156,7 @@ Namespace DraleVik
 
     Sub SetDefaultProperties(ByVal sender As Object, ByVal e As EventArgs)
         On Error Resume Next
-        SetProp(New Appearance(Contr.raggio * 0.8 * 2 + 10, 250, Color.Blue, Color.Green, Color.Yellow, Color.Red, _
+        SetProp(New Appearance(290, 250, Color.Blue, Color.Green, Color.Yellow, Color.Red, _
         False, 50, True, Color.White, Color.Black, 10, Color.Black, 1, 0, False, Color.Black, Color.Black, _
         Color.Black, Color.Black, 10, True, 10, 1, Color.Gray, LinearGradientMode.ForwardDiagonal, True, Knob.raggio, Appearance.StyleKnob.Style3D))
 
@@ -174,7 +174,6 @@ Namespace DraleVik
             Dim CtrlRegion As New Region(pth)
             pth.Dispose()
             Control.Region = CtrlRegion
-            CtrlRegion.Dispose()
             SetProp(False) : End If
         sender.Refresh()
     End Sub

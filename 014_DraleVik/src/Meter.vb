@@ -69,6 +69,9 @@ Public Class Meter
         English = 0
         Italian = 1
         Chinese = 2
+        ' Names of the demos' version: Default is English; Spanish has no description set and reads English.
+        [Default] = 0
+        Spanish = 3
     End Enum
     '
     '   Lingua delle descrizioni
@@ -112,7 +115,7 @@ Public Class Meter
     '
     '   Proprietà per settare le caratteristiche visive del vumeter
     '
-    Private WithEvents m_MeterAppearance As MeterAppearance = New MeterAppearance(290, 250, Color.Blue, Color.Green, Color.Yellow, Color.Red, True, 50, True, Color.Black, 1, 0, False, Color.Black, Color.Black, Color.Black, Color.Black, 10, True, 10, 1, Color.White, LinearGradientMode.ForwardDiagonal, True, CSng(Me.Size.Width / 2 - 25), MeterAppearance.StyleMeter.NormalAppearance)
+    Private WithEvents m_MeterAppearance As MeterAppearance = New MeterAppearance(290, 250, Color.Blue, Color.Green, Color.Yellow, Color.Red, True, 50, True, Color.Black, 1, 0, False, Color.Black, Color.Black, Color.Black, Color.Black, 10, True, 10, 1, Color.White, LinearGradientMode.ForwardDiagonal, True, CSng(Me.Size.Width / 2 - 25), MeterAppearance.StyleMeter.StyleFlat)
     ''' <summary>
     ''' The field just above passes CSng(Me.Size.Width / 2 - 25). It is evaluated when fields are
     ''' initialised, before InitializeComponent sets 220 x 220. With the default UserControl width
@@ -674,7 +677,7 @@ Fine:
     ''' Paints the face disc of radius Appearance.Radius + 1 and stores that radius in faceRadius.
     ''' The cursor drawing and the mouse hit tests then use this value.
     ''' </summary>
-    Public Sub DrawFront(ByVal g As Graphics)
+    Public Overridable Sub DrawFront(ByVal g As Graphics)
         '
         '   Calcola il raggio
         '
@@ -689,7 +692,7 @@ Fine:
         AA.CloseFigure()
         ' On a gradient face the rim is FrontColor, fading to white at a highlight point two
         ' thirds of the radius from the centre.
-        If Me.Appearance.Style = MeterAppearance.StyleMeter.GradientAppearance Then
+        If Me.Appearance.Style = MeterAppearance.StyleMeter.Style3D Then
             Dim brush As New PathGradientBrush(AA)
             Dim XM As Single
             Dim YM As Single
@@ -1178,7 +1181,7 @@ Fine:
         '   Trace or cursor
         '
         If Me.Appearance.CursorProperties.TraceCursor = False Then
-            If Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Needle Then
+            If Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Linear Then
                 '
                 '   Calcola posizione punta e inizio cursore
                 '
@@ -1203,7 +1206,7 @@ Fine:
                 Dim MyPen1 As New Pen(Me.Appearance.CursorProperties.CursorColor, CSng(Me.Appearance.CursorProperties.CursorWidth))
                 g.DrawLine(MyPen1, xdown, ydown, xup, yup)
                 MyPen1.Dispose()
-            ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Triangle Then
+            ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Triangular Then
                 '
                 '   Calcola posizione punta e inizio cursore
                 '
@@ -1232,8 +1235,8 @@ Fine:
                 g.FillPath(myBrush, UnPercorso)
                 myBrush.Dispose()
                 UnPercorso.Dispose()
-            ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Round Then
-                If Me.Appearance.Style = MeterAppearance.StyleMeter.GradientAppearance Then
+            ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Circular Then
+                If Me.Appearance.Style = MeterAppearance.StyleMeter.Style3D Then
                     Dim R0 As Single
                     Dim XM As Single
                     Dim YM As Single
@@ -1784,7 +1787,7 @@ Fine:
             ' transparent face the region then holds no face or cursor at all.
             If Me.Appearance.CursorProperties.CursorColor.A <> 0 Then
                 If Me.Appearance.CursorProperties.TraceCursor = False Then
-                    If Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Needle Then
+                    If Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Linear Then
                         '
                         '   Calcola posizione punta e inizio cursore
                         '
@@ -1823,7 +1826,7 @@ Fine:
                         Triangolino.CloseAllFigures()
                         region5 = New Region(Triangolino)
                         Triangolino.Dispose()
-                    ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Triangle Then
+                    ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Triangular Then
                         '
                         '   Triangle
                         '
@@ -1855,7 +1858,7 @@ Fine:
                         UnPercorso.CloseAllFigures()
                         region5 = New Region(UnPercorso)
                         UnPercorso.Dispose()
-                    ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Round Then
+                    ElseIf Me.Appearance.CursorProperties.CursorType = MeterCursorProperties.CursorForm.Circular Then
                         '
                         '   Round
                         '
@@ -1935,7 +1938,6 @@ Fine:
             region15.Dispose()
         End If
         Me.Region = myRegion
-        myRegion.Dispose()
     End Sub
 #End Region
 

@@ -26,6 +26,9 @@ Public Class MeterAppearance
     Public Enum StyleMeter As Byte
         StyleFlat = 0
         Style3D = 1
+        ' Names of demo 001's version
+        Normal = 0
+        Style2 = 1
     End Enum
 
 #End Region
@@ -119,6 +122,13 @@ Public Class MeterAppearance
         End Set
     End Property
 #End Region
+
+    ''' <summary>
+    ''' Lets a derived appearance (Knob's) report a change of a sub-object of its own.
+    ''' </summary>
+    Protected Sub OnAppearancePropertyChanged(ByVal str As String)
+        RaiseEvent AppearancePropertyChanged(str)
+    End Sub
 
 #Region "background scale event handler"
 

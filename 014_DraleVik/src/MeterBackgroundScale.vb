@@ -97,4 +97,10 @@ Namespace DraleVik
     End Function
 
 End Class
+''' <summary>
+''' Makes MeterBackgroundScale expandable in the properties panel.
+''' </summary>
+Public Class MeterBackgroundScaleTypeConverter
+    Inherits System.ComponentModel.ExpandableObjectConverter
+End Class
 End Namespace

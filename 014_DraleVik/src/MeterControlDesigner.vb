@@ -142,7 +142,6 @@ Friend Class MeterControlDesigner
             rg = New Region(GP)
             GP.Dispose()
             meterTarget.Region = rg
-            rg.Dispose()
             changeAppearance(False)
         End If
         sender.Refresh()

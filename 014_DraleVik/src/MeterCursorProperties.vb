@@ -24,6 +24,13 @@ Public Class MeterCursorProperties
         Linear = 0
         Triangular = 1
         Circular = 2
+        ' Names of the demos' versions: 001 Line, Needle, Rectangle; 010 Square, Bevel, Point
+        Line = 0
+        Needle = 1
+        Rectangle = 2
+        Square = 0
+        Bevel = 1
+        Point = 2
     End Enum
 
 #End Region

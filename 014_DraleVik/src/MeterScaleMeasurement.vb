@@ -84,4 +84,10 @@ Namespace DraleVik
         m_Unit = Unt
     End Sub
 End Class
+''' <summary>
+''' Makes MeterScaleMeasurement expandable in the properties panel.
+''' </summary>
+Public Class MeterScaleMeasurementTypeConverter
+    Inherits System.ComponentModel.ExpandableObjectConverter
+End Class
 End Namespace

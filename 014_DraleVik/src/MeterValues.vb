@@ -219,4 +219,10 @@ Friend Class MeterValuesEditor
     End Sub
 
 End Class
+''' <summary>
+''' Makes MeterValues expandable in the properties panel.
+''' </summary>
+Public Class MeterValuesTypeConverter
+    Inherits System.ComponentModel.ExpandableObjectConverter
+End Class
 End Namespace
