@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Reflection
 Imports Xunit
 Imports H = DraleVik.HSlider
@@ -117,6 +118,28 @@ Public Class SliderTests
         form.Close()
         Assert.InRange(thermo.Values.Value, 0.1!, 2.0!)
         Assert.Equal(thermo.Values.Value, letters.Values.Value)
+    End Sub
+
+    <Fact>
+    Public Sub TransparentBackgroundKeepsOnlyThePaintedShapes()
+        Dim s As New H()
+        s.BackgroundTransparent = True
+        Shot(s).Dispose()
+        Assert.True(s.Region.IsVisible(150, 68))
+        Assert.False(s.Region.IsVisible(150, 130))
+        s.BackgroundTransparent = False
+        Shot(s).Dispose()
+        Assert.True(s.Region.IsVisible(150, 130))
+    End Sub
+
+    <Fact>
+    Public Sub LanguageChoosesThePropertyDescriptions()
+        Dim s As New V()
+        Dim d As DescriptionAttribute = GetType(V).GetProperty("Values").GetCustomAttributes(GetType(DescriptionAttribute), True)(0)
+        s.Language = V.LocalLanguage.Italian
+        Assert.Equal("Valori del controllo", d.Description)
+        s.Language = V.LocalLanguage.English
+        Assert.Equal("Values of the control", d.Description)
     End Sub
 
 End Class
