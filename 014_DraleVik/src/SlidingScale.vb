@@ -41,14 +41,14 @@ Public Class HSlidingScale
         End Get
     End Property
 
-    <Category("Design"), Description("TankValues"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
+    <Category("Design"), Description("Values"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public ReadOnly Property Values() As SlidingScaleValues
         Get
             Return m_Values
         End Get
     End Property
 
-    <Category("Design"), Description("ScaleProperties"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
+    <Category("Design"), Description("ScaleMeasurement"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public Property ScaleProperties() As HSlidingScaleMeasurement
         Get
             Return m_ScaleProperties
@@ -59,7 +59,7 @@ Public Class HSlidingScale
         End Set
     End Property
 
-    <Category("Behavior"), Description("TankKeyInput"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
+    <Category("Behavior"), Description("KeyInput"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public Property KeyInput() As DraleVik.KeyInput
         Get
             Return m_KeyInput

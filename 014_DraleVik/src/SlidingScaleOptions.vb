@@ -152,7 +152,7 @@ End Class
     Private m_ValueInString As String
     Private m_Tooltip As Boolean = True
 
-    <NotifyParentProperty(True), HSlidingScale.Description("TankMax")> Public Property Max() As Integer
+    <NotifyParentProperty(True), HSlidingScale.Description("Max")> Public Property Max() As Integer
         Get
             Return m_Max
         End Get
@@ -162,7 +162,7 @@ End Class
         End Set
     End Property
 
-    <NotifyParentProperty(True), HSlidingScale.Description("TankMin")> Public Property Min() As Integer
+    <NotifyParentProperty(True), HSlidingScale.Description("Min")> Public Property Min() As Integer
         Get
             Return m_Min
         End Get
@@ -172,7 +172,7 @@ End Class
         End Set
     End Property
 
-    <NotifyParentProperty(True), HSlidingScale.Description("TankValue")> Public Property Value() As Integer
+    <NotifyParentProperty(True), HSlidingScale.Description("Value")> Public Property Value() As Integer
         Get
             Return m_Value
         End Get
@@ -183,7 +183,7 @@ End Class
     End Property
 
     ' Written by the control on every Value change; raises no event.
-    <NotifyParentProperty(True), HSlidingScale.Description("TankValueInString")> Public Property ValueInString() As String
+    <NotifyParentProperty(True), HSlidingScale.Description("ValueInString")> Public Property ValueInString() As String
         Get
             Return m_ValueInString
         End Get
