@@ -82,7 +82,7 @@ Partial Class Form1
         Me.XYPlotter1.Appearance.YLabelsMultiplier = 1
         Me.XYPlotter1.BackColor = System.Drawing.Color.Black
         Me.XYPlotter1.BackgroundImage = CType(resources.GetObject("XYPlotter1.BackgroundImage"), System.Drawing.Image)
-        Me.XYPlotter1.CoordinatesType = DraleVik.XYPlotter.Coordinates.Decart
+        Me.XYPlotter1.CoordinatesType = DraleVik.XYPlotter.Coordinates.Polar
         Me.XYPlotter1.ForeColor = System.Drawing.Color.Black
         Me.XYPlotter1.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.XYPlotter1.Language = DraleVik.XYPlotter.LocalLanguage.ENGLISH
@@ -146,7 +146,7 @@ Partial Class Form1
         Me.XYPlotter2.Appearance.YLabels = False
         Me.XYPlotter2.Appearance.YLabelsMultiplier = 1
         Me.XYPlotter2.BackColor = System.Drawing.Color.Black
-        Me.XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.Decart
+        Me.XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.Polar
         Me.XYPlotter2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.XYPlotter2.ForeColor = System.Drawing.Color.White
         Me.XYPlotter2.ImeMode = System.Windows.Forms.ImeMode.NoControl

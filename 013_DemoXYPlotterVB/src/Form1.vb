@@ -27,7 +27,7 @@ Public Class Form1
 
     Private Sub btnDrawPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDrawPoint.Click
         Dim i As Single
-        ' This plots about 3000 points along the line y = x / 7.
+        ' In polar coordinates (radius 7 * i, angle i) these 3000 points trace a spiral.
         For i = 0.01 To 30 Step 0.01
             XYPlotter1.DrawPoint(7 * i, i, Color.Red)
         Next
@@ -143,6 +143,8 @@ Public Class Form1
             ElseIf aFileDialog.FilterIndex = 7 Then
                 imf = ImageFormat.Exif
             ElseIf aFileDialog.FilterIndex = 8 Then
+                imf = ImageFormat.Emf
+            ElseIf aFileDialog.FilterIndex = 9 Then
                 imf = ImageFormat.MemoryBmp
             End If
             ' SavePicture is given the name without its extension, so "plot.png" becomes "plot".
@@ -163,7 +165,7 @@ Public Class Form1
         XYPlotter2.BackColor = Color.Black
         XYPlotter2.ForeColor = Color.White
         XYPlotter2.Appearance.AxisColor = Color.White
-        XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.DecartLg
+        XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.Log10X
         XYPlotter2.Appearance.Ox = 80
         XYPlotter2.Appearance.Oy = 380
         XYPlotter2.Appearance.Grid = True
@@ -302,7 +304,7 @@ Public Class Form1
     Private Sub btnNyquistDiagram_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNyquistDiagram.Click
         'Clear Nyquist Diagram
         XYPlotter2.Clear()
-        XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.Decart
+        XYPlotter2.CoordinatesType = DraleVik.XYPlotter.Coordinates.Polar
         XYPlotter2.BackColor = Color.White
         XYPlotter2.Appearance.AxisColor = Color.Black
         XYPlotter2.ForeColor = Color.Black

@@ -805,11 +805,11 @@ Public Class XYPlotter
     End Sub
 
     ''' <summary>
-    ''' Painting is skipped entirely when ControlCopy is -1. The base OnPaint is not called, so
+    ''' Painting is skipped entirely when Varie.cl is -1. The base OnPaint is not called, so
     ''' handlers attached to the Paint event are not raised.
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        If ControlCopy <> -1 Then
+        If cl <> -1 Then
             e.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
             OnPaintByMe(e.Graphics)
         End If
@@ -819,7 +819,7 @@ Public Class XYPlotter
     ''' passes through Ox and one through Oy. GridXSize and GridYSize must not be zero, since every
     ''' loop steps by them.
     ''' </summary>
-    Private Sub DisegnaGriglia(ByVal e As Graphics)
+    Friend Sub DisegnaGriglia(ByVal e As Graphics)
         Dim i As Single
         Dim g, h As Single
         Dim Matita As New Pen(Me.Appearance.GridColor, 1)
@@ -882,7 +882,7 @@ Public Class XYPlotter
         Matita.Dispose()
     End Sub
 
-    Private Sub DisegnaAsseX(ByVal e As Graphics)
+    Friend Sub DisegnaAsseX(ByVal e As Graphics)
         Dim Matita As New Pen(Me.Appearance.AxisColor, 1)
         Dim Pennello As New SolidBrush(Me.Appearance.AxisColor)
         Dim PennelloFondoControl As New SolidBrush(Me.ForeColor)
@@ -908,7 +908,7 @@ Public Class XYPlotter
         Matita.Dispose()
     End Sub
 
-    Private Sub DisegnaAsseY(ByVal e As Graphics)
+    Friend Sub DisegnaAsseY(ByVal e As Graphics)
         Dim Matita As New Pen(Me.Appearance.AxisColor, 1)
         Dim Pennello As New SolidBrush(Me.Appearance.AxisColor)
         Dim PennelloFondoControl As New SolidBrush(Me.ForeColor)
@@ -936,7 +936,7 @@ Public Class XYPlotter
     ''' spaced by GridXSize; otherwise they are spaced by UnitXSize, so they line up with plotted
     ''' data.
     ''' </summary>
-    Private Sub DisegnaLabelX(ByVal e As Graphics)
+    Friend Sub DisegnaLabelX(ByVal e As Graphics)
         Dim i As Short
         Dim Pennello As New SolidBrush(Me.ForeColor)
         Dim Matita As New Pen(Me.Appearance.AxisColor, 1)
@@ -1034,7 +1034,7 @@ Public Class XYPlotter
     ''' Mirrors DisegnaLabelX for the Y axis. Labels are right-aligned 3 pixels left of the axis and
     ''' centred on their tick, with positive values going up from Oy.
     ''' </summary>
-    Private Sub DisegnaLabelY(ByVal e As Graphics)
+    Friend Sub DisegnaLabelY(ByVal e As Graphics)
         Dim Pennello As New SolidBrush(Me.ForeColor)
         Dim Matita As New Pen(Me.Appearance.AxisColor, 1)
         Dim i As Short

@@ -953,7 +953,7 @@ Namespace DraleVik
             True, True, Color.White, 10S, False, Color.DarkGreen, _
             15S, 15S, Drawing2D.DashStyle.Dot, "x", "y", XYPlotterAppearance.LinkLabels.grid, False, False, "o", ctrl.Width \ 2, ctrl.Height \ 2, 1.0, 1.0))
         SetBackColor(Color.Black)
-        SetCoordinates(XYPlotter.Coordinates.Rectangular)
+        SetCoordinates(XYPlotter.Coordinates.Cartesian)
         SetUnitXSize(1)
         SetUnitYSize(1)
         SetForeColor(Color.White)
