@@ -45,6 +45,8 @@ Namespace DraleVik
             End Get
             Set
                 _value = Value
+                ' The region of the old position would clip the repaint (Mono keeps it as the paint clip).
+                Region = Nothing
                 Invalidate()
                 ' A programmatic assignment reuses whatever arguments the last mouse or key change
                 ' stored; only before any of those does it report 0, 0.
@@ -201,7 +203,6 @@ Namespace DraleVik
                 Me.Region = oRegion
                 f.Dispose()
             End If
-            oRegion.Dispose()
         End Sub
         Private Sub GradientPathYes(e As Graphics)
             ' If a path or brush cannot be built, for example at a size too small for the
@@ -300,6 +301,7 @@ ErrProc:
             English = 0
             Italian = 1
             Chinese = 2
+            En = 0
         End Enum
         Public Enum Keys
             None = 0

@@ -73,6 +73,8 @@ Public Class VOldSwitch
 
         Set(ByVal Value As Boolean)
             _Value = Value
+            ' The region of the old position would clip the repaint (Mono keeps it as the paint clip).
+            Me.Region = Nothing
             Me.Invalidate()
 
             ' Args is only created here if no mouse or key input has happened yet. After that,
@@ -145,7 +147,7 @@ Public Class VOldSwitch
 
     <Category("Appearance"), _
         BrowsableAttribute(True), _
-        EditorAttribute(GetType(VOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
+        EditorAttribute(GetType(HOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
         DraleVik.VOldSwitch.DescriptionAttribute("OldSwitchLightColor")> _
     Public Property LightColor() As System.Drawing.Color
         Get
@@ -161,7 +163,7 @@ Public Class VOldSwitch
 
     <Category("Appearance"), _
         BrowsableAttribute(True), _
-        EditorAttribute(GetType(VOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
+        EditorAttribute(GetType(HOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
         DraleVik.VOldSwitch.DescriptionAttribute("OldSwitchDarkColor")> _
     Public Property DarkColor() As System.Drawing.Color
         Get
@@ -177,7 +179,7 @@ Public Class VOldSwitch
 
     <Category("Appearance"), _
         BrowsableAttribute(True), _
-        EditorAttribute(GetType(VOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
+        EditorAttribute(GetType(HOldSwitchColorEditor), GetType(System.Drawing.Design.UITypeEditor)), _
         DraleVik.VOldSwitch.DescriptionAttribute("OldSwitchBaseColor")> _
     Public Property BaseColor() As System.Drawing.Color
         Get
@@ -193,8 +195,8 @@ Public Class VOldSwitch
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
-        ' A Varie.NotPaint of -1 suppresses all drawing, including the Region update.
-        If Varie.NotPaint <> -1 Then
+        ' A Varie.cl of -1 suppresses all drawing, including the Region update.
+        If Varie.cl <> -1 Then
 
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
@@ -302,8 +304,6 @@ Public Class VOldSwitch
 
             FondoCurvoPath.Dispose()
         End If
-
-        regCircle.Dispose()
     End Sub
 
     Private Sub DrawSwitchOn(ByVal gr As Graphics)
@@ -641,6 +641,7 @@ ExitDraw:
         English
         Italian
         Chinese
+        En = English
     End Enum
 
     Public Delegate Sub VOldSwitchEventHandler(ByVal sender As Object, ByVal e As ControlEventArgs)

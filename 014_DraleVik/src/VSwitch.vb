@@ -146,11 +146,13 @@ Public Class VSwitch
             ' There is no equality check. Every assignment raises ValueChanged, even one that
             ' leaves the value unchanged.
             Me.m_Value = Value
+            ' The region of the old position would clip the repaint (Mono keeps it as the paint clip).
+            MyBase.Region = Nothing
             ' The repaint is queued before handlers run, so a handler reading Value sees the new
             ' state.
             Invalidate()
             If IsNothing(cv) Then
-                cv = New ControlEventArgs(ControlEventArgs.TypeOfInput.Mouse, MouseButtons.None)
+                cv = New ControlEventArgs(ControlEventArgs.Device.Mouse, MouseButtons.None)
             End If
             RaiseEvent ValueChanged(Me, cv)
         End Set
@@ -418,12 +420,43 @@ Public Class VSwitch
         English = 0
         Italian = 1
         Chinese = 2
+        En = 0
     End Enum
 
     Public Delegate Sub VSwitchEventHandler(ByVal sender As Object, ByVal e As ControlEventArgs)
 
+    ''' <summary>
+    ''' HSwitch is this switch turned a quarter turn anticlockwise. It sets Orizzontale, and the
+    ''' drawing, the region and the click rule then work on the switch standing, Height wide and
+    ''' Width high, which Giro turns onto the control: the standing top half is HSwitch's left half.
+    ''' These private members hide the control's Width, Height and Region only inside VSwitch.
+    ''' </summary>
+    Friend Orizzontale As Boolean
+    Private ReadOnly Property Giro() As Matrix
+        Get
+            Return New Matrix(0, -1, 1, 0, 0, MyBase.Height)
+        End Get
+    End Property
+    Private Shadows ReadOnly Property Width() As Integer
+        Get
+            Return If(Orizzontale, MyBase.Height, MyBase.Width)
+        End Get
+    End Property
+    Private Shadows ReadOnly Property Height() As Integer
+        Get
+            Return If(Orizzontale, MyBase.Width, MyBase.Height)
+        End Get
+    End Property
+    Private Shadows WriteOnly Property Region() As Region
+        Set(ByVal Value As Region)
+            If Orizzontale Then Value.Transform(Giro)
+            MyBase.Region = Value
+        End Set
+    End Property
+
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         If Varie.cl <> -1 Then
+            If Orizzontale Then e.Graphics.MultiplyTransform(Giro)
             e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
             Draw(e.Graphics)
         End If
@@ -542,7 +575,6 @@ Public Class VSwitch
 
         Box.Dispose()
         BoxRegion.Dispose()
-        r.Dispose()
     End Sub
 
 
@@ -653,7 +685,10 @@ Public Class VSwitch
         Dim x, y As Single
         ' The origin moves to the centre of the flat lower half, where the ON label sits in this
         ' state. In the 90×60 example that is (29.5, 45).
+        Dim gs As GraphicsState = g.Save()
         g.TranslateTransform(p + innerWidth / 2, 3 * (Me.Height) / 4)
+        ' Turned on its side (HSwitch), each label is turned back about its centre to stand upright.
+        If Orizzontale Then g.RotateTransform(90)
         Dim Text1 As SolidBrush = New SolidBrush(TextProperties.ONStringColor)
         ' A one-character label is centred on the size of its first character, divided by 2.2 and
         ' 2.1. Longer labels are centred on their full measured size.
@@ -672,9 +707,9 @@ Public Class VSwitch
 
 
         ' TESTO PARTE 2 ON e OFF
-        g.ResetTransform()
-        ' This is measured after the reset, so the rotation and translation below start from
-        ' identity rather than stacking on the first label's offset.
+        g.Restore(gs)
+        ' This is measured after the restore, so the translation and rotation below start from
+        ' the control's own frame rather than stacking on the first label's offset.
         f = g.MeasureString(Trim(TextProperties.OFFString), TextProperties.TextFont)
         Dim f2 As SizeF = g.MeasureString(Trim(Mid(TextProperties.OFFString, 1, 1)), TextProperties.TextFont)
         Dim T1 As Single
@@ -683,13 +718,13 @@ Public Class VSwitch
         ' innerWidth 33, innerHeight 113 and r3 16.5. T1 = atan(16.5/40) ≈ 22.4°, so the label
         ' tilts by about 11.2°.
         T1 = CSng(Math.Atan((r3) / ((innerHeight / 2) - r3)) * (180 / Math.PI))
-        ' The rotation is applied before the appended translation, so the label turns about its
-        ' own origin rather than the control's corner. In the 90×60 example it lands at about
-        ' (43.3, 28.3).
-        If T1 < 30 Then g.RotateTransform(CSng(0.5 * T1))
+        ' The rotation comes after the translation, so the label turns about its own origin
+        ' rather than the control's corner. In the 90×60 example it lands at about (43.3, 28.3).
 
         '  traslazione centro
-        g.TranslateTransform(CSng((Me.Width / 3) + innerWidth / 4), CSng((r3 + ((Me.Height / 2) - r3) / 2)), MatrixOrder.Append)
+        g.TranslateTransform(CSng((Me.Width / 3) + innerWidth / 4), CSng((r3 + ((Me.Height / 2) - r3) / 2)))
+        If T1 < 30 Then g.RotateTransform(CSng(0.5 * T1))
+        If Orizzontale Then g.RotateTransform(90)
         ' centro testo in alto a se stesso
         x = CSng(-f.Width / 2.1)
         y = CSng(-f.Height / 2.1)
@@ -805,7 +840,13 @@ Err1:
             y = CSng((Me.Height / 4) - (f.Height / 2))
         End If
         Dim Text1 As SolidBrush = New SolidBrush(TextProperties.OFFStringColor)
+        Dim gs As GraphicsState = g.Save()
+        If Orizzontale Then
+            g.TranslateTransform(x + f.Width / 2, y + f.Height / 2) : g.RotateTransform(90)
+            x = -f.Width / 2 : y = -f.Height / 2
+        End If
         g.DrawString(Trim(TextProperties.OFFString), TextProperties.TextFont, Text1, x, y)
+        g.Restore(gs)
         Text1.Dispose()
 
         ' TESTO PARTE 2 ON e OFF
@@ -821,11 +862,12 @@ Err1:
         If T1 < 30 Then
             ' The tilt runs opposite to the ON state, at three quarters of the angle, because the
             ' tilted face here is the lower one.
+            g.TranslateTransform(p + r3 + innerWidth / 4, CSng((Me.Height / 2 + (((Me.Height / 2) - r3 - p) / 2))))
             g.RotateTransform(CSng(-0.75 * T1))
-            g.TranslateTransform(p + r3 + innerWidth / 4, CSng((Me.Height / 2 + (((Me.Height / 2) - r3 - p) / 2))), MatrixOrder.Append)
         Else
-            g.TranslateTransform(p + r3 + innerWidth / 4, CSng((Me.Height / 2 + (((Me.Height / 2) - r3 - p) / 2))), MatrixOrder.Append)
+            g.TranslateTransform(p + r3 + innerWidth / 4, CSng((Me.Height / 2 + (((Me.Height / 2) - r3 - p) / 2))))
         End If
+        If Orizzontale Then g.RotateTransform(90)
         ' centro testo in alto a se stesso
 
         Dim Text2 As SolidBrush = New SolidBrush(TextProperties.ONStringColor)
@@ -851,11 +893,11 @@ Err1:
         ' A click exactly at Height/2 counts as the top half. A click on the half that matches the
         ' current state changes nothing and raises no event. In the 60-px example, Y from 0 to 30
         ' turns the switch off.
-        If e.Y <= Me.Height / 2 And Value = True Then
-            cv = New ControlEventArgs(ControlEventArgs.TypeOfInput.Mouse, e.Button)
+        If If(Orizzontale, e.X, e.Y) <= Me.Height / 2 And Value = True Then
+            cv = New ControlEventArgs(ControlEventArgs.Device.Mouse, e.Button)
             Me.Value = False
-        Else : If e.Y > Me.Height / 2 And Value = False Then
-                cv = New ControlEventArgs(ControlEventArgs.TypeOfInput.Mouse, e.Button)
+        Else : If If(Orizzontale, e.X, e.Y) > Me.Height / 2 And Value = False Then
+                cv = New ControlEventArgs(ControlEventArgs.Device.Mouse, e.Button)
                 Me.Value = True
             End If
         End If
@@ -866,7 +908,7 @@ Err1:
         ' The comparison is made before And, so this reads (KeyValue = Key) And KeyInput. A
         ' matching key toggles the switch in either state.
         If e.KeyValue = Key And KeyInput Then
-            cv = New ControlEventArgs(ControlEventArgs.TypeOfInput.Keyboard, MouseButtons.None)
+            cv = New ControlEventArgs(ControlEventArgs.Device.Keyboard, MouseButtons.None)
             Me.Value = Not (Me.Value)
         End If
 
