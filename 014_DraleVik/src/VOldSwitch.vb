@@ -584,7 +584,7 @@ ExitDraw:
         NumPad8 = 104
         NumPad9 = 105
         O = 79
-        Oem8 = &HE2
+        Oem8 = &HDF
         OemBackslash = &HE2
         OemClear = &HFE
         OemCloseBrackets = &HDD

@@ -252,7 +252,7 @@ Public Class VSwitch
     End Class
     ''' <summary>
     ''' These values are compared with KeyEventArgs.KeyValue. Some names share a value: BlocMaiusc
-    ''' and CapsLock, Enter and Return_, Oem8 and OemBackslash, PrintScreen and Snapshot. Alt,
+    ''' and CapsLock, Enter and Return_, PrintScreen and Snapshot. Alt,
     ''' Control and Shift are modifier flags above &amp;HFFFF, which KeyValue never carries, so they
     ''' never match. Those keys arrive as Alt_, Ctrl and ShiftKey.
     ''' </summary>
@@ -359,7 +359,7 @@ Public Class VSwitch
         NumPad8 = &H68
         NumPad9 = &H69
         O = &H4F
-        Oem8 = &HE2
+        Oem8 = &HDF
         OemBackslash = &HE2
         OemClear = &HFE
         OemCloseBrackets = &HDD
@@ -432,11 +432,10 @@ Public Class VSwitch
     ''' These private members hide the control's Width, Height and Region only inside VSwitch.
     ''' </summary>
     Friend Orizzontale As Boolean
-    Private ReadOnly Property Giro() As Matrix
-        Get
-            Return New Matrix(0, -1, 1, 0, 0, MyBase.Height)
-        End Get
-    End Property
+    ' A region covers whole pixels, the drawing is placed on pixel centres: one pixel less for it.
+    Private Function Giro(ByVal centro As Integer) As Matrix
+        Return New Matrix(0, -1, 1, 0, 0, MyBase.Height - centro)
+    End Function
     Private Shadows ReadOnly Property Width() As Integer
         Get
             Return If(Orizzontale, MyBase.Height, MyBase.Width)
@@ -449,14 +448,14 @@ Public Class VSwitch
     End Property
     Private Shadows WriteOnly Property Region() As Region
         Set(ByVal Value As Region)
-            If Orizzontale Then Value.Transform(Giro)
+            If Orizzontale Then Value.Transform(Giro(0))
             MyBase.Region = Value
         End Set
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         If Varie.cl <> -1 Then
-            If Orizzontale Then e.Graphics.MultiplyTransform(Giro)
+            If Orizzontale Then e.Graphics.MultiplyTransform(Giro(1))
             e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
             Draw(e.Graphics)
         End If
