@@ -737,7 +737,7 @@ Friend Class HSwitchControlDesigner
 
         SetHSwitchProperty_textop(New TextOptionsHS(Color.Black, Color.Black, "I", "O", New Font("Microsoft Sans Serif", CSng(8.25), FontStyle.Regular, GraphicsUnit.Point)))
 
-        sender.refresh()
+        Control.Refresh()
 
     End Sub
 

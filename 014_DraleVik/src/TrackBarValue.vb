@@ -54,6 +54,8 @@ Friend Class TrackBarValue
 
         Me.tbNumeric.Top = Me.lblNumeric.Height
         Me.tbNumeric.Left = (Me.Width - Me.tbNumeric.Width) / 2
+        ' Mono's TrackBar draws every tick: the ±1e9 value ranges get about 20 instead of 2e8.
+        If Me.tbNumeric.Maximum - Me.tbNumeric.Minimum > 100000 Then Me.tbNumeric.TickFrequency = (Me.tbNumeric.Maximum - Me.tbNumeric.Minimum) \ 20
     End Sub
 
     Private Sub tbNumeric_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbNumeric.Scroll
