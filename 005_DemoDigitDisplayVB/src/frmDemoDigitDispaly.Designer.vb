@@ -562,6 +562,42 @@ Partial Class frmDemoDigitDispaly
         Me.Name = "frmDemoDigitDispaly"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Led7,MChar,PushButton,DCounter   Demo in Visual Basic .NET"
+        '
+        'Digit1 to Digit8, right of the picture above DCounter1: the up counter Digit3 Digit2 Digit1,
+        'the down counter Digit6 Digit5 Digit4, then Digit7 and Digit8.
+        '
+        Me.Digit3 = New DraleVik.Digit()
+        Me.Digit3.Location = New System.Drawing.Point(528, 356)
+        Me.Digit3.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit3)
+        Me.Digit2 = New DraleVik.Digit()
+        Me.Digit2.Location = New System.Drawing.Point(576, 356)
+        Me.Digit2.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit2)
+        Me.Digit1 = New DraleVik.Digit()
+        Me.Digit1.Location = New System.Drawing.Point(624, 356)
+        Me.Digit1.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit1)
+        Me.Digit6 = New DraleVik.Digit()
+        Me.Digit6.Location = New System.Drawing.Point(696, 356)
+        Me.Digit6.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit6)
+        Me.Digit5 = New DraleVik.Digit()
+        Me.Digit5.Location = New System.Drawing.Point(744, 356)
+        Me.Digit5.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit5)
+        Me.Digit4 = New DraleVik.Digit()
+        Me.Digit4.Location = New System.Drawing.Point(792, 356)
+        Me.Digit4.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit4)
+        Me.Digit7 = New DraleVik.Digit()
+        Me.Digit7.Location = New System.Drawing.Point(864, 356)
+        Me.Digit7.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit7)
+        Me.Digit8 = New DraleVik.Digit()
+        Me.Digit8.Location = New System.Drawing.Point(936, 356)
+        Me.Digit8.Size = New System.Drawing.Size(48, 80)
+        Me.Controls.Add(Me.Digit8)
         Me.ResumeLayout(False)
 
     End Sub

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports DraleVik
 Imports System.Drawing
 
-Public Class frmDemoDigitDispaly
+Partial Public Class frmDemoDigitDispaly
     Inherits System.Windows.Forms.Form
 
     Public Sub New()

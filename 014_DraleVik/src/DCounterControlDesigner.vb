@@ -735,12 +735,12 @@ Friend Class DCounterControlDesigner
                         End If
                     End If
 
-                    ' File and registry both receive Varie.scdnz, and cl = -1 makes the About box
+                    ' File and registry both receive Varie.ls, and cl = -1 makes the About box
                     ' show the expired text.
-                    Varie.Xie(path, Varie.scdnz)
+                    Varie.Xie(path, Varie.ls)
                     reg = Registry.LocalMachine.OpenSubKey("SOFTWARE\CILFLDT", True)
 
-                    reg.SetValue("scdnz", Varie.Shenmide(Varie.scdnz))
+                    reg.SetValue("scdnz", Varie.Shenmide(Varie.ls))
 
                     reg.Close()
                     Varie.cl = -1
