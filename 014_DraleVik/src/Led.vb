@@ -891,9 +891,9 @@ Public Class Led
         Dim regionControl As Region
         Dim path As GraphicsPath = New GraphicsPath()
         regionControl = New Region(Me.getControlPathGraphics(path))
+        ' The control keeps this Region, so it is not disposed here.
         Me.Region = regionControl
         path.Dispose()
-        regionControl.Dispose()
     End Sub
 
     ''' <summary>

@@ -555,7 +555,7 @@ Namespace DraleVik
             SetValue(False)
             SetKeyInput(False)
             SetKey(Keys.Enter)
-            SetLanguage(1)
+            SetLanguage(0)
             SetSmooth(False)
             Set3DRender(True)
             SetBackgroundTransparent(True)
