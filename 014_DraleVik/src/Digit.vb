@@ -1089,10 +1089,10 @@ Namespace DraleVik
         ' lit segment.
         poli.CloseFigure()
         Dim reg As System.Drawing.Region = New System.Drawing.Region(poli)
+        ' The control keeps this Region, so it is not disposed here.
         Region = reg
 
         poli.Dispose()
-        reg.Dispose()
     End Sub
 #End Region
 

@@ -555,7 +555,7 @@ Namespace DraleVik
             SetValue(False)
             SetKeyInput(False)
             SetKey(Keys.Enter)
-            SetLanguage(0)
+            SetLanguage(1)
             SetSmooth(False)
             Set3DRender(True)
             SetBackgroundTransparent(True)

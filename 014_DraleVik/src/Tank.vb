@@ -175,15 +175,15 @@ Public Property KeyInput() As DraleVik.TankKeyInput
         End Get
         Set(ByVal Value As DraleVik.TankValues)
             ' Assigning a WithEvents field moves the subscription to the new object. RangeTank is
-            ' not recomputed here; it follows only Max or Min notifications.
+            ' not recomputed here; the next mouse press takes it afresh.
             m_TankValues = Value
         End Set
     End Property
 
     Private Sub m_TankValues_TankValuesPropertyChanged(ByVal newvalue As String) Handles m_TankValues.TankValuesPropertyChanged
         If newvalue = "Max" Or newvalue = "Min" Then
-            ' RangeTank is cached here for the mouse mapping. Only a Max or Min notification
-            ' updates it.
+            ' RangeTank is cached here for the mouse mapping; each mouse press takes it afresh
+            ' too.
             RangeTank = Me.Values.Max - Me.Values.Min
         ElseIf newvalue = "Value" Then
             ' The value text is refreshed before ValueChanged is raised, so handlers and the
@@ -1067,8 +1067,8 @@ Uscita:
         End If
 
         ' The Region is assigned only after every union has been made.
+        ' The control keeps this Region, so it is not disposed here.
         Me.Region = glassRegion
-        glassRegion.Dispose()
 
     End Sub
 
@@ -1517,13 +1517,14 @@ Uscita:
         ' for "Value" arrives, the handler raises ValueChanged with m_TankEventArgs as it stands
         ' at that moment. Swapping these two steps would report the previous button.
         m_TankEventArgs = New DraleVik.ControlEventArgs(0, e.Button)
+        RangeTank = Me.Values.Max - Me.Values.Min
         If Me.Appearance.RoundBottom = True Then
             Dim ValCil As Single = HCilinder - WidthTank / 2
             ' This is the inverse of the Valpos formula in DrawLiquid: a pixel row is turned back
             ' into a value. Example for a round bottom, a 144 x 256 client area, SurfaceDepth 20,
             ' Min 0 and Max 100: ValCil = 256 - 36 = 220, so a press at Y = 122 gives 100 - ((122
-            ' - 10 - 2) / 220) * 100 = 50. RangeTank holds Max - Min as of the last Max or Min
-            ' notification. HCilinder and WidthTank come from the last paint.
+            ' - 10 - 2) / 220) * 100 = 50. RangeTank holds Max - Min as of this press.
+            ' HCilinder and WidthTank come from the last paint.
             Me.Values.Value = CSng(Me.Values.Max - (((e.Y - (Me.Appearance.SurfaceDepth / 2)) - 2) / ValCil) * RangeTank)
         Else
             Dim ValCil As Single = HCilinder - Me.Appearance.SurfaceDepth
