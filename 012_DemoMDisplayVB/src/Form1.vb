@@ -1,6 +1,11 @@
 Partial Public Class Form1
    Inherits System.Windows.Forms.Form
 
+    'The main entry point for the application.
+    Public Shared Sub Main()
+        Application.Run(New Form1())
+    End Sub
+
     Public Sub New()
         MyBase.New()
 

@@ -279,6 +279,7 @@ Public Class MDisplay
         End Get
         Set(ByVal Value As Color)
             MyBase.BackColor = Value
+            m_Appearance_MDisplayAppearancePropertyChanged("BackColor")
         End Set
     End Property
 
@@ -392,9 +393,6 @@ Public Class MDisplay
             .ScreenText = Name
             .WordWrap = True
         End With
-        ' Builds the first colour remap table. It must run after sourceColors and BackColor are
-        ' both set, because the BackColor property setter only stores the colour.
-        m_Appearance_MDisplayAppearancePropertyChanged("BackColor")
     End Sub
 
     ''' <summary>
@@ -519,12 +517,13 @@ Public Class MDisplay
     End Sub
 
     ''' <summary>
-    ''' Only the grid size is recalculated here. textLines and displayText are rebuilt when
-    ''' textPrepared is cleared or the dot size changes.
+    ''' The grid size is recalculated here; clearing textPrepared makes the next paint rebuild
+    ''' textLines and displayText for it.
     ''' </summary>
     Private Sub Me_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         lineChars = Fix(CDbl(Width) / CDbl(charWidth + hSpace))
         visibleLines = Fix(CDbl(Height) / CDbl(charHeight + vSpace))
+        textPrepared = False
     End Sub
 
     ' // Calcola il punto iniziale del bitmap da visualizzare
@@ -664,8 +663,11 @@ Public Class MDisplay
 
         '// Background
         TappezzaSfondo(e.Graphics)
-        ' With empty text, only the background tiles are painted.
-        If Len(screenTextValue) = 0 Then Exit Sub
+        ' With empty text, only the background tiles and the border are painted.
+        If Len(screenTextValue) = 0 Then
+            ControlPaint.DrawBorder3D(e.Graphics, 0, 0, Width, Height, Appearance.Border3DStyle)
+            Exit Sub
+        End If
 
         '// Starting absolute coordinates
         '---------------------------------------------------------------------------------
@@ -1070,6 +1072,7 @@ Public Class MDisplay
                         xStart = xStart + charWidth + hSpace
                     Next
                     '// Seconda parte
+                    If startValue Then
                     xStart2 = 0
                     For xConta = scrollCounter To textLength - 1
                         '// Modify rectangle to extract
@@ -1080,6 +1083,7 @@ Public Class MDisplay
                         '// Compute Horizontal Coordinate
                         xStart2 = xStart2 + charWidth + hSpace
                     Next
+                    End If
                 Else
                     ' Longer text without wrap is drawn from x = 0 and ignores xOffset. Movement
                     ' comes only from rotating displayText in the timer.

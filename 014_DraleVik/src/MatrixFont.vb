@@ -1,0 +1,33 @@
+Namespace DraleVik
+''' <summary>
+''' Il font a matrice di punti 5x7 dei caratteri da &H20 a &H7E, comune ai display a matrice.
+''' The 5x7 dot-matrix font of the codes &H20 to &H7E, shared by the dot-matrix displays.
+''' </summary>
+Friend Module MatrixFont
+    ' Una stringa per carattere: le sette righe dall'alto, due cifre esadecimali ciascuna; il bit 4 e' il punto a sinistra.
+    Private ReadOnly righe() As String = {
+            "00000000000000", "04040404040004", "0A0A0A00000000", "0A0A1F0A1F0A0A", "040F140E051E04", "18190204081303", "0C12140815120D", "04040800000000",  ' !"#$%&'
+            "02040808080402", "08040202020408", "0004150E150400", "0004041F040400", "000000000C0408", "0000001F000000", "00000000000C0C", "00010204081000",  ' ()*+,-./
+            "0E11131519110E", "040C040404040E", "0E11010204081F", "1F02040201110E", "02060A121F0202", "1F101E0101110E", "0608101E11110E", "1F010204080808",  ' 01234567
+            "0E11110E11110E", "0E11110F01020C", "000C0C000C0C00", "000C0C000C0408", "02040810080402", "00001F001F0000", "08040201020408", "0E110102040004",  ' 89:;<=>?
+            "0E11010D15150E", "0E11111F111111", "1E11111E11111E", "0E11101010110E", "1C12111111121C", "1F10101E10101F", "1F10101E101010", "0E11101711110F",  ' @ABCDEFG
+            "1111111F111111", "0E04040404040E", "0702020202120C", "11121418141211", "1010101010101F", "111B1515111111", "11111915131111", "0E11111111110E",  ' HIJKLMNO
+            "1E11111E101010", "0E11111115120D", "1E11111E141211", "0F10100E01011E", "1F040404040404", "1111111111110E", "11111111110A04", "1111111515150A",  ' PQRSTUVW
+            "11110A040A1111", "1111110A040404", "1F01020408101F", "0E08080808080E", "00100804020100", "0E02020202020E", "040A1100000000", "0000000000001F",  ' XYZ[\]^_
+            "08040200000000", "00000E010F110F", "1010161911111E", "00000E1010110E", "01010D1311110F", "00000E111F100E", "0609081C080808", "000F11110F010E",  ' `abcdefg
+            "10101619111111", "04000C0404040E", "0200060202120C", "10101214181412", "0C04040404040E", "00001A15151111", "00001619111111", "00000E1111110E",  ' hijklmno
+            "00001E111E1010", "00000D130F0101", "00001619101010", "00000E100E011E", "08081C08080906", "0000111111130D", "00001111110A04", "0000111115150A",  ' pqrstuvw
+            "0000110A040A11", "000011110F010E", "00001F0204081F", "02040408040402", "04040404040404", "08040402040408", "00000815020000"}  ' xyz{|}~
+
+    ''' <summary>The seven dot rows of a character, top first, bit 4 the left dot; a code out of &H20-&H7E gives the space.</summary>
+    Friend Function DotRows(ByVal c As Char) As Byte()
+        Dim i As Integer = AscW(c) - &H20
+        If i < 0 Or i > 94 Then i = 0
+        Dim r(6) As Byte
+        For k As Integer = 0 To 6
+            r(k) = Convert.ToByte(righe(i).Substring(k * 2, 2), 16)
+        Next
+        Return r
+    End Function
+End Module
+End Namespace
