@@ -64,7 +64,7 @@ Public Class frmDemoDigit
             MChar12.CharText = "="
             k += 1
         ElseIf k = 2 Then
-            MChar13.CharText = "p"
+            MChar13.CharText = ChrW(960)
             k += 1
         ElseIf k = 3 Then
             MChar14.CharText = "*"

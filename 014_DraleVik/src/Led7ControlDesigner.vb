@@ -283,7 +283,7 @@ Namespace DraleVik
      Dim fnt5 As Font = New Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Pixel)
      ' Days left is the whole-day difference from today to the date stored under "scdnz". It is 30
      ' for an expiry 30 days ahead and goes negative once that date has passed. Both dates go
-     ' through strings, so what Data_in_ITA and Braratia return must stay parseable by CDate; an
+     ' through strings, so what Data_in_ITA and Laoruode return must stay parseable by CDate; an
      ' empty result from GetReg makes CDate throw.
      str = DateDiff(DateInterval.Day, CDate(Varie.Data_in_ITA(Now)), CDate(GetReg("scdnz")))
      gr.DrawString("Ti rimangono " + str + " giorni di prova", fnt5, Brushes.White, 313, 270)
@@ -407,9 +407,9 @@ Namespace DraleVik
    If Not IsNothing(myAppKey) Then
     ' Only "scdnz" and "adss" are read; any other name returns "".
     If Key = "scdnz" Then
-     strReg = Varie.Braratia(myAppKey.GetValue("scdnz"))
+     strReg = Varie.Laoruode(myAppKey.GetValue("scdnz"))
     ElseIf Key = "adss" Then
-     strReg = Varie.Braratia(myAppKey.GetValue("adss"))
+     strReg = Varie.Laoruode(myAppKey.GetValue("adss"))
     End If
     myAppKey.Close()
    Else

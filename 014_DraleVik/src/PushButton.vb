@@ -11,13 +11,14 @@ Namespace DraleVik
 Public Class PushButton
     Inherits UserControl
 
+    ' LocalIsEnglishUS e Default_: nomi della versione dei demo. L'ordine è scelto perché ToString
+    ' (e il codice che il designer scrive) dia English anche sotto Mono.
     Public Enum LocalLanguage As Byte
+        LocalIsEnglishUS = 0
+        Default_ = 0
         English = 0
         Italian = 1
         Chinese = 2
-        ' Nomi della versione dei demo / names of the demos' version
-        LocalIsEnglishUS = 0
-        Default_ = 0
     End Enum
 
     ''' <summary>
@@ -76,7 +77,7 @@ Public Class PushButton
         Invalidate()
     End Sub
 
-    <Category("Behavior"), Meter.Description("Value"), Browsable(True), Bindable(True)> _
+    <Category("Behavior"), Meter.Description("LedValue"), Browsable(True), Bindable(True)> _
     Public Property Value() As Boolean
         Get
             Return m_Value
@@ -89,7 +90,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Category("Behavior"), Meter.Description("KeyInput"), Browsable(True)> _
+    <Category("Behavior"), Meter.Description("LedKeyInput"), Browsable(True)> _
     Public Property KeyInput() As Boolean
         Get
             Return m_KeyInput
@@ -99,7 +100,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Category("Behavior"), Meter.Description("PushButtonKey"), Browsable(True)> _
+    <Category("Behavior"), Meter.Description("LedKey"), Browsable(True)> _
     Public Property Key() As DraleVik.KeyInput.Keys
         Get
             Return m_Key
@@ -264,7 +265,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonOffLedColor")> Public Property OffLedColor() As Color
+    <NotifyParentProperty(True), Meter.Description("LedColorOFF")> Public Property OffLedColor() As Color
         Get
             Return m_OffLedColor
         End Get
@@ -274,7 +275,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonOnLedColor")> Public Property OnLedColor() As Color
+    <NotifyParentProperty(True), Meter.Description("LedColorON")> Public Property OnLedColor() As Color
         Get
             Return m_OnLedColor
         End Get
