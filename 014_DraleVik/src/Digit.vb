@@ -97,7 +97,10 @@ Namespace DraleVik
     ''' any other unlisted value like English.
     ''' </summary>
     Public Enum LocalLanguage As Byte
-        English
+        ' Names of Led7 in the demos' version; declared first so ToString still gives English.
+        LocalIsEnglishUS = 0
+        Default_ = 0
+        English = 0
         Italian
         Chinese
     End Enum
@@ -109,7 +112,8 @@ Namespace DraleVik
     Public Event ValueChanged As DigitEventHandler
     Private m_EventArgs As ControlEventArgs
     Private m_BackgroundTransparent As Boolean
-    Private m_Value As Integer
+    ' Friend: Led7 sets it for the moment it has Digit draw the 8 of its unlit segments.
+    Friend m_Value As Integer
     Private m_Language As Byte
 
 
@@ -117,12 +121,19 @@ Namespace DraleVik
 
 #Region " Perform Consturctor Tasks "
     Public Sub New()
-        MyBase.New()
-        NomeControllo = "Digit"
+        Me.New("Digit")
 
-        ' Runs before On Error Resume Next, so a failed licence check throws out of the
-        ' constructor; every later error in the constructor is skipped silently.
+        ' Runs outside the On Error Resume Next of the set-up, so a failed licence check throws
+        ' out of the constructor.
         Lic = LicenseManager.Validate(GetType(Digit), Me)
+    End Sub
+
+    ''' <summary>
+    ''' The set-up, shared with Led7, which is built on Digit and validates its own licence.
+    ''' </summary>
+    Friend Sub New(ByVal Nome As String)
+        MyBase.New()
+        NomeControllo = Nome
 
         ' From here on, a failing SetStyle, InitializeComponent or LoadDefaults leaves the control
         ' partly set up without raising any exception.

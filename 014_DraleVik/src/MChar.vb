@@ -60,7 +60,7 @@ Public Class MChar
         m_PointType = PointTypes.Circle
     End Sub
 
-    <Category("Appearance"), Meter.Description("MCharCharText"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("MCharCharText"), Browsable(True)> _
     Public Property CharText() As Char
         Get
             Return m_CharText
@@ -71,7 +71,7 @@ Public Class MChar
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("MDisplayCharForeColor"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("MDisplayCharForeColor"), Browsable(True)> _
     Public Property CharColor() As Color
         Get
             Return m_CharColor
@@ -82,7 +82,7 @@ Public Class MChar
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("MDisplayCharBackColor"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("MDisplayCharBackColor"), Browsable(True)> _
     Public Property CharBackColor() As Color
         Get
             Return m_CharBackColor
@@ -93,7 +93,7 @@ Public Class MChar
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("MCharPointType"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("MCharPointType"), Browsable(True)> _
     Public Property PointType() As PointTypes
         Get
             Return m_PointType
@@ -104,7 +104,7 @@ Public Class MChar
         End Set
     End Property
 
-    <Meter.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
+    <Digit.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
     Public Property Language() As LocalLanguage
         Get
             Return m_Language

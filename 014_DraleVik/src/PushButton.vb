@@ -62,7 +62,7 @@ Public Class PushButton
         BackgroundTransparent = False
     End Sub
 
-    <Browsable(True), Meter.Description("Appearance"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Appearance"), RefreshProperties(RefreshProperties.Repaint)> _
+    <Browsable(True), Digit.Description("Appearance"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Appearance"), RefreshProperties(RefreshProperties.Repaint)> _
     Public Property Appearance() As PushButtonAppearance
         Get
             Return m_Appearance
@@ -77,7 +77,7 @@ Public Class PushButton
         Invalidate()
     End Sub
 
-    <Category("Behavior"), Meter.Description("LedValue"), Browsable(True), Bindable(True)> _
+    <Category("Behavior"), Digit.Description("LedValue"), Browsable(True), Bindable(True)> _
     Public Property Value() As Boolean
         Get
             Return m_Value
@@ -90,7 +90,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Category("Behavior"), Meter.Description("LedKeyInput"), Browsable(True)> _
+    <Category("Behavior"), Digit.Description("LedKeyInput"), Browsable(True)> _
     Public Property KeyInput() As Boolean
         Get
             Return m_KeyInput
@@ -100,7 +100,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Category("Behavior"), Meter.Description("LedKey"), Browsable(True)> _
+    <Category("Behavior"), Digit.Description("LedKey"), Browsable(True)> _
     Public Property Key() As DraleVik.KeyInput.Keys
         Get
             Return m_Key
@@ -110,7 +110,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Meter.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
+    <Digit.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
     Public Property Language() As LocalLanguage
         Get
             Return m_Language
@@ -121,7 +121,7 @@ Public Class PushButton
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("BackgroundTransparent"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("BackgroundTransparent"), Browsable(True)> _
     Public Property BackgroundTransparent() As Boolean
         Get
             Return m_BackgroundTransparent
@@ -235,7 +235,7 @@ Public Class PushButtonAppearance
         m_Led = Led
     End Sub
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonBorderColor")> Public Property BorderColor() As Color
+    <NotifyParentProperty(True), Digit.Description("PushButtonBorderColor")> Public Property BorderColor() As Color
         Get
             Return m_BorderColor
         End Get
@@ -245,7 +245,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonBorder")> Public Property Border() As Boolean
+    <NotifyParentProperty(True), Digit.Description("PushButtonBorder")> Public Property Border() As Boolean
         Get
             Return m_Border
         End Get
@@ -255,7 +255,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonColor")> Public Property PushButtonColor() As Color
+    <NotifyParentProperty(True), Digit.Description("PushButtonColor")> Public Property PushButtonColor() As Color
         Get
             Return m_PushButtonColor
         End Get
@@ -265,7 +265,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("LedColorOFF")> Public Property OffLedColor() As Color
+    <NotifyParentProperty(True), Digit.Description("LedColorOFF")> Public Property OffLedColor() As Color
         Get
             Return m_OffLedColor
         End Get
@@ -275,7 +275,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("LedColorON")> Public Property OnLedColor() As Color
+    <NotifyParentProperty(True), Digit.Description("LedColorON")> Public Property OnLedColor() As Color
         Get
             Return m_OnLedColor
         End Get
@@ -285,7 +285,7 @@ Public Class PushButtonAppearance
         End Set
     End Property
 
-    <NotifyParentProperty(True), Meter.Description("PushButtonLed")> Public Property Led() As Boolean
+    <NotifyParentProperty(True), Digit.Description("PushButtonLed")> Public Property Led() As Boolean
         Get
             Return m_Led
         End Get

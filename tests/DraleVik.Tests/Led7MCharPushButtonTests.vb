@@ -1,3 +1,4 @@
+Imports System.ComponentModel.Design
 Imports System.Reflection
 Imports DraleVik
 Imports Xunit
@@ -52,5 +53,78 @@ Public Class Led7MCharPushButtonTests
         m.CharText = ChrW(960)
         Assert.Equal(lit, Px(m, 25, 15))
         Assert.Equal(unlit, Px(m, 25, 25))
+    End Sub
+
+    <Fact>
+    Public Sub Led7DrawsItsDigitOverDimSegmentsMakesRoomForThePointAndStepsByKeys()
+        Dim d As New Led7 With {.Size = New Size(60, 100), .BackColor = Color.Black, .Value = 1}
+        ' Upper right lit (x 46-60, y 15-42), upper left dim (Red at a fifth of opacity over black).
+        Assert.Equal(Color.Red.ToArgb(), Px(d, 55, 30))
+        Dim dim1 = Color.FromArgb(Px(d, 5, 30))
+        Assert.InRange(CInt(dim1.R), 30, 80)
+        Assert.Equal(0, CInt(dim1.G))
+        Assert.Equal(dim1.ToArgb(), Px(d, 49, 92))
+        d.Appearance.ShowDecimalPoint = True
+        Assert.Equal(Color.Red.ToArgb(), Px(d, 49, 92))
+        Dim got As Integer = 0
+        AddHandler d.ValueChanged, Sub(o, e) got += 1
+        Fire(d, "OnKeyUp", New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(1, d.Value)
+        d.KeyInput.KeyInput = True
+        Fire(d, "OnKeyUp", New KeyEventArgs(Keys.PageDown))
+        Fire(d, "OnKeyUp", New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(9, d.Value)
+        Fire(d, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Equal(0, d.Value)
+        Assert.Equal(3, got)
+    End Sub
+
+    <Fact>
+    Public Sub DemoCountsWithCarriesFlashesTheWordsTypesTheFormulaAndBlinksTheLamp()
+        Using f As New DemoLed7_MChar_PushButton.frmDemoDigit()
+            f.Show()
+            Application.DoEvents()
+            Dim tick = f.GetType().GetMethod("tmrDigit_Tick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            ' 1013 ticks: past 999, the counter starts again from 000.
+            For i As Integer = 1 To 1013
+                tick.Invoke(f, New Object() {Nothing, EventArgs.Empty})
+            Next
+            Dim c = Function(name As String) f.Controls.Find(name, True)(0)
+            Assert.Equal({0, 1, 3}, {"Led73", "Led72", "Led71"}.Select(Function(n) CType(c(n), Led7).Value))
+            Assert.True(CType(c("PushButton1"), PushButton).Value)
+            Assert.Equal("H"c, CType(c("MChar1"), MChar).CharText)
+            Assert.Equal(Chr(0), CType(c("MChar6"), MChar).CharText)
+            Assert.Equal(ChrW(960), CType(c("MChar13"), MChar).CharText)
+            Assert.Equal(Chr(0), CType(c("MChar16"), MChar).CharText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DefaultPropertiesVerbsResetTheThreeControls()
+        Using surface As New DesignSurface()
+            surface.BeginLoad(GetType(Form))
+            Dim host = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost)
+            Dim d = CType(host.CreateComponent(GetType(Led7)), Led7)
+            Dim m = CType(host.CreateComponent(GetType(MChar)), MChar)
+            Dim p = CType(host.CreateComponent(GetType(PushButton)), PushButton)
+            d.Value = 3
+            d.Appearance.SegmentBackground = False
+            m.CharText = "A"c
+            m.PointType = MChar.PointTypes.Square
+            p.Value = True
+            p.Key = DraleVik.KeyInput.Keys.Space
+            p.Language = PushButton.LocalLanguage.Italian
+            Assert.Equal({"Wizard", "Proprietà di default", "Registrazione", "Informazione su..."}, host.GetDesigner(p).Verbs.Cast(Of DesignerVerb)().Select(Function(v) v.Text))
+            For Each x As Control In New Control() {d, m, p}
+                host.GetDesigner(x).Verbs(1).Invoke()
+            Next
+            Assert.Equal(8, d.Value)
+            Assert.True(d.Appearance.SegmentBackground)
+            Assert.Equal(Chr(0), m.CharText)
+            Assert.Equal(MChar.PointTypes.Circle, m.PointType)
+            Assert.False(p.Value)
+            Assert.Equal(13, CInt(p.Key))
+            Assert.Equal(PushButton.LocalLanguage.English, p.Language)
+        End Using
     End Sub
 End Class
