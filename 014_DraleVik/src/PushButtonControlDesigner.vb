@@ -1137,11 +1137,12 @@ Namespace DraleVik
         Pulsante = Control
         ' The chosen System.Windows.Forms.Keys value is parsed back to its number and cast to
         ' PushButton.Keys, so the two enums must use the same numeric values. If a number differs,
-        ' a different key is assigned. Only the designed control is updated here.
+        ' a different key is assigned. The preview gets it too, since premuto tests the preview's Key.
         StrVal = CInt([Enum].Parse(GetType(System.Windows.Forms.Keys), cboKey.SelectedValue.ToString(), True)).ToString()
         ' The string round trip ends at the numeric value, e.g. "Enter" becomes 13 and then
         ' PushButton.Keys 13.
         Pulsante.Key = CType(CInt(StrVal), PushButton.Keys)
+        objPushButton1.Key = Pulsante.Key
     End Sub
     Public Sub cboKeyInput_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Pulsante As PushButton

@@ -35,6 +35,10 @@ Public Class Led7MCharPushButtonTests
         Assert.Equal({CByte(0), CByte(1)}, got.ToArray())
         p.Appearance.Led = False
         Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), Px(p, 30, 32))
+        ' Transparent: the Region is the rounded body, without the corners.
+        p.BackgroundTransparent = True
+        Px(p, 0, 0)
+        Assert.Equal({False, True}, {p.Region.IsVisible(1, 1), p.Region.IsVisible(30, 2)})
     End Sub
 
     <Fact>
@@ -66,6 +70,11 @@ Public Class Led7MCharPushButtonTests
         Assert.Equal(dim1.ToArgb(), Px(d, 49, 92))
         d.Appearance.ShowDecimalPoint = True
         Assert.Equal(Color.Red.ToArgb(), Px(d, 49, 92))
+        ' Transparent: the Region keeps the lit digit, narrowed to 5/8 for the point, and the point.
+        d.BackgroundTransparent = True
+        d.Appearance.SegmentBackground = False
+        Px(d, 0, 0)
+        Assert.Equal({True, False, True}, {d.Region.IsVisible(34, 30), d.Region.IsVisible(5, 30), d.Region.IsVisible(49, 92)})
         Dim got As Integer = 0
         AddHandler d.ValueChanged, Sub(o, e) got += 1
         Fire(d, "OnKeyUp", New KeyEventArgs(Keys.PageDown))
