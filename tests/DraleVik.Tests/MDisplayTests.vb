@@ -1,0 +1,140 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports DraleVik
+Imports Xunit
+Imports Sizes = DraleVik.MDisplayAppearance.MatrixSizes
+
+Public Class MDisplayTests
+
+    ' Small: cells 14x20 at a pitch of 16x22 from (2,2); 232x47 holds 14 x 2 of them.
+    Private Shared Function Display(ByVal text As String, Optional ByVal size As Sizes = Sizes.Small, Optional ByVal w As Integer = 232, Optional ByVal h As Integer = 47) As MDisplay
+        Dim d As New MDisplay()
+        d.Size = New Size(w, h)
+        d.Appearance.MatrixSize = size
+        d.ScreenText = text
+        Return d
+    End Function
+
+    Private Shared Function Shot(ByVal d As MDisplay) As Bitmap
+        Dim b As New Bitmap(d.Width, d.Height)
+        d.DrawToBitmap(b, New Rectangle(0, 0, d.Width, d.Height))
+        Return b
+    End Function
+
+    Private Shared Function Same(ByVal a As Bitmap, ByVal b As Bitmap) As Boolean
+        For x As Integer = 0 To a.Width - 1
+            For y As Integer = 0 To a.Height - 1
+                If a.GetPixel(x, y) <> b.GetPixel(x, y) Then Return False
+            Next
+        Next
+        Return True
+    End Function
+
+    Private Shared Sub Tick(ByVal d As MDisplay)
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.MDisplayTimer, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheTextAsDotsInItsColours()
+        Dim d As MDisplay = Display("A")
+        d.BackColor = Color.Black
+        Dim b As Bitmap = Shot(d)
+        Dim rows() As Byte = MatrixFont.DotRows("A"c)
+        For r As Integer = 0 To 6
+            For c As Integer = 0 To 4
+                Dim dot As Color = If(((rows(r) >> (4 - c)) And 1) = 1, d.Appearance.CharForeColor, d.Appearance.CharBackColor)
+                Assert.Equal(dot.ToArgb, b.GetPixel(2 + c * 14 \ 5, 2 + r * 20 \ 7).ToArgb)
+            Next
+        Next
+        Assert.Equal(Color.Black.ToArgb, b.GetPixel(3, 2).ToArgb)   ' the line between two dots
+    End Sub
+
+    <Theory>
+    <InlineData(MDisplay.ScrollDirections.Left, False, 16, 0)>
+    <InlineData(MDisplay.ScrollDirections.Right, False, -16, 0)>
+    <InlineData(MDisplay.ScrollDirections.Up, True, 0, 22)>
+    <InlineData(MDisplay.ScrollDirections.Down, True, 0, -22)>
+    Public Sub TheTextMovesOneCellPerTick(ByVal direction As MDisplay.ScrollDirections, ByVal wrap As Boolean, ByVal dx As Integer, ByVal dy As Integer)
+        Dim d As MDisplay = Display("MDisplay 12", h:=69)
+        d.WordWrap = wrap
+        d.ScrollDirection = direction
+        d.Start = True
+        d.MDisplayTimer.Stop()
+        Tick(d)
+        Dim before As Bitmap = Shot(d)
+        Tick(d)
+        Dim after As Bitmap = Shot(d), moved As Boolean = False
+        For x As Integer = Math.Max(2, 2 - dx) To Math.Min(225, 225 - dx)
+            For y As Integer = Math.Max(2, 2 - dy) To Math.Min(66, 66 - dy)
+                Assert.Equal(before.GetPixel(x + dx, y + dy), after.GetPixel(x, y))
+                moved = moved Or before.GetPixel(x, y) <> after.GetPixel(x, y)
+            Next
+        Next
+        Assert.True(moved)
+    End Sub
+
+    <Fact>
+    Public Sub MatrixSizeChangesTheCellSize()
+        ' The distance between the lit columns of two '|' is the cell pitch.
+        Dim pitch = Function(s As Sizes)
+                        Dim b As Bitmap = Shot(Display("||", s, 400, 130))
+                        Dim lit As List(Of Integer) = Enumerable.Range(0, b.Width).Where(Function(x) Enumerable.Range(0, b.Height).Any(Function(y) b.GetPixel(x, y).ToArgb = Color.Red.ToArgb)).ToList()
+                        Return lit.First(Function(x) x > lit(0) AndAlso Not lit.Contains(x - 1)) - lit(0)
+                    End Function
+        Assert.Equal(11, pitch(Sizes.Tiny))
+        Assert.Equal(16, pitch(Sizes.Small))
+        Assert.Equal(44, pitch(Sizes.Large))
+    End Sub
+
+    <Fact>
+    Public Sub CharactersOutsideTheTableShowAsSpaces()
+        Assert.True(Same(Shot(Display("A" & ChrW(0) & vbTab & ChrW(&H7F) & ChrW(&HE9) & "~")), Shot(Display("A    ~"))))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyTextShowsTheBackgroundCharacterAndTheBorder()
+        Dim d As MDisplay = Display("")
+        d.Appearance.BackgroundCharCode = Asc("#")
+        Dim b As Bitmap = Shot(d)
+        Assert.Equal(Color.Red.ToArgb, b.GetPixel(2 + 14 \ 5, 2).ToArgb)          ' dot 1 of the top row of '#'
+        Assert.Equal(Color.Red.ToArgb, b.GetPixel(2 + 5 * 16 + 14 \ 5, 24).ToArgb)
+        Assert.NotEqual(d.BackColor.ToArgb, b.GetPixel(0, 20).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub StoppedMarqueeShowsItsTextOnce()
+        Dim d As MDisplay = Display("MDisplay")
+        d.WordWrap = False
+        Assert.True(Same(Shot(d), Shot(Display("MDisplay"))))
+    End Sub
+
+    <Fact>
+    Public Sub AResizedDisplayLaysItsTextOutAgain()
+        Dim d As MDisplay = Display("MDisplay DraleVik", w:=100)
+        d.WordWrap = False
+        Shot(d)
+        d.Width = 400
+        Dim wide As MDisplay = Display("MDisplay DraleVik", w:=400)
+        wide.WordWrap = False
+        Assert.True(Same(Shot(d), Shot(wide)))
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSwitchesThePropertyDescriptions()
+        Dim d As MDisplay = Display("")
+        Dim text = Function() TypeDescriptor.GetProperties(d)("ScrollSpeed").Attributes.OfType(Of DescriptionAttribute)().First().Description
+        d.Language = MDisplay.LocalLanguage.Italian
+        Dim italian As String = text()
+        d.Language = MDisplay.LocalLanguage.English
+        Assert.Equal("Millisecondi tra due passi di scorrimento.", italian)
+        Assert.Equal("Milliseconds between two scroll steps.", text())
+    End Sub
+
+    <Fact>
+    Public Sub DemoTextBoxSetsTheTextOfMDisplay5()
+        Using f As New DemoMDisplay_VB.Form1()
+            CType(f.Controls.Find("TextBox1", True)(0), TextBox).Text = "Hi"
+            Assert.Equal("Hi", CType(f.Controls.Find("MDisplay5", True)(0), MDisplay).ScreenText)
+        End Using
+    End Sub
+End Class
