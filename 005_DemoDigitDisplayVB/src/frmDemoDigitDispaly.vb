@@ -53,7 +53,7 @@ Partial Public Class frmDemoDigitDispaly
         ElseIf k = 1 Then
             MChar12.CharText = "=" : k += 1
         ElseIf k = 2 Then
-            MChar13.CharText = "p" : k += 1
+            MChar13.CharText = ChrW(960) : k += 1
         ElseIf k = 3 Then
             MChar14.CharText = "*" : k += 1
         ElseIf k = 4 Then

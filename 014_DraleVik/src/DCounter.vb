@@ -28,6 +28,18 @@ Public Class DCounter
     Private m_Language As Byte
     Private m_BackgroundTransparent As Boolean
 
+    ''' <summary>
+    ''' Una cifra di Led7 fuori dallo schermo: per ogni cella DCounter la dimensiona, le dà il valore
+    ''' (m_Value -1 è il segno meno, -2 una cella spenta) e la fa dipingere al suo posto.
+    ''' </summary>
+    Private Class Cifra
+        Inherits Led7
+        Friend Sub Dipingi(ByVal g As Graphics)
+            OnPaint(New PaintEventArgs(g, ClientRectangle))
+        End Sub
+    End Class
+    Private m_Cifra As New Cifra
+
     Public Sub New()
         MyBase.New()
         NomeControllo = "DCounter"
@@ -53,7 +65,7 @@ Public Class DCounter
         Value = 0
     End Sub
 
-    <Browsable(True), Meter.Description("Appearance"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Appearance"), RefreshProperties(RefreshProperties.Repaint)> _
+    <Browsable(True), Digit.Description("Appearance"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Appearance"), RefreshProperties(RefreshProperties.Repaint)> _
     Public Property Appearance() As DCounterAppearance
         Get
             Return m_Appearance
@@ -64,7 +76,7 @@ Public Class DCounter
         End Set
     End Property
 
-    <Browsable(True), Meter.Description("KeyInput"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Behavior")> _
+    <Browsable(True), Digit.Description("KeyInput"), DesignerSerializationVisibility(DesignerSerializationVisibility.Content), Category("Behavior")> _
     Public Property KeyInput() As DCounterKeyInput
         Get
             Return m_KeyInput
@@ -74,11 +86,11 @@ Public Class DCounter
         End Set
     End Property
 
-    Private Sub Appearance_PropertyChanged(ByVal str As String) Handles m_Appearance.DCounterAppearancePropertyChanged
+    Private Sub Appearance_PropertyChanged(ByVal str As String) Handles m_Appearance.DigitAppearancePropertyChanged, m_Appearance.Led7AppearancePropertyChanged
         Invalidate()
     End Sub
 
-    <Category("Behavior"), Meter.Description("Value"), Browsable(True), Bindable(True)> _
+    <Category("Behavior"), Digit.Description("Value"), Browsable(True), Bindable(True)> _
     Public Property Value() As Decimal
         Get
             Return m_Value
@@ -89,7 +101,7 @@ Public Class DCounter
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("Format"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("Format"), Browsable(True)> _
     Public Property Format() As String
         Get
             Return m_Format
@@ -100,7 +112,7 @@ Public Class DCounter
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("Signed"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("Signed"), Browsable(True)> _
     Public Property Signed() As Boolean
         Get
             Return m_Signed
@@ -111,7 +123,7 @@ Public Class DCounter
         End Set
     End Property
 
-    <Meter.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
+    <Digit.Description("Language"), RefreshProperties(RefreshProperties.All), Browsable(True)> _
     Public Property Language() As LocalLanguage
         Get
             Return m_Language
@@ -122,7 +134,7 @@ Public Class DCounter
         End Set
     End Property
 
-    <Category("Appearance"), Meter.Description("BackgroundTransparent"), Browsable(True)> _
+    <Category("Appearance"), Digit.Description("BackgroundTransparent"), Browsable(True)> _
     Public Property BackgroundTransparent() As Boolean
         Get
             Return m_BackgroundTransparent
@@ -145,6 +157,59 @@ Public Class DCounter
         End Get
     End Property
 
+    ''' <summary>
+    ''' Una cella per carattere del testo; un "." dà il punto decimale alla cella prima e le
+    ''' allarga la cella dello spazio che Led7 gli fa. Ogni cifra sta nella sua cella a un quarto di
+    ''' SegmentSize dai bordi. Con BackgroundTransparent la Region è l'unione di quelle delle cifre.
+    ''' </summary>
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        If Varie.cl = -1 Then Exit Sub
+        Dim a As DCounterAppearance = m_Appearance
+        Dim t As String = Testo
+        Dim dp As Single = a.SegmentSize * 1.5!
+        Dim celle As Integer = Math.Max(t.Replace(".", "").Length, 1)
+        Dim w As Single = (Width - dp * (t.Length - t.Replace(".", "").Length)) / celle
+        Dim s As Single = a.SegmentSize / 4
+        Dim x As Single = 0
+        Dim r As New Region
+        r.MakeEmpty()
+        Dim clip As Region = e.Graphics.Clip
+        With m_Cifra.Appearance
+            .Led7Color = a.Led7Color
+            .SegmentSize = a.SegmentSize
+            .SegmentBackground = a.SegmentBackground
+            .Style3D = a.Style3D
+        End With
+        m_Cifra.BackgroundTransparent = m_BackgroundTransparent
+        For i As Integer = 0 To t.Length - 1
+            If t(i) = "." Then Continue For
+            m_Cifra.Appearance.ShowDecimalPoint = i + 1 < t.Length AndAlso t(i + 1) = "."
+            Dim cw As Single = w + IIf(m_Cifra.Appearance.ShowDecimalPoint, dp, 0)
+            m_Cifra.Size = New Size(Math.Max(CInt(cw - 2 * s), 1), Math.Max(CInt(Height - 2 * s), 1))
+            m_Cifra.m_Value = IIf(Char.IsDigit(t(i)), AscW(t(i)) - 48, IIf(t(i) = "-", -1, -2))
+            ' Ritaglio alla cella (Mono disegna il bordo Adjust di Led7 fuori dalla cifra) e un
+            ' container, perché Led7 riscrive la Transform; il ritaglio va posto fuori dal container.
+            e.Graphics.SetClip(New RectangleF(x + s, s, m_Cifra.Width, m_Cifra.Height), Drawing2D.CombineMode.Intersect)
+            e.Graphics.TranslateTransform(x + s, s)
+            Dim c As Drawing2D.GraphicsContainer = e.Graphics.BeginContainer()
+            m_Cifra.Dipingi(e.Graphics)
+            e.Graphics.EndContainer(c)
+            e.Graphics.ResetTransform()
+            e.Graphics.Clip = clip
+            ' La Region della cifra entra a rettangoli: Mono non ritaglia bene un'unione di Region
+            ' fatte di percorsi.
+            If m_BackgroundTransparent Then
+                For Each q As RectangleF In m_Cifra.Region.GetRegionScans(New Drawing2D.Matrix(1, 0, 0, 1, x + s, s))
+                    r.Union(q)
+                Next
+            End If
+            x += cw
+        Next
+        ' Non va distrutta: Mono tiene l'oggetto.
+        If m_BackgroundTransparent Then Region = r Else If Region IsNot Nothing Then Region = Nothing
+        ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, a.Border3DStyle)
+    End Sub
+
     Private Sub DCounter_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
         If m_KeyInput.KeyInput Then
             If e.KeyCode = m_KeyInput.KeyIncrement Then Value += CDec(m_KeyInput.Increment)
@@ -154,62 +219,23 @@ Public Class DCounter
 End Class
 
 ''' <summary>
-''' L'aspetto di DCounter: colore delle cifre, spessore dei segmenti, bordo 3D e segmenti spenti
-''' visibili.
+''' L'aspetto di DCounter: quello di Led7 (DCounterColor è Led7Color sotto il nome di DCounter), con
+''' bordo 3D e segmenti spenti; il punto decimale lo mette DCounter dove Format lo vuole.
 ''' </summary>
 <TypeConverter(GetType(ExpandableObjectConverter))> _
 Public Class DCounterAppearance
-    Public Event DCounterAppearancePropertyChanged(ByVal str As String)
-
-    Private m_DCounterColor As Color
-    Private m_SegmentSize As Short
-    Private m_Border3DStyle As Border3DStyle
-    Private m_SegmentBackground As Boolean
+    Inherits Led7Appearance
 
     Public Sub New(ByVal DCounterColor As Color, ByVal SegmentSize As Short, ByVal Border3DStyle As Border3DStyle, ByVal SegmentBackground As Boolean)
-        m_DCounterColor = DCounterColor
-        m_SegmentSize = SegmentSize
-        m_Border3DStyle = Border3DStyle
-        m_SegmentBackground = SegmentBackground
+        MyBase.New(DCounterColor, SegmentSize, Border3DStyle, False, SegmentBackground)
     End Sub
 
-    <NotifyParentProperty(True), Meter.Description("DCounterColor")> Public Property DCounterColor() As Color
+    <NotifyParentProperty(True), Digit.Description("DigitColor")> Public Property DCounterColor() As Color
         Get
-            Return m_DCounterColor
+            Return Led7Color
         End Get
         Set(ByVal value As Color)
-            m_DCounterColor = value
-            RaiseEvent DCounterAppearancePropertyChanged("DCounterColor")
-        End Set
-    End Property
-
-    <NotifyParentProperty(True), Meter.Description("SegmentSize")> Public Property SegmentSize() As Short
-        Get
-            Return m_SegmentSize
-        End Get
-        Set(ByVal value As Short)
-            m_SegmentSize = value
-            RaiseEvent DCounterAppearancePropertyChanged("SegmentSize")
-        End Set
-    End Property
-
-    <NotifyParentProperty(True), Meter.Description("Border3DStyle")> Public Property Border3DStyle() As Border3DStyle
-        Get
-            Return m_Border3DStyle
-        End Get
-        Set(ByVal value As Border3DStyle)
-            m_Border3DStyle = value
-            RaiseEvent DCounterAppearancePropertyChanged("Border3DStyle")
-        End Set
-    End Property
-
-    <NotifyParentProperty(True), Meter.Description("SegmentBackground")> Public Property SegmentBackground() As Boolean
-        Get
-            Return m_SegmentBackground
-        End Get
-        Set(ByVal value As Boolean)
-            m_SegmentBackground = value
-            RaiseEvent DCounterAppearancePropertyChanged("SegmentBackground")
+            Led7Color = value
         End Set
     End Property
 End Class

@@ -676,6 +676,9 @@ Namespace DraleVik
             DrawSegmentThree(e)
             DrawSegmentSix(e)
             DrawSegmentSeven(e)
+        ElseIf Value = -1 Then
+            ' The minus sign of a DCounter (m_Value -1, set by DCounter only).
+            DrawSegmentSeven(e)
         End If
         ' The Region is rebuilt on every paint. With BackgroundTransparent it is cut down to the
         ' lit segments so the parent shows through elsewhere; otherwise it is reset to the full
@@ -1095,6 +1098,15 @@ Namespace DraleVik
             pu3a(5) = New Point(tks + 1, Me.Height / 2 + (tks) / 2 - 1)
             Dim Pp3a() As Point = pu3a
             poli.AddPolygon(Pp3a)
+        ElseIf Value = -1 Then
+            Dim pu(5) As System.Drawing.Point
+            pu(0) = New Point(2, Me.Height / 2)
+            pu(1) = New Point(tks + 1, Me.Height / 2 - (tks) / 2 + 1)
+            pu(2) = New Point(Me.Width - tks - 1, Me.Height / 2 - (tks) / 2 + 1)
+            pu(3) = New Point(Me.Width - 2, Me.Height / 2)
+            pu(4) = New Point(Me.Width - tks - 1, Me.Height / 2 + (tks) / 2 - 1)
+            pu(5) = New Point(tks + 1, Me.Height / 2 + (tks) / 2 - 1)
+            poli.AddPolygon(pu)
         End If
         ' AddPolygon starts a new figure for each segment, so the path holds one closed figure per
         ' lit segment.
