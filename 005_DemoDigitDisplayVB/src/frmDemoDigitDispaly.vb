@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports DraleVik
 Imports System.Drawing
 
-Public Class frmDemoDigitDispaly
+Partial Public Class frmDemoDigitDispaly
     Inherits System.Windows.Forms.Form
 
     Public Sub New()
@@ -53,7 +53,7 @@ Public Class frmDemoDigitDispaly
         ElseIf k = 1 Then
             MChar12.CharText = "=" : k += 1
         ElseIf k = 2 Then
-            MChar13.CharText = "p" : k += 1
+            MChar13.CharText = ChrW(960) : k += 1
         ElseIf k = 3 Then
             MChar14.CharText = "*" : k += 1
         ElseIf k = 4 Then
