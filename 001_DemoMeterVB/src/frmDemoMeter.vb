@@ -45,7 +45,8 @@ Public Class frmDemoMeter
     Private Sub Watch_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Watch.Tick
         Me.mtrSecond.Values.Value = System.DateTime.Now.Second
         Me.mtrMinute.Values.Value = System.DateTime.Now.Minute
-        Me.mtrHour.Values.Value = System.DateTime.Now.Hour
+        ' The hour dial runs 0 to 12: afternoon hours are taken on the same dial.
+        Me.mtrHour.Values.Value = System.DateTime.Now.Hour Mod 12
     End Sub
 
     Private Sub Compass_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Compass.Tick

@@ -416,6 +416,11 @@ Public Class Meter
         End If
     End Sub
 
+    Protected Overrides Sub OnRegionChanged(ByVal e As EventArgs)
+        MyBase.OnRegionChanged(e)
+        X11Region.Forma(Me)
+    End Sub
+
     Private Sub Meter_ForeColorChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ForeColorChanged
         foreBrush = New SolidBrush(Me.ForeColor)
         Me.Invalidate()
@@ -1937,7 +1942,12 @@ Fine:
             D4AAA.Dispose()
             region15.Dispose()
         End If
-        Me.Region = myRegion
+        ' Mono clips each paint to the region set before it and repaints nothing when the region
+        ' changes, so a changed region is set and the control painted again within it.
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(myRegion, g) Then
+            Me.Region = myRegion
+            Me.Invalidate()
+        End If
     End Sub
 #End Region
 
