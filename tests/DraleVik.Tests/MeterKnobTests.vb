@@ -195,9 +195,8 @@ Public Class MeterKnobTests
         t.Interval = 200
         AddHandler t.Tick, Sub(s, e)
                                For Each frm As Form In Application.OpenForms
-                                   If frm.Text = "Set Knob's Properties" Then
-                                       t.Stop()
-                                       CType(frm.Controls.Find("nud2", True)(0), NumericUpDown).Value = 5
+                                   If frm.Text.StartsWith("Set ") Then
+                                       CType(frm.Controls.Find("nud" & If(frm.Text.Contains("Knob"), 2, 0), True)(0), NumericUpDown).Value = 5
                                        CType(frm.Controls.Find("val0", True)(0), NumericUpDown).Value = 20
                                        frm.Close()
                                        Exit For
@@ -214,6 +213,14 @@ Public Class MeterKnobTests
         verbs(1).Invoke()
         Assert.Equal(290, k.Appearance.ArcEnd)
         Assert.Equal(10, k.Values.Max)
+        ' Meter's own set-up dialog: ArcStart in nud0.
+        Dim m As Meter = CType(host.CreateComponent(GetType(Meter)), Meter)
+        changed.Clear()
+        host.GetDesigner(m).Verbs(0).Invoke()
+        Assert.Equal(5, m.Appearance.ArcStart)
+        Assert.Equal(20, m.Values.Max)
+        Assert.Contains("Appearance", changed)
+        t.Stop()
         surface.Dispose()
     End Sub
 End Class
