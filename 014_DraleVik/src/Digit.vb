@@ -97,7 +97,10 @@ Namespace DraleVik
     ''' any other unlisted value like English.
     ''' </summary>
     Public Enum LocalLanguage As Byte
-        English
+        ' Names of Led7 in the demos' version; declared first so ToString still gives English.
+        LocalIsEnglishUS = 0
+        Default_ = 0
+        English = 0
         Italian
         Chinese
     End Enum
@@ -109,7 +112,8 @@ Namespace DraleVik
     Public Event ValueChanged As DigitEventHandler
     Private m_EventArgs As ControlEventArgs
     Private m_BackgroundTransparent As Boolean
-    Private m_Value As Integer
+    ' Friend: Led7 sets it for the moment it has Digit draw the 8 of its unlit segments.
+    Friend m_Value As Integer
     Private m_Language As Byte
 
 
@@ -117,12 +121,19 @@ Namespace DraleVik
 
 #Region " Perform Consturctor Tasks "
     Public Sub New()
-        MyBase.New()
-        NomeControllo = "Digit"
+        Me.New("Digit")
 
-        ' Runs before On Error Resume Next, so a failed licence check throws out of the
-        ' constructor; every later error in the constructor is skipped silently.
+        ' Runs outside the On Error Resume Next of the set-up, so a failed licence check throws
+        ' out of the constructor.
         Lic = LicenseManager.Validate(GetType(Digit), Me)
+    End Sub
+
+    ''' <summary>
+    ''' The set-up, shared with Led7, which is built on Digit and validates its own licence.
+    ''' </summary>
+    Friend Sub New(ByVal Nome As String)
+        MyBase.New()
+        NomeControllo = Nome
 
         ' From here on, a failing SetStyle, InitializeComponent or LoadDefaults leaves the control
         ' partly set up without raising any exception.
@@ -665,6 +676,9 @@ Namespace DraleVik
             DrawSegmentThree(e)
             DrawSegmentSix(e)
             DrawSegmentSeven(e)
+        ElseIf Value = -1 Then
+            ' The minus sign of a DCounter (m_Value -1, set by DCounter only).
+            DrawSegmentSeven(e)
         End If
         ' The Region is rebuilt on every paint. With BackgroundTransparent it is cut down to the
         ' lit segments so the parent shows through elsewhere; otherwise it is reset to the full
@@ -1084,15 +1098,24 @@ Namespace DraleVik
             pu3a(5) = New Point(tks + 1, Me.Height / 2 + (tks) / 2 - 1)
             Dim Pp3a() As Point = pu3a
             poli.AddPolygon(Pp3a)
+        ElseIf Value = -1 Then
+            Dim pu(5) As System.Drawing.Point
+            pu(0) = New Point(2, Me.Height / 2)
+            pu(1) = New Point(tks + 1, Me.Height / 2 - (tks) / 2 + 1)
+            pu(2) = New Point(Me.Width - tks - 1, Me.Height / 2 - (tks) / 2 + 1)
+            pu(3) = New Point(Me.Width - 2, Me.Height / 2)
+            pu(4) = New Point(Me.Width - tks - 1, Me.Height / 2 + (tks) / 2 - 1)
+            pu(5) = New Point(tks + 1, Me.Height / 2 + (tks) / 2 - 1)
+            poli.AddPolygon(pu)
         End If
         ' AddPolygon starts a new figure for each segment, so the path holds one closed figure per
         ' lit segment.
         poli.CloseFigure()
         Dim reg As System.Drawing.Region = New System.Drawing.Region(poli)
+        ' The control keeps this Region, so it is not disposed here.
         Region = reg
 
         poli.Dispose()
-        reg.Dispose()
     End Sub
 #End Region
 
