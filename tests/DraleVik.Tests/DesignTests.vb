@@ -1,0 +1,95 @@
+Imports System.ComponentModel
+Imports System.ComponentModel.Design
+Imports Xunit
+
+' Design time as the host example (016) runs it: each control made through a DesignSurface.
+Public Class DesignTests
+    Private Shared Function Make(ByVal surface As DesignSurface, ByVal name As String) As Control
+        surface.BeginLoad(GetType(Form))
+        Dim host As IDesignerHost = surface.GetService(GetType(IDesignerHost))
+        Return host.CreateComponent(GetType(Varie).Assembly.GetType("DraleVik." & name, True))
+    End Function
+
+    ' The property at a dotted path and the object that holds it.
+    Private Shared Function Find(ByVal c As Object, ByVal path As String, ByRef owner As Object) As PropertyDescriptor
+        Dim pd As PropertyDescriptor = Nothing
+        owner = c
+        For Each part As String In path.Split("."c)
+            If pd IsNot Nothing Then owner = pd.GetValue(owner)
+            pd = TypeDescriptor.GetProperties(owner)(part)
+        Next
+        Return pd
+    End Function
+
+    <Theory>
+    <InlineData("Shape", "Shape", "Heart", "Ellipse")>
+    <InlineData("HSlider", "Appearance.BarWidth", "11", "10")>
+    <InlineData("VSlider", "Appearance.BarWidth", "11", "10")>
+    <InlineData("HSwitch", "BackgroundTransparent", "False", "True")>
+    <InlineData("VSwitch", "BackgroundTransparent", "False", "True")>
+    <InlineData("HOldSwitch", "LightColor", "Red", "White")>
+    <InlineData("VOldSwitch", "LightColor", "Red", "White")>
+    <InlineData("Toggle", "KeyInput", "True", "False")>
+    <InlineData("XYPlotter", "Appearance.GridStyle", "Solid", "Dot")>
+    <InlineData("TGraph", "Appearance.TopRange", "3", "25")>
+    <InlineData("Knob", "Appearance.BorderProperties.BorderWidth", "11", "10")>
+    <InlineData("Tank", "BackgroundTransparent", "True", "False")>
+    <InlineData("Led", "Shape", "Heart", "Ellipse")>
+    <InlineData("Led7", "Value", "3", "8")>
+    <InlineData("MChar", "PointType", "Square", "Circle")>
+    <InlineData("PushButton", "Key", "Space", "Return")>
+    <InlineData("DCounter", "Format", "0.0", "000.00")>
+    <InlineData("MDisplay", "BackColor", "Red", "Black")>
+    Public Sub SetDefaultPropertiesVerbResetsWithChangeNotifications(ByVal name As String, ByVal path As String, ByVal other As String, ByVal def As String)
+        Using surface As New DesignSurface()
+            Dim c As Control = Make(surface, name), owner As Object = Nothing
+            Dim pd As PropertyDescriptor = Find(c, path, owner)
+            pd.SetValue(owner, pd.Converter.ConvertFromInvariantString(other))
+            Dim changing As Integer, changed As Integer
+            Dim ccs As IComponentChangeService = surface.GetService(GetType(IComponentChangeService))
+            AddHandler ccs.ComponentChanging, Sub(s, e) changing += 1
+            AddHandler ccs.ComponentChanged, Sub(s, e) changed += 1
+            Dim host As IDesignerHost = surface.GetService(GetType(IDesignerHost))
+            host.GetDesigner(c).Verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "Set default properties").Invoke()
+            pd = Find(c, path, owner)
+            Assert.Equal(def, pd.Converter.ConvertToInvariantString(pd.GetValue(owner)))
+            Assert.True(changed > 0 And changing = changed, changing & "/" & changed)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
+    ' Every property the grid shows, option objects opened, has its description in each language.
+    <Theory>
+    <InlineData("Meter")> <InlineData("Knob")> <InlineData("HSlider")> <InlineData("Shape")>
+    <InlineData("HOldSwitch")> <InlineData("Tank")> <InlineData("Led")> <InlineData("Led7")>
+    <InlineData("MChar")> <InlineData("PushButton")> <InlineData("DCounter")> <InlineData("MDisplay")>
+    Public Sub DescriptionsComeInEachLanguage(ByVal name As String)
+        Using surface As New DesignSurface()
+            Dim c As Control = Make(surface, name)
+            Dim lang As PropertyDescriptor = TypeDescriptor.GetProperties(c)("Language")
+            Dim texts As New List(Of String)
+            For l As Integer = 0 To 2
+                lang.SetValue(c, [Enum].ToObject(lang.PropertyType, l))
+                Dim missing As New List(Of String)
+                Walk(c, "", missing)
+                Assert.Empty(missing)
+                texts.Add(Text(lang))
+            Next
+            Assert.Equal(3, texts.Distinct().Count())
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
+    ' The attribute reads the set of the language now chosen; the descriptor keeps the first text it read.
+    Private Shared Function Text(ByVal pd As PropertyDescriptor) As String
+        Return CType(pd.Attributes(GetType(DescriptionAttribute)), DescriptionAttribute).Description
+    End Function
+
+    Private Shared Sub Walk(ByVal o As Object, ByVal path As String, ByVal missing As List(Of String))
+        For Each pd As PropertyDescriptor In TypeDescriptor.GetProperties(o, {BrowsableAttribute.Yes})
+            If pd.ComponentType.Namespace <> "DraleVik" Then Continue For
+            If String.IsNullOrEmpty(Text(pd)) Then missing.Add(path & pd.Name)
+            If pd.Converter.GetPropertiesSupported() AndAlso path.Length < 40 Then Walk(pd.GetValue(o), path & pd.Name & ".", missing)
+        Next
+    End Sub
+End Class
