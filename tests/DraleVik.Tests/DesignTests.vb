@@ -32,6 +32,7 @@ Public Class DesignTests
     <InlineData("Toggle", "KeyInput", "True", "False")>
     <InlineData("XYPlotter", "Appearance.GridStyle", "Solid", "Dot")>
     <InlineData("TGraph", "Appearance.TopRange", "3", "25")>
+    <InlineData("Meter", "Appearance.ArcStart", "100", "250")>
     <InlineData("Knob", "Appearance.BorderProperties.BorderWidth", "11", "10")>
     <InlineData("Tank", "BackgroundTransparent", "True", "False")>
     <InlineData("Led", "Shape", "Heart", "Ellipse")>
