@@ -910,7 +910,7 @@ Friend Class TGraphControlDesigner
         Dim zc1 As TGraph = Me.Control
 
         ' last ( 1.5 ) version of the properties listed here... 
-        SetProperty(CByte(0)) ' language
+        SetProperty(CByte(1)) ' language
         ' The only argument taken from the control is half its current height, e.g. 75 for a
         ' control 150 pixels high. This default therefore depends on the size at the moment the
         ' verb runs.

@@ -58,7 +58,7 @@ Public Class TGraphTests
     End Sub
 
     <Fact>
-    Public Sub DesignerVerbSetsTheDefaultLookInEnglish()
+    Public Sub DesignerVerbSetsTheDefaultLook()
         Dim surface As New DesignSurface()
         surface.BeginLoad(GetType(Form))
         Dim host As IDesignerHost = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost)
@@ -69,7 +69,7 @@ Public Class TGraphTests
         g.RefreshingTime = 10
         g.ScrollLeftToRight = False
         host.GetDesigner(g).Verbs(0).Invoke()
-        Assert.Equal(TGraph.LocalLanguage.English, g.Language)
+        Assert.Equal(TGraph.LocalLanguage.Italian, g.Language)
         Assert.Equal(25, g.Appearance.TopRange)
         Assert.Equal(75, g.Appearance.BottomRange)
         Assert.Equal(100.0F, g.Appearance.Oy)
