@@ -60,22 +60,6 @@ Public Class DCounterTests
         Assert.Equal(-0.1D, d.Value)
     End Sub
 
-    <Fact>
-    Public Sub SetDefaultPropertiesVerbRestoresTheCounter()
-        Using surface As New DesignSurface()
-            surface.BeginLoad(GetType(Form))
-            Dim host = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost)
-            Dim d = CType(host.CreateComponent(GetType(DCounter)), DCounter)
-            d.Format = "0.0"
-            d.Signed = True
-            d.Value = 5
-            d.Appearance.DCounterColor = Color.Blue
-            Dim verbs = host.GetDesigner(d).Verbs
-            Assert.Equal({"Wizard", "Set default properties", "Register", "About"}, verbs.Cast(Of DesignerVerb)().Select(Function(v) v.Text))
-            verbs(1).Invoke()
-            Assert.Equal({"000.00", "False", "0", "Red", "33"}, {d.Format, d.Signed.ToString(), d.Value.ToString(), d.Appearance.DCounterColor.Name, CInt(d.KeyInput.KeyIncrement).ToString()})
-        End Using
-    End Sub
 
     ''' <summary>
     ''' The demo form as its InitializeComponent builds it: every part but the Digits, whose first

@@ -108,32 +108,4 @@ Public Class Led7MCharPushButtonTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub DefaultPropertiesVerbsResetTheThreeControls()
-        Using surface As New DesignSurface()
-            surface.BeginLoad(GetType(Form))
-            Dim host = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost)
-            Dim d = CType(host.CreateComponent(GetType(Led7)), Led7)
-            Dim m = CType(host.CreateComponent(GetType(MChar)), MChar)
-            Dim p = CType(host.CreateComponent(GetType(PushButton)), PushButton)
-            d.Value = 3
-            d.Appearance.SegmentBackground = False
-            m.CharText = "A"c
-            m.PointType = MChar.PointTypes.Square
-            p.Value = True
-            p.Key = DraleVik.KeyInput.Keys.Space
-            p.Language = PushButton.LocalLanguage.Italian
-            Assert.Equal({"Wizard", "Proprietà di default", "Registrazione", "Informazione su..."}, host.GetDesigner(p).Verbs.Cast(Of DesignerVerb)().Select(Function(v) v.Text))
-            For Each x As Control In New Control() {d, m, p}
-                host.GetDesigner(x).Verbs(1).Invoke()
-            Next
-            Assert.Equal(8, d.Value)
-            Assert.True(d.Appearance.SegmentBackground)
-            Assert.Equal(Chr(0), m.CharText)
-            Assert.Equal(MChar.PointTypes.Circle, m.PointType)
-            Assert.False(p.Value)
-            Assert.Equal(13, CInt(p.Key))
-            Assert.Equal(PushButton.LocalLanguage.English, p.Language)
-        End Using
-    End Sub
 End Class

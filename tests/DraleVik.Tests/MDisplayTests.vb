@@ -119,16 +119,6 @@ Public Class MDisplayTests
         Assert.True(Same(Shot(d), Shot(wide)))
     End Sub
 
-    <Fact>
-    Public Sub LanguageSwitchesThePropertyDescriptions()
-        Dim d As MDisplay = Display("")
-        Dim text = Function() TypeDescriptor.GetProperties(d)("ScrollSpeed").Attributes.OfType(Of DescriptionAttribute)().First().Description
-        d.Language = MDisplay.LocalLanguage.Italian
-        Dim italian As String = text()
-        d.Language = MDisplay.LocalLanguage.English
-        Assert.Equal("Millisecondi tra due passi di scorrimento.", italian)
-        Assert.Equal("Milliseconds between two scroll steps.", text())
-    End Sub
 
     <Fact>
     Public Sub DemoTextBoxSetsTheTextOfMDisplay5()

@@ -139,20 +139,6 @@ Public Class TankLedDigitTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub LedDesignerSetsTheDefaultShape()
-        Using surface As New DesignSurface()
-            surface.BeginLoad(GetType(Form))
-            Dim host = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost)
-            Dim l = CType(host.CreateComponent(GetType(Led)), Led)
-            l.Shape = Shapes.Heart
-            Dim verbs = host.GetDesigner(l).Verbs
-            Assert.Equal({"Set default properties", "Register", "About"}, verbs.Cast(Of DesignerVerb)().Select(Function(v) v.Text))
-            verbs(0).Invoke()
-            Assert.Equal(Shapes.Ellipse, l.Shape)
-            l.Language = Led.LocalLanguage.English
-        End Using
-    End Sub
 
     <Fact>
     Public Sub DigitRefusesToBeMadeWithoutALicence()

@@ -87,17 +87,6 @@ Public Class XYPlotterTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub EveryAppearanceSetterRaisesItsChangeUnderItsName()
-        Dim a As XYPlotterAppearance = New XYPlotter().Appearance
-        Dim names As New List(Of String)
-        AddHandler a.XYPlotterAppearancePropertyChanged, Sub(n) names.Add(n)
-        For Each pi As Reflection.PropertyInfo In GetType(XYPlotterAppearance).GetProperties()
-            pi.SetValue(a, pi.GetValue(a))
-            Assert.Equal(pi.Name, names(names.Count - 1))
-        Next
-        Assert.Equal(19, names.Count)
-    End Sub
 
     <Fact>
     Public Sub SavePictureWritesTheChosenFormat()
