@@ -217,7 +217,7 @@ Public Class XYPlotter
     <Description("XYPlotterUnitXSize")> _
     <Category("Data")> _
     <Browsable(True)> _
-    <Editor(GetType(XYPlotterGridEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+    <Editor(GetType(MDisplayGridEditor), GetType(System.Drawing.Design.UITypeEditor))> _
     Public Property UnitXSize() As Short
         Get
             Return localUnitXSize
@@ -237,7 +237,7 @@ Public Class XYPlotter
     <Description("XYPlotterUnitYSize")> _
     <Category("Data")> _
     <Browsable(True)> _
-    <Editor(GetType(XYPlotterGridEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+    <Editor(GetType(MDisplayGridEditor), GetType(System.Drawing.Design.UITypeEditor))> _
     Public Property UnitYSize() As Short
         Get
             Return localUnitYSize

@@ -1,7 +1,5 @@
 Imports System.ComponentModel
-Imports System.Drawing.Design
 Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms.Design
 
 Namespace DraleVik
 ''' <summary>
@@ -257,41 +255,4 @@ Public Class XYPlotterAppearance
 
 End Class
 
-''' <summary>
-''' UnitXSize e UnitYSize: un cursore a discesa da 0 a 100 che restituisce uno Short.
-''' </summary>
-Friend Class XYPlotterGridEditor : Inherits UITypeEditor
-
-    Private WithEvents tb As TrackBarValue
-    Private m_Interface As IWindowsFormsEditorService
-
-    Public Overloads Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
-        Return UITypeEditorEditStyle.DropDown
-    End Function
-
-    Public Overloads Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal Value As Object) As Object
-        If provider Is Nothing Then Return Value
-        Me.m_Interface = CType(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
-        If Me.m_Interface Is Nothing Then Return Value
-
-        Me.tb = New TrackBarValue()
-        Me.tb.Unita = ""
-        Me.tb.Max = 100
-        Me.tb.Min = 0
-        Me.tb.Value = CShort(Value)
-        Me.m_Interface.DropDownControl(Me.tb)
-
-        Dim valore As Object = CShort(Me.tb.Value)
-        Me.tb.Dispose()
-        Me.tb = Nothing
-        Return valore
-    End Function
-
-    Private Sub Control_MouseUp(ByVal e As System.Object, ByVal g As MouseEventArgs) Handles tb.MouseUp
-        If Not (Me.m_Interface Is Nothing) Then
-            Me.m_Interface.CloseDropDown()
-        End If
-    End Sub
-
-End Class
 End Namespace

@@ -97,7 +97,7 @@ Public Class ShapeTests
     End Sub
 
     ' A drop-down host that lets the test act on the control the editor shows.
-    Private Class DropDownHost
+    Friend Class DropDownHost
         Implements IWindowsFormsEditorService, ITypeDescriptorContext
         Public Pick As Action(Of Control)
         Public Sub DropDownControl(ByVal c As Control) Implements IWindowsFormsEditorService.DropDownControl
@@ -121,7 +121,7 @@ Public Class ShapeTests
         End Sub
     End Class
 
-    Private Shared Function Edit(ByVal owner As Object, ByVal prop As String, ByVal pick As Action(Of Control)) As Object
+    Friend Shared Function Edit(ByVal owner As Object, ByVal prop As String, ByVal pick As Action(Of Control)) As Object
         Dim p = TypeDescriptor.GetProperties(owner)(prop)
         Dim ed = CType(p.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
         Dim host As New DropDownHost With {.Pick = pick}

@@ -2,7 +2,6 @@ Imports System.ComponentModel.Design
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports System.IO
-Imports System.Windows.Forms.Design
 Imports DraleVik
 Imports Xunit
 
@@ -98,25 +97,10 @@ Public Class XYPlotterTests
         File.Delete(f & ".Gif")
     End Sub
 
-    ' The property grid's drop-down, where the user moves the slider to 42.
-    Private Class DropDown
-        Implements IServiceProvider, IWindowsFormsEditorService
-        Public Function GetService(ByVal t As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-        Public Sub DropDownControl(ByVal c As Control) Implements IWindowsFormsEditorService.DropDownControl
-            CType(c, TrackBarValue).Value = 42
-        End Sub
-        Public Sub CloseDropDown() Implements IWindowsFormsEditorService.CloseDropDown
-        End Sub
-        Public Function ShowDialog(ByVal f As Form) As DialogResult Implements IWindowsFormsEditorService.ShowDialog
-            Return DialogResult.None
-        End Function
-    End Class
-
     <Fact>
     Public Sub UnitSizeEditorReturnsTheSliderValueAsShort()
-        Assert.Equal(CObj(42S), New XYPlotterGridEditor().EditValue(Nothing, New DropDown(), 7S))
+        ' The property grid's drop-down, where the user moves the slider to 42.
+        Assert.Equal(CObj(42S), ShapeTests.Edit(New XYPlotter(), "UnitXSize", Sub(c) CType(c, TrackBarValue).Value = 42))
     End Sub
 
     <Fact>
