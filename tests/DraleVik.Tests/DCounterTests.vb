@@ -8,13 +8,6 @@ Public Class DCounterTests
 
     Private Const Inst As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    Private Shared Function Px(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Integer
-        Using bmp As New Bitmap(c.Width, c.Height)
-            c.DrawToBitmap(bmp, New Rectangle(0, 0, c.Width, c.Height))
-            Return bmp.GetPixel(x, y).ToArgb()
-        End Using
-    End Function
-
     <Fact>
     Public Sub DCounterShowsValueThroughFormatAndSign()
         Dim d As New DCounter With {.Size = New Size(80, 60), .Format = "0", .Signed = True, .Value = -1}

@@ -5,17 +5,6 @@ Imports Xunit
 
 Public Class Led7MCharPushButtonTests
 
-    Private Shared Sub Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
-    Private Shared Function Px(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Integer
-        Using bmp As New Bitmap(c.Width, c.Height)
-            c.DrawToBitmap(bmp, New Rectangle(0, 0, c.Width, c.Height))
-            Return bmp.GetPixel(x, y).ToArgb()
-        End Using
-    End Function
-
     <Fact>
     Public Sub PushButtonTogglesItsLampByClickAndByKey()
         Dim p As New PushButton With {.Size = New Size(60, 60)}

@@ -25,16 +25,6 @@ Public Class MeterKnobTests
         Return m
     End Function
 
-    Private Shared Function Shot(ByVal c As Control) As Bitmap
-        Dim b As New Bitmap(c.Width, c.Height)
-        c.DrawToBitmap(b, New Rectangle(0, 0, c.Width, c.Height))
-        Return b
-    End Function
-
-    Private Shared Sub Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
     <Fact>
     Public Sub ValueSetShowsTheNeedleAtItsAngleAndRaisesValueChanged()
         Dim m As Meter = Dial()

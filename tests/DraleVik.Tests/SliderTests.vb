@@ -1,20 +1,9 @@
 Imports System.ComponentModel
-Imports System.Reflection
 Imports Xunit
 Imports H = DraleVik.HSlider
 Imports V = DraleVik.VSlider
 
 Public Class SliderTests
-
-    Private Shared Sub Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
-    Private Shared Function Shot(ByVal c As Control) As Bitmap
-        Dim bmp As New Bitmap(c.Width, c.Height)
-        c.DrawToBitmap(bmp, New Rectangle(0, 0, c.Width, c.Height))
-        Return bmp
-    End Function
 
     <Fact>
     Public Sub HSliderValueFillsTheBarToItAndRaisesValueChanged()

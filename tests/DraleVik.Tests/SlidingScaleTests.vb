@@ -1,12 +1,7 @@
-Imports System.Reflection
 Imports DraleVik
 Imports Xunit
 
 Public Class SlidingScaleTests
-
-    Private Shared Sub Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
 
     Private Shared Function Gauge(Of T As Control)(ByVal form As Form, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
