@@ -2,7 +2,7 @@ Imports System.ComponentModel.Design
 ' The host's part of Visual Studio's Windows Forms designer, no more: a DesignSurface with a Form,
 ' the control named on the command line (DesignHost.exe Meter) made through IDesignerHost.CreateComponent,
 ' the design view beside a PropertyGrid of that control, and a button for each of its designer's verbs.
-Module DesignHost
+Public Module DesignHost
     Function Create(ByVal surface As DesignSurface, ByVal name As String) As Control
         surface.BeginLoad(GetType(Form))
         Dim host As IDesignerHost = surface.GetService(GetType(IDesignerHost))
@@ -15,6 +15,11 @@ Module DesignHost
         Return CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs
     End Function
 
+    ' Listed alphabetically: Mono's PropertyGrid drops a category named Appearance that holds a property named Appearance.
+    Function Properties(ByVal c As Control) As PropertyGrid
+        Return New PropertyGrid With {.Dock = DockStyle.Right, .Width = 360, .PropertySort = PropertySort.Alphabetical, .SelectedObject = c}
+    End Function
+
     <STAThread()> Sub Main(ByVal args() As String)
         Dim name As String = If(args.Length > 0, args(0), "Shape")
         Dim surface As New DesignSurface
@@ -22,7 +27,7 @@ Module DesignHost
         Dim frm As New Form With {.Text = "Design host: " & name, .Size = New Size(1000, 640)}
         Dim view As Control = surface.View
         view.Dock = DockStyle.Fill
-        Dim grid As New PropertyGrid With {.Dock = DockStyle.Right, .Width = 360, .SelectedObject = c}
+        Dim grid As PropertyGrid = Properties(c)
         Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
         Dim list As Action = Nothing
         list = Sub()

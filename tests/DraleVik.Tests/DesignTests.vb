@@ -4,12 +4,6 @@ Imports Xunit
 
 ' Design time as the host example (016) runs it: each control made through a DesignSurface.
 Public Class DesignTests
-    Private Shared Function Make(ByVal surface As DesignSurface, ByVal name As String) As Control
-        surface.BeginLoad(GetType(Form))
-        Dim host As IDesignerHost = surface.GetService(GetType(IDesignerHost))
-        Return host.CreateComponent(GetType(Varie).Assembly.GetType("DraleVik." & name, True))
-    End Function
-
     ' The property at a dotted path and the object that holds it.
     Private Shared Function Find(ByVal c As Object, ByVal path As String, ByRef owner As Object) As PropertyDescriptor
         Dim pd As PropertyDescriptor = Nothing
@@ -43,7 +37,7 @@ Public Class DesignTests
     <InlineData("MDisplay", "BackColor", "Red", "Black")>
     Public Sub SetDefaultPropertiesVerbResetsWithChangeNotifications(ByVal name As String, ByVal path As String, ByVal other As String, ByVal def As String)
         Using surface As New DesignSurface()
-            Dim c As Control = Make(surface, name), owner As Object = Nothing
+            Dim c As Control = DesignHost.Create(surface, name), owner As Object = Nothing
             Dim pd As PropertyDescriptor = Find(c, path, owner)
             pd.SetValue(owner, pd.Converter.ConvertFromInvariantString(other))
             Dim changing As Integer, changed As Integer
@@ -66,7 +60,7 @@ Public Class DesignTests
     <InlineData("MChar")> <InlineData("PushButton")> <InlineData("DCounter")> <InlineData("MDisplay")>
     Public Sub DescriptionsComeInEachLanguage(ByVal name As String)
         Using surface As New DesignSurface()
-            Dim c As Control = Make(surface, name)
+            Dim c As Control = DesignHost.Create(surface, name)
             Dim lang As PropertyDescriptor = TypeDescriptor.GetProperties(c)("Language")
             Dim texts As New List(Of String)
             For l As Integer = 0 To 2
@@ -79,6 +73,21 @@ Public Class DesignTests
             Assert.Equal(3, texts.Distinct().Count())
         End Using
         Varie.Lingua = 0
+    End Sub
+
+    ' The host's grid lists the Appearance option object, which opens to its options, and the rest of its category.
+    <Fact>
+    Public Sub HostGridReachesTheAppearanceOptions()
+        Using surface As New DesignSurface()
+            Dim root As GridItem = DesignHost.Properties(DesignHost.Create(surface, "Meter")).SelectedGridItem
+            While root.Parent IsNot Nothing
+                root = root.Parent
+            End While
+            Dim items = root.GridItems.Cast(Of GridItem)().ToDictionary(Function(i) i.Label)
+            Assert.True(items("Appearance").Expandable)
+            Assert.Contains("ArcStart", items("Appearance").GridItems.Cast(Of GridItem)().Select(Function(i) i.Label))
+            Assert.True(items.ContainsKey("BackColor") And items.ContainsKey("ForeColor") And items.ContainsKey("BackgroundTransparent"))
+        End Using
     End Sub
 
     ' The attribute reads the set of the language now chosen; the descriptor keeps the first text it read.
