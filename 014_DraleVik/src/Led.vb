@@ -890,7 +890,10 @@ Public Class Led
     Private Sub setControlRegion()
         Dim regionControl As Region
         Dim path As GraphicsPath = New GraphicsPath()
-        regionControl = New Region(Me.getControlPathGraphics(path))
+        ' Closed as Windows closes it for a Region: under Mono a Region made from an open outline
+        ' (RoundedRectangle, the balloons) leaves every later paint of the control an empty clip.
+        Me.getControlPathGraphics(path).CloseAllFigures()
+        regionControl = New Region(path)
         ' The control keeps this Region, so it is not disposed here.
         Me.Region = regionControl
         path.Dispose()

@@ -1000,7 +1000,10 @@ DescriptionAttribute("BackgroundTransparent")> _
     ' Creates the region for the control
     Private Sub Make_Region()
         Dim path As New GraphicsPath
-        Dim Ris_Region As New Region(DrawShape(path))
+        ' Closed as Windows closes it for a Region: under Mono a Region made from an open outline
+        ' (RoundedRectangle, the balloons) leaves every later paint of the control an empty clip.
+        DrawShape(path).CloseAllFigures()
+        Dim Ris_Region As New Region(path)
 
         ' The control keeps this Region, so it is not disposed here.
         Me.Region = Ris_Region

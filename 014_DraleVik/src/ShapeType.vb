@@ -46,23 +46,11 @@ Partial Friend Class ShapeType
             Dim row As Integer
             Dim x As Integer = e.X
             Dim y As Integer = e.Y
-            Dim w As Integer
-            Dim h As Integer
 
-            ' "/" yields a Double that is rounded on assignment, so 166 / 7 = 23.71 becomes 24.
-            w = Me.Width / 7
-            If x Mod 22 > 0 Then
-                column = CInt(Fix(CDbl(x) / CDbl(w)) + 1)
-            Else
-                column = CInt(Fix(CDbl(x) / CDbl(w)))
-            End If
-
-            h = Me.Height / 3
-            If y Mod 24 > 0 Then
-                row = CInt(Fix(CDbl(y) / CDbl(h)) + 1)
-            Else
-                row = CInt(Fix(CDbl(y) / CDbl(h)))
-            End If
+            ' The cell drawn under the pointer: OnPaint draws them from (3, 4) at a pitch of 23 across
+            ' and 24 down, whatever size the drop-down gives the control.
+            column = Math.Min((x - 3) \ 23, 6) + 1
+            row = Math.Min((y - 4) \ 24, 2) + 1
 
             ' Cells are numbered row by row from zero, matching the order OnPaint draws them, so
             ' row 2, column 3 gives shape 9.

@@ -31,6 +31,31 @@ Public Class ShapeTests
     End Sub
 
     <Fact>
+    Public Sub DemoGalleryStillDrawsEveryShapeAfterTheWindowIsHiddenAndShown()
+        Using f As New DemoShape_VB.frmDemoShape()
+            For Each shown In {True, False, True}
+                f.Visible = shown
+                For i = 1 To 10
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(25)
+                Next
+            Next
+            ' The form, scaled to the font, may reach past the screen's edge: read the part on screen.
+            Dim area = Rectangle.Intersect(f.RectangleToScreen(f.ClientRectangle), Screen.PrimaryScreen.Bounds)
+            Using screen As New Bitmap(area.Width, area.Height)
+                Graphics.FromImage(screen).CopyFromScreen(area.Location, Point.Empty, area.Size)
+                Dim back = screen.GetPixel(area.Width - 2, area.Height - 2).ToArgb()
+                Dim vanished = From s In f.Controls.OfType(Of Shape)()
+                               Let r = Rectangle.Intersect(s.RectangleToScreen(s.ClientRectangle), area)
+                               Where Not (From x In Enumerable.Range(r.Left - area.Left, r.Width), y In Enumerable.Range(r.Top - area.Top, r.Height)
+                                          Where screen.GetPixel(x, y).ToArgb() <> back).Any()
+                               Select s.Name
+                Assert.Empty(vanished)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RegionFollowsTheOutlineOnlyWhenBackgroundTransparent()
         Dim s = NewShape(Shapes.Ellipse)
         Render(s)
@@ -132,11 +157,17 @@ Public Class ShapeTests
     <Fact>
     Public Sub PropertyEditorsReturnWhatTheDropDownsPick()
         Dim s As New Shape()
-        ' A left click in row 2, column 3 of the ShapeType grid picks the tenth shape.
-        Assert.Equal(Shapes.Pentagon, Edit(s, "Shape", Sub(c)
-                                                          c.Size = New Size(166, 75)
-                                                          GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, 55, 30, 0)})
-                                                      End Sub))
+        ' The ShapeType grid draws its cells 21 pixels wide from (3, 4) at a pitch of 23 across
+        ' and 24 down, in Shapes order; the property grid's drop-down shows it larger than its size.
+        For Each kind As Shapes In [Enum].GetValues(GetType(Shapes))
+            For Each corner In {New Point(3, 4), New Point(23, 24)}
+                Dim at = New Point(corner.X + 23 * (kind Mod 7), corner.Y + 24 * (kind \ 7))
+                Assert.Equal(kind, CType(Edit(s, "Shape", Sub(c)
+                                                              c.Size = New Size(180, 165)
+                                                              Fire(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0))
+                                                          End Sub), Shapes))
+            Next
+        Next
         Assert.Equal(Color.FromArgb(200, 10, 20, 30), Edit(s, "FillColor", Sub(c)
                                                                            Dim sc = CType(c, SetColor)
                                                                            sc.trackBarAlpha.Value = 200 : sc.trackBarRed.Value = 10 : sc.trackBarGreen.Value = 20 : sc.trackBarBlue.Value = 30

@@ -122,7 +122,10 @@ Public Class TankLedDigitTests
             Assert.Equal(l.ColorON.ToArgb(), Shot(l).GetPixel(30, 30).ToArgb())
             l.Style3D = True
             Assert.NotEqual(l.ColorON.ToArgb(), Shot(l).GetPixel(30, 30).ToArgb())
-            Assert.True(l.Region.IsVisible(30, 30), s.ToString())
+            ' A repaint is clipped to the area it paints intersected with the Region, as Mono does.
+            Dim clip As New Region(l.ClientRectangle)
+            clip.Intersect(l.Region)
+            Assert.True(clip.IsVisible(30, 30), s.ToString())
             Dim corners = {New Point(0, 0), New Point(59, 0), New Point(0, 59), New Point(59, 59)}
             Assert.Equal(s <> Shapes.Rectangle, corners.Any(Function(p) Not l.Region.IsVisible(p)))
         Next
