@@ -52,6 +52,7 @@ Public Class frmDemoSlider
         ' beneath shows through.
         r.Exclude(grPath)
         Button1.Region = r
+        DraleVik.X11Region.Forma(Button1)
         grPath.Dispose()
     End Sub
 End Class

@@ -7,7 +7,7 @@ Namespace DraleVik
 ''' as Windows does with a window region, so the parts outside show and pass clicks to what is behind.
 ''' Elsewhere (Windows, no X display) it does nothing.
 ''' </summary>
-Friend Module X11Region
+Public Module X11Region
     <StructLayout(LayoutKind.Sequential)> Private Structure XRectangle
         Public x, y As Short
         Public width, height As UShort

@@ -110,6 +110,28 @@ Public Class SliderTests
     End Sub
 
     <Fact>
+    Public Sub DemoLetteringShowsTheSliderBeneathOnScreen()
+        Dim form As New DemoSlider_VB.frmDemoSlider()
+        form.Show()
+        Dim button As Button = CType(form.Controls.Find("Button1", True)(0), Button)
+        CType(form.Controls.Find("hsDraleVik", True)(0), H).Values.Value = 10
+        Dim t As Date = Now.AddMilliseconds(500)
+        While Now < t
+            Application.DoEvents()
+        End While
+        ' The first point of the middle row outside the button's Region is in the stem of the D.
+        Dim x As Integer = 0
+        While button.Region.IsVisible(x, 23)
+            x += 1
+        End While
+        Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
+            g.CopyFromScreen(button.PointToScreen(New Point(x + 1, 23)), Point.Empty, New Size(1, 1))
+            form.Close()
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(0, 0).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TransparentBackgroundKeepsOnlyThePaintedShapes()
         Dim s As New H()
         s.BackgroundTransparent = True
