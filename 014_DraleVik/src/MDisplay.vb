@@ -397,7 +397,7 @@ Public Class MDisplay
 
     ''' <summary>
     ''' Each tick moves the text by one character cell or one line, or rotates displayText, then
-    ''' requests a repaint.
+    ''' repaints.
     ''' </summary>
     Private Sub MDisplayTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MDisplayTimer.Tick
         '// If need wordWrap direction
@@ -514,6 +514,10 @@ Public Class MDisplay
             End If
         End If
         Me.Invalidate(False)
+        ' Paint at once. Under Mono a control stays at the head of the paint queue until its frame is
+        ' painted after its client area; a tick due sooner than this paint takes would ask for the
+        ' client area again first, for ever, and the window's other controls would get no paint.
+        Me.Update()
     End Sub
 
     ''' <summary>

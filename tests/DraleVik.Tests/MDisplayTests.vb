@@ -127,4 +127,27 @@ Public Class MDisplayTests
             Assert.Equal("Hi", CType(f.Controls.Find("MDisplay5", True)(0), MDisplay).ScreenText)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DemoWindowIsWholeWithNoInputDespiteItsFastMarquees()
+        Dim f As New DemoMDisplay_VB.Form1()
+        Dim black As New List(Of String)
+        Dim look As New Timer With {.Interval = 2500, .Enabled = True}
+        ' The look is taken from the running program's loop: Application.DoEvents never returns
+        ' while the paint queue is stuck.
+        AddHandler look.Tick, Sub()
+                                  look.Stop()
+                                  ' A control that has had no paint yet shows the black of its bare window on the screen.
+                                  For Each c As Control In f.Controls
+                                      Dim r As Rectangle = Rectangle.Intersect(c.RectangleToScreen(c.ClientRectangle), Screen.PrimaryScreen.Bounds)
+                                      Using bmp As New Bitmap(r.Width, r.Height), g As Graphics = Graphics.FromImage(bmp)
+                                          g.CopyFromScreen(r.Location, Point.Empty, r.Size)
+                                          If Not Enumerable.Range(0, r.Width * r.Height).Any(Function(i) bmp.GetPixel(i Mod r.Width, i \ r.Width).ToArgb() <> Color.Black.ToArgb()) Then black.Add(c.Name)
+                                      End Using
+                                  Next
+                                  f.Close()
+                              End Sub
+        Application.Run(f)
+        Assert.Empty(black)
+    End Sub
 End Class
