@@ -33,6 +33,7 @@ Partial Class frmDemoTank
         Me.Tank1.Location = New System.Drawing.Point(12, 12)
         Me.Tank1.Name = "Tank1"
         Me.Tank1.Size = New System.Drawing.Size(200, 300)
+        Me.Tank1.TabIndex = 1
         '
         'Tank2: flat bottom, 3D, scale on the left
         '
@@ -42,17 +43,21 @@ Partial Class frmDemoTank
         Me.Tank2.Name = "Tank2"
         Me.Tank2.ScaleProperties.ScalePosition = DraleVik.TankScaleMeasurement.ScalePositions.Left
         Me.Tank2.Size = New System.Drawing.Size(200, 300)
+        Me.Tank2.TabIndex = 2
         '
-        'Tank3: flat colours, scale on the right, keys and tooltip on
+        'Tank3: flat colours, scale on the right, keys and tooltip on, first in the tab order
         '
         Me.Tank3.Appearance.GlassColor = System.Drawing.Color.Silver
         Me.Tank3.Appearance.LiquidColor = System.Drawing.Color.Green
         Me.Tank3.Appearance.Style3D = False
+        Me.Tank3.KeyInput.KeyDecrement = DraleVik.TankKeyInput.Keys.PageDown
+        Me.Tank3.KeyInput.KeyIncrement = DraleVik.TankKeyInput.Keys.PageUp
         Me.Tank3.KeyInput.KeyInput = True
         Me.Tank3.Location = New System.Drawing.Point(436, 12)
         Me.Tank3.Name = "Tank3"
         Me.Tank3.ScaleProperties.ScalePosition = DraleVik.TankScaleMeasurement.ScalePositions.Right
         Me.Tank3.Size = New System.Drawing.Size(200, 300)
+        Me.Tank3.TabIndex = 0
         '
         'tmrTank
         '

@@ -60,17 +60,22 @@ Public Class TankLedDigitTests
     End Sub
 
     <Fact>
-    Public Sub TankDemoTimerFillsOneTankAndEmptiesAnother()
+    Public Sub TankDemoTimerFillsTank1AndLeavesTank3ToItsKeys()
         Using form As New DemoTank_VB.frmDemoTank()
             form.Show()
+            Application.DoEvents()
+            Dim t1 = CType(form.Controls.Find("Tank1", True)(0), Tank)
+            Dim t3 = CType(form.Controls.Find("Tank3", True)(0), Tank)
+            ' The keys go to the control that has the focus at start.
+            Fire(form.ActiveControl, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+            Fire(form.ActiveControl, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+            Fire(form.ActiveControl, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
             Dim t As Date = Now.AddMilliseconds(700)
             While Now < t
                 Application.DoEvents()
             End While
-            Dim t1 = CType(form.Controls.Find("Tank1", True)(0), Tank)
-            Dim t3 = CType(form.Controls.Find("Tank3", True)(0), Tank)
             Assert.InRange(t1.Values.Value, 2.0!, 20.0!)
-            Assert.Equal(100 - t1.Values.Value, t3.Values.Value)
+            Assert.Equal(1.0!, t3.Values.Value)
         End Using
     End Sub
 
