@@ -1771,7 +1771,7 @@ Friend Class MeterControlDesigner
         AddHandler logoB.Click, AddressOf logoBpiccheck_Click
 
 
-        Dim f As New System.Drawing.Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Display)
+        Dim f As New System.Drawing.Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Point)
         LinkAbout = New Windows.Forms.LinkLabel()
         LinkAbout.Font = f
         LinkAbout.Text = "info@dralevik.example"
@@ -1789,7 +1789,7 @@ Friend Class MeterControlDesigner
 
         If (cl = 1) Or (cl = -1) Then
             lnkSite = New Windows.Forms.LinkLabel()
-            Dim ff As New System.Drawing.Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Display)
+            Dim ff As New System.Drawing.Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Point)
             lnkSite.Font = ff
             lnkSite.Text = "www.dralevik.example"
             lnkSite.AutoSize = True
@@ -1829,20 +1829,20 @@ Friend Class MeterControlDesigner
         Dim x As Single
         P1 = "DraleVik™1.5"
         G1 = e.CreateGraphics
-        Dim fTitle As New System.Drawing.Font("Arial", 30, FontStyle.Bold, GraphicsUnit.Display)
+        Dim fTitle As New System.Drawing.Font("Arial", 30, FontStyle.Bold, GraphicsUnit.Point)
         G1.DrawString(P1, fTitle, System.Drawing.Brushes.White, 327, 41)
         G1.DrawString(P1, fTitle, System.Drawing.Brushes.DarkGray, 329, 43)
         G1.DrawString(P1, fTitle, System.Drawing.Brushes.Blue, 328, 42)
         fTitle.Dispose()
         fTitle = Nothing
-        Dim fRights As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+        Dim fRights As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
         G1.DrawString("All rights reserved", fRights, System.Drawing.Brushes.White, 361, 74)
         G1.DrawString("All rights reserved", fRights, System.Drawing.Brushes.DarkGray, 363, 76)
         G1.DrawString("All rights reserved", fRights, System.Drawing.Brushes.Black, 362, 75)
         fRights.Dispose()
         fRights = Nothing
 
-        Dim fName As New System.Drawing.Font("Arial", 40, FontStyle.Bold, GraphicsUnit.Display)
+        Dim fName As New System.Drawing.Font("Arial", 40, FontStyle.Bold, GraphicsUnit.Point)
         x = 250 + ((370 - G1.MeasureString(Varie.NomeControllo, fName).Width) / 2)
         G1.DrawString(Varie.NomeControllo, fName, System.Drawing.Brushes.White, x, 109)
         G1.DrawString(Varie.NomeControllo, fName, System.Drawing.Brushes.DarkGray, x + 2, 111)
@@ -1850,7 +1850,7 @@ Friend Class MeterControlDesigner
         fName.Dispose()
         fName = Nothing
 
-        Dim fCopy As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+        Dim fCopy As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
         G1.DrawString("Copyright © 2007", fCopy, System.Drawing.Brushes.White, 367, 159)
         G1.DrawString("Copyright © 2007", fCopy, System.Drawing.Brushes.DarkGray, 369, 161)
         G1.DrawString("Copyright © 2007", fCopy, System.Drawing.Brushes.Red, 368, 160)
@@ -1859,14 +1859,14 @@ Friend Class MeterControlDesigner
         If (MyControl.Language = Meter.LocalLanguage.Italian) Then
 
             If (Varie.cl = 1) Then
-                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("Copia di valutazione", F5, System.Drawing.Brushes.White, 300, 235)
                 G1.DrawString("Copia di valutazione", F5, System.Drawing.Brushes.DarkGray, 302, 237)
                 G1.DrawString("Copia di valutazione", F5, System.Drawing.Brushes.Crimson, 301, 236)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 Dim sot As String = DateDiff(DateInterval.Day, DateValue(AnnoMeseGiorno(Data_in_ITA(Now))), DateValue(AnnoMeseGiorno(GetReg("scdnz"))))
                 G1.DrawString("Ti rimangono " & sot & " giorni di prova", F4, System.Drawing.Brushes.White, 313, 270)
                 G1.DrawString("Ti rimangono " & sot & " giorni di prova", F4, System.Drawing.Brushes.DarkGray, 315, 272)
@@ -1882,14 +1882,14 @@ Friend Class MeterControlDesigner
             End If
 
             If (Varie.cl = -1) Then
-                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("LA TUA LICENZA E' SCADUTA", F5, System.Drawing.Brushes.White, 285, 265)
                 G1.DrawString("LA TUA LICENZA E' SCADUTA", F5, System.Drawing.Brushes.DarkGray, 287, 267)
                 G1.DrawString("LA TUA LICENZA E' SCADUTA", F5, System.Drawing.Brushes.Black, 286, 266)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("Acquista la licenza presso:", F4, System.Drawing.Brushes.White, 264, 295)
                 G1.DrawString("Acquista la licenza presso:", F4, System.Drawing.Brushes.DarkGray, 266, 297)
                 G1.DrawString("Acquista la licenza presso:", F4, System.Drawing.Brushes.Purple, 265, 296)
@@ -1903,14 +1903,14 @@ Friend Class MeterControlDesigner
 
         ElseIf (MyControl.Language = Meter.LocalLanguage.Chinese) Then
             If (Varie.cl = 1) Then
-                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("评估拷贝", F5, System.Drawing.Brushes.White, 368, 235)
                 G1.DrawString("评估拷贝", F5, System.Drawing.Brushes.DarkGray, 370, 237)
                 G1.DrawString("评估拷贝", F5, System.Drawing.Brushes.Crimson, 369, 236)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 Dim sot As String = DateDiff(DateInterval.Day, DateValue(AnnoMeseGiorno(Data_in_ITA(Now))), DateValue(AnnoMeseGiorno(GetReg("scdnz"))))
                 G1.DrawString("他们保留 " & sot & " 几天测试", F4, System.Drawing.Brushes.White, 342, 270)
                 G1.DrawString("他们保留 " & sot & " 几天测试", F4, System.Drawing.Brushes.DarkGray, 344, 272)
@@ -1918,7 +1918,7 @@ Friend Class MeterControlDesigner
                 F4.Dispose()
                 F4 = Nothing
 
-                Dim F3 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F3 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("买执照近 :", F3, System.Drawing.Brushes.White, 316, 295)
                 G1.DrawString("买执照近 :", F3, System.Drawing.Brushes.DarkGray, 318, 297)
                 G1.DrawString("买执照近 :", F3, System.Drawing.Brushes.Purple, 317, 296)
@@ -1930,14 +1930,14 @@ Friend Class MeterControlDesigner
             End If
 
             If (Varie.cl = -1) Then
-                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("您的执照到期", F5, System.Drawing.Brushes.White, 352, 265)
                 G1.DrawString("您的执照到期", F5, System.Drawing.Brushes.DarkGray, 354, 267)
                 G1.DrawString("您的执照到期", F5, System.Drawing.Brushes.Black, 353, 266)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("买执照近:", F4, System.Drawing.Brushes.White, 316, 295)
                 G1.DrawString("买执照近:", F4, System.Drawing.Brushes.DarkGray, 318, 297)
                 G1.DrawString("买执照近:", F4, System.Drawing.Brushes.Purple, 317, 296)
@@ -1951,14 +1951,14 @@ Friend Class MeterControlDesigner
         Else
             If (Varie.cl = 1) Then
 
-                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 25, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("Evaluation copy", F5, System.Drawing.Brushes.White, 325, 235)
                 G1.DrawString("Evaluation copy", F5, System.Drawing.Brushes.DarkGray, 327, 237)
                 G1.DrawString("Evaluation copy", F5, System.Drawing.Brushes.Crimson, 326, 236)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 Dim sot As String = DateDiff(DateInterval.Day, DateValue(AnnoMeseGiorno(Data_in_ITA(Now))), DateValue(AnnoMeseGiorno(GetReg("scdnz"))))
                 G1.DrawString("They remain " & sot & " days of test", F4, System.Drawing.Brushes.White, 325, 270)
                 G1.DrawString("They remain " & sot & " days of test", F4, System.Drawing.Brushes.DarkGray, 327, 272)
@@ -1967,7 +1967,7 @@ Friend Class MeterControlDesigner
                 F4.Dispose()
                 F4 = Nothing
 
-                Dim F3 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F3 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("Buys the licence near:", F3, System.Drawing.Brushes.White, 286, 295)
                 G1.DrawString("Buys the licence near:", F3, System.Drawing.Brushes.DarkGray, 288, 297)
                 G1.DrawString("Buys the licence near:", F3, System.Drawing.Brushes.Purple, 287, 296)
@@ -1979,14 +1979,14 @@ Friend Class MeterControlDesigner
             End If
 
             If (Varie.cl = -1) Then
-                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F5 As New System.Drawing.Font("Arial", 20, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("YOUR LICENSE IS EXPIRED", F5, System.Drawing.Brushes.White, 292, 265)
                 G1.DrawString("YOUR LICENSE IS EXPIRED", F5, System.Drawing.Brushes.DarkGray, 294, 267)
                 G1.DrawString("YOUR LICENSE IS EXPIRED", F5, System.Drawing.Brushes.Black, 293, 266)
                 F5.Dispose()
                 F5 = Nothing
 
-                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Display)
+                Dim F4 As New System.Drawing.Font("Arial", 15, FontStyle.Bold, GraphicsUnit.Point)
                 G1.DrawString("Buys the licence near:", F4, System.Drawing.Brushes.White, 286, 295)
                 G1.DrawString("Buys the licence near:", F4, System.Drawing.Brushes.DarkGray, 288, 297)
                 G1.DrawString("Buys the licence near:", F4, System.Drawing.Brushes.Purple, 287, 296)
@@ -2054,7 +2054,7 @@ Friend Class MeterControlDesigner
         frm.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         AddHandler frm.Paint, AddressOf PreLabel_Screen2
 
-        Dim f0 As New System.Drawing.Font("Arial", 12, FontStyle.Bold, GraphicsUnit.Display)
+        Dim f0 As New System.Drawing.Font("Arial", 12, FontStyle.Bold, GraphicsUnit.Point)
         txt1 = New TextBox
         txt1.Location = New System.Drawing.Point(113, 100)
         txt1.Width = 375
@@ -2124,7 +2124,7 @@ Friend Class MeterControlDesigner
     Private Sub PreLabel_Screen2(ByVal e As Object, ByVal g As System.Windows.Forms.PaintEventArgs)
         Dim G1 As Drawing.Graphics
         G1 = e.CreateGraphics
-        Dim f0 As New System.Drawing.Font("Arial", 12, FontStyle.Bold, GraphicsUnit.Display)
+        Dim f0 As New System.Drawing.Font("Arial", 12, FontStyle.Bold, GraphicsUnit.Point)
         Dim c As Meter = CType(Me.Control, Meter)
         If (c.Language = Meter.LocalLanguage.Italian) Then
             G1.DrawString("Versione  di  valutazione di  DraleVik.  Per  avere  la  versione  completamente", f0, System.Drawing.Brushes.White, 3, 20)

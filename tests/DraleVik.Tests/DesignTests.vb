@@ -93,4 +93,43 @@ Public Class DesignTests
             If pd.Converter.GetPropertiesSupported() AndAlso path.Length < 40 Then Walk(pd.GetValue(o), path & pd.Name & ".", missing)
         Next
     End Sub
+
+    ' Meter's Register dialog refuses a wrong code with its message and stays open; its About box opens.
+    <Fact>
+    Public Sub MeterRegisterRefusesAWrongCodeAndAboutOpens()
+        Using surface As New DesignSurface()
+            Dim c As Control = Make(surface, "Meter"), cl As Short = Varie.cl
+            Dim verbs As DesignerVerbCollection = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs
+            Dim seen As New List(Of String)
+            ' Two timers: a timer does not tick again while its handler waits on the message box.
+            Dim timers As Timer() = {New Timer With {.Interval = 200}, New Timer With {.Interval = 200}}
+            For Each t As Timer In timers
+                AddHandler t.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If f.GetType().Name = "MessageBoxForm" Then
+                                               seen.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                               f.Close()
+                                           ElseIf f.Modal AndAlso Not seen.Contains(f.Text & f.Width) Then
+                                               seen.Add(f.Text & f.Width)
+                                               Dim boxes = f.Controls.OfType(Of TextBox)().ToArray()
+                                               If boxes.Length = 2 Then
+                                                   boxes(1).Text = "0000"
+                                                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
+                                                   seen.Add("open after refusal: " & f.Visible)
+                                               End If
+                                               f.Close()
+                                           End If
+                                       Next
+                                   End Sub
+                t.Start()
+            Next
+            verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "Register").Invoke()
+            verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "About").Invoke()
+            For Each t As Timer In timers
+                t.Dispose()
+            Next
+            Assert.Equal({"500", "Not valid code.", "open after refusal: True", "About Meter control600"}, seen)
+            Assert.Equal(cl, Varie.cl)
+        End Using
+    End Sub
 End Class
