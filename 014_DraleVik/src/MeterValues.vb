@@ -178,9 +178,9 @@ Friend Class MeterValuesEditor
         tb.Min = -1000000000
         tb.Value = CDbl(value)
         wfes.DropDownControl(tb)
-        ' The result comes back as a Single, which keeps about seven significant digits. For
-        ' example, 123456789 becomes 123456792.
-        value = CSng(tb.Value)
+        ' The result is rounded as a Single, which keeps about seven significant digits, and
+        ' comes back as the Double the properties take. For example, 123456789 becomes 123456792.
+        value = CDbl(CSng(tb.Value))
         tb.Dispose()
         tb = Nothing
         Return value

@@ -132,4 +132,15 @@ Public Class DesignTests
             Assert.Equal(cl, Varie.cl)
         End Using
     End Sub
+
+    ' The Values drop-down hands back the track bar's value as the Double that Value takes, rounded as a Single.
+    <Fact>
+    Public Sub ValuesDropDownHandsBackADouble()
+        Using surface As New DesignSurface()
+            Dim m As Meter = Make(surface, "Meter")
+            Dim v As Object = ShapeTests.Edit(m.Values, "Value", Sub(tb) CType(tb, TrackBarValue).Value = 123456789)
+            Assert.IsType(Of Double)(v)
+            Assert.Equal(123456792.0, v)
+        End Using
+    End Sub
 End Class
