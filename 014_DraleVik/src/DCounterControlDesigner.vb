@@ -1017,7 +1017,6 @@ Friend Class DCounterControlDesigner
         CBO_Border3DStyle.DataSource = System.Enum.GetValues(GetType(Border3DStyle))
 
         frm.Controls.Add(CBO_Border3DStyle)
-        AddHandler CBO_Border3DStyle.SelectedIndexChanged, AddressOf cboBorder3DStyle_SelectedIndexChanged
 
         lblDCounterColor = New Label
         lblDCounterColor.ForeColor = Color.Blue
@@ -1144,7 +1143,6 @@ Friend Class DCounterControlDesigner
         cboKeyDecrement.Size = New Size(100, 21)
         cboKeyDecrement.DataSource = System.Enum.GetValues(GetType(Keys))
         frm.Controls.Add(cboKeyDecrement)
-        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
 
         lblKeyIncrement = New Label
         lblKeyIncrement.Left = MyBase.Control.Width + 10
@@ -1162,7 +1160,6 @@ Friend Class DCounterControlDesigner
         cboKeyIncrement.Size = New Size(100, 21)
 
         frm.Controls.Add(cboKeyIncrement)
-        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
 
 
         lblFormat = New Label
@@ -1475,7 +1472,8 @@ Friend Class DCounterControlDesigner
     End Sub
     ''' <summary>
     ''' The three combos filled through DataSource get their starting text here, when the form
-    ''' loads, rather than when they are built.
+    ''' loads, rather than when they are built, and are hooked after it, so their filling writes
+    ''' nothing into the control.
     ''' </summary>
     Public Sub frm_Load(ByVal sender As Object, ByVal e As EventArgs)
         Dim sourcedc As DCounter
@@ -1483,6 +1481,9 @@ Friend Class DCounterControlDesigner
         cboKeyIncrement.Text = sourcedc.KeyInput.KeyIncrement.ToString
         cboKeyDecrement.Text = sourcedc.KeyInput.KeyDecrement.ToString
         CBO_Border3DStyle.Text = sourcedc.Appearance.Border3DStyle.ToString
+        AddHandler CBO_Border3DStyle.SelectedIndexChanged, AddressOf cboBorder3DStyle_SelectedIndexChanged
+        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
+        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
     End Sub
     Public Sub cboSigned_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim dc As DCounter

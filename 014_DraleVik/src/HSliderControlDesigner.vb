@@ -1861,7 +1861,6 @@ Namespace DraleVik
         cboKeyDecrement.Text = HSliderControl.KeyInput.KeyDecrement.ToString
 
         frm.Controls.Add(cboKeyDecrement)
-        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
 
 
         '3 KeyIncrement************************************************************************
@@ -1882,7 +1881,6 @@ Namespace DraleVik
         cboKeyIncrement.Top = 62
         cboKeyIncrement.Size = New Size(100, 21)
         frm.Controls.Add(cboKeyIncrement)
-        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
 
 
         '***************************************** Values***********************************
@@ -2753,13 +2751,15 @@ Namespace DraleVik
     End Sub
 
     ''' <summary>
-    ''' Shows the stored keys once the form has loaded and the bound key lists are in place. Setting
-    ''' Text can fire SelectedIndexChanged, which writes the same keys back.
+    ''' Shows the stored keys once the form has loaded and the bound key lists are in place, then
+    ''' hooks the lists, so their filling (under Mono, when their windows are made) writes no key.
     ''' </summary>
     Public Sub frm_Load(ByVal sender As Object, ByVal e As EventArgs)
         Dim HSliderControl As HSlider = CType(Control, HSlider)
         cboKeyIncrement.Text = HSliderControl.KeyInput.KeyIncrement.ToString
         cboKeyDecrement.Text = HSliderControl.KeyInput.KeyDecrement.ToString
+        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
+        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
 
     End Sub
     ''' <summary>

@@ -85,16 +85,14 @@ Partial Friend Class KnobControlDesigner
         nudIncrement = Riga(frm, 1, 9, "Increment:", Numero("Increment", -1000000000, 1000000000, KnobPreview.KeyInput.Increment, AddressOf nudIncrement_ValueChanged, AddressOf nudIncrement_LostFocus))
         nudIncrement.DecimalPlaces = 2
         nudIncrement.Increment = 0.1D
-        ' The key lists are bound when they join the form; the handlers come after, and frm_Load
-        ' shows the control's keys.
+        ' The key lists are bound when they join the form (under Mono, when their windows are
+        ' made); frm_Load shows the control's keys and then hooks their handlers.
         cboKeyDecrement = New ComboBox
         cboKeyDecrement.DataSource = [Enum].GetValues(GetType(Keys))
         Riga(frm, 1, 10, "KeyDecrement:", cboKeyDecrement)
-        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
         cboKeyIncrement = New ComboBox
         cboKeyIncrement.DataSource = [Enum].GetValues(GetType(Keys))
         Riga(frm, 1, 11, "KeyIncrement:", cboKeyIncrement)
-        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
         lblFontKnob = Riga(frm, 1, 12, "Font/Forecolor:", Colore("FontKnob", Color.White, AddressOf lblFontKnob_Click))
         lblFontKnob.ForeColor = KnobPreview.ForeColor
         lblFontKnob.Text = KnobPreview.Font.Name & " - " & KnobPreview.Font.Size

@@ -493,6 +493,8 @@ Namespace DraleVik
         Dim _Contr As Knob = CType(Control, Knob)
         cboKeyIncrement.Text = _Contr.KeyInput.KeyIncrement.ToString
         cboKeyDecrement.Text = _Contr.KeyInput.KeyDecrement.ToString
+        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
+        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
     End Sub
     Private Sub nud_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         nudValues(2).Value = KnobPreview.Values.Value

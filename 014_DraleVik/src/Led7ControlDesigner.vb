@@ -985,7 +985,6 @@ Namespace DraleVik
    cboBorder3DStyle.Size = New Size(100, 21)
    cboBorder3DStyle.DataSource = System.Enum.GetValues(GetType(Border3DStyle))
    frm.Controls.Add(cboBorder3DStyle)
-   AddHandler cboBorder3DStyle.SelectedIndexChanged, AddressOf cboBorder3DStyle_SelectedIndexChanged
    '
    'Led7ColorSelector
    '
@@ -1118,7 +1117,6 @@ Namespace DraleVik
    cboKeyDecrement.Size = New Size(100, 21)
    cboKeyDecrement.DataSource = System.Enum.GetValues(GetType(Keys))
    frm.Controls.Add(cboKeyDecrement)
-   AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
    '
    'KeyIncrement
    '
@@ -1137,7 +1135,6 @@ Namespace DraleVik
    cboKeyIncrement.Top = 149
    cboKeyIncrement.Size = New Size(100, 21)
    frm.Controls.Add(cboKeyIncrement)
-   AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
    '
    'Value
    '
@@ -1378,7 +1375,8 @@ Namespace DraleVik
 
   ''' <summary>
   ''' Current key and border choices are selected by text once the form loads, after the
-  ''' DataSource-bound lists have been filled.
+  ''' DataSource-bound lists have been filled; only then are the lists hooked, so their filling
+  ''' writes nothing into the control.
   ''' </summary>
   Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
    Dim w As Led7
@@ -1386,6 +1384,9 @@ Namespace DraleVik
    cboKeyIncrement.Text = w.KeyInput.KeyIncrement.ToString
    cboKeyDecrement.Text = w.KeyInput.KeyDecrement.ToString
    cboBorder3DStyle.Text = w.Appearance.Border3DStyle.ToString
+   AddHandler cboBorder3DStyle.SelectedIndexChanged, AddressOf cboBorder3DStyle_SelectedIndexChanged
+   AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
+   AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
   End Sub
 
   Sub lblFontLed7_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -864,7 +864,6 @@ Friend Class MeterControlDesigner
         cboKeyDecrement.SelectedText = CType(Me.Control, Meter).KeyInput.KeyDecrement.ToString
         cboKeyDecrement.Text = CType(Me.Control, Meter).KeyInput.KeyDecrement.ToString
         frm.Controls.Add(cboKeyDecrement)
-        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
 
         'KeyIncrement
         Dim lb28 As New Label
@@ -881,7 +880,6 @@ Friend Class MeterControlDesigner
         cboKeyIncrement.Top = 247
         cboKeyIncrement.Size = New System.Drawing.Size(100, 21)
         frm.Controls.Add(cboKeyIncrement)
-        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
 
         '----------------------------------------------------------------------------------------------
         'FONT
@@ -1545,6 +1543,8 @@ Friend Class MeterControlDesigner
         Dim S As Meter = CType(Me.Control, Meter)
         cboKeyIncrement.Text = S.KeyInput.KeyIncrement.ToString
         cboKeyDecrement.Text = S.KeyInput.KeyDecrement.ToString
+        AddHandler cboKeyDecrement.SelectedIndexChanged, AddressOf cboKeyDecrement_SelectedIndexChanged
+        AddHandler cboKeyIncrement.SelectedIndexChanged, AddressOf cboKeyIncrement_SelectedIndexChanged
     End Sub
     Public Sub btnSetDefault_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 

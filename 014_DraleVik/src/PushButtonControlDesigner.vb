@@ -899,7 +899,6 @@ Namespace DraleVik
         ' current key.
         cboKey.DataSource = System.Enum.GetValues(GetType(Keys))
         frm1.Controls.Add(cboKey)
-        AddHandler cboKey.SelectedIndexChanged, AddressOf cboKey_SelectedIndexChanged
 
         pulsanteDefault.KeyInput = Default_Button.KeyInput
         Dim lblKeyInput As New Label
@@ -1174,6 +1173,7 @@ Namespace DraleVik
         Dim Pulsante As PushButton
         Pulsante = Control
         cboKey.Text = Pulsante.Key.ToString()
+        AddHandler cboKey.SelectedIndexChanged, AddressOf cboKey_SelectedIndexChanged
         cboKeyInput.Text = Pulsante.KeyInput.ToString()
         cboValue.Text = Pulsante.Value.ToString()
     End Sub

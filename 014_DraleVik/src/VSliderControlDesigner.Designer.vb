@@ -1312,8 +1312,6 @@ Friend Class VSliderControlDesigner
         cboDec.SelectedText = ctl.KeyInput.KeyDecrement.ToString
         cboDec.Text = ctl.KeyInput.KeyDecrement.ToString
         frmI.Controls.Add(cboDec)
-        AddHandler cboDec.SelectedIndexChanged, _
-                  AddressOf cboKeyDecrement_SelectedIndexChanged
 
         Dim lblIncr As New Label
         lblIncr.Left = Me.Control.Width + 215 + 10
@@ -1330,9 +1328,6 @@ Friend Class VSliderControlDesigner
         cboIncr.Top = 62
         cboIncr.Size = New System.Drawing.Size(100, 21)
         frmI.Controls.Add(cboIncr)
-
-        AddHandler cboIncr.SelectedIndexChanged, _
-        AddressOf cboKeyIncrement_SelectedIndexChanged
 
         wObj.Values = ctl.Values
         For s5 As Byte = 0 To 2
@@ -2087,6 +2082,10 @@ Friend Class VSliderControlDesigner
         Dim oObj As VSlider = CType(Me.Control, VSlider)
         cboIncr.Text = oObj.KeyInput.KeyIncrement.ToString
         cboDec.Text = oObj.KeyInput.KeyDecrement.ToString
+        AddHandler cboDec.SelectedIndexChanged, _
+                  AddressOf cboKeyDecrement_SelectedIndexChanged
+        AddHandler cboIncr.SelectedIndexChanged, _
+        AddressOf cboKeyIncrement_SelectedIndexChanged
     End Sub
 
     Public Sub lblFontVSlider_Click(ByVal sender As Object, ByVal e As System.EventArgs)

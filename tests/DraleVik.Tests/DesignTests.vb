@@ -143,4 +143,33 @@ Public Class DesignTests
             Assert.Equal(123456792.0, v)
         End Using
     End Sub
+
+    ' Opening a set-up dialog and closing it leaves the control's keys as they are, and its key lists show them.
+    <Theory>
+    <InlineData("Meter")> <InlineData("Knob")> <InlineData("HSlider")> <InlineData("VSlider")>
+    <InlineData("Led7")> <InlineData("DCounter")> <InlineData("PushButton")>
+    Public Sub SetUpDialogKeepsTheKeysAndShowsThem(ByVal name As String)
+        Using surface As New DesignSurface()
+            Dim c As Object = Make(surface, name)
+            Dim keys As Integer() = If(name = "PushButton", {CInt(c.Key)}, {CInt(c.KeyInput.KeyDecrement), CInt(c.KeyInput.KeyIncrement)})
+            Dim shown As New List(Of Integer)
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal Then
+                                           Dim lists = f.Controls.OfType(Of ComboBox)().Where(Function(b) b.DataSource IsNot Nothing AndAlso b.DataSource.GetType() Is GetType(Windows.Forms.Keys()))
+                                           shown.AddRange(lists.Select(Function(b) CInt([Enum].Parse(GetType(Windows.Forms.Keys), b.Text))))
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs(0).Invoke()
+            t.Stop()
+            Assert.Equal(keys, If(name = "PushButton", {CInt(c.Key)}, {CInt(c.KeyInput.KeyDecrement), CInt(c.KeyInput.KeyIncrement)}))
+            Assert.Equal(keys, shown)
+        End Using
+        Varie.Lingua = 0
+    End Sub
 End Class
