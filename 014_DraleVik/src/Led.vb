@@ -875,6 +875,9 @@ Public Class Led
             ' Define the region of the control.
             Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
         End If
+        ' Under Mono this paint stays clipped to the Region it began with (Windows repaints after a
+        ' new window region): clip it to the new one, so a changed outline shows at once.
+        e.Clip = Me.Region
 
         If Not Me.Value Then
             paintControlOFF(e)

@@ -965,6 +965,9 @@ DescriptionAttribute("BackgroundTransparent")> _
             ' The full client rectangle is used, so the area outside the shape shows BackColor.
             Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
         End If
+        ' Under Mono this paint stays clipped to the Region it began with (Windows repaints after a
+        ' new window region): clip it to the new one, so a changed outline shows at once.
+        e.Clip = Me.Region
 
         ' first fill the shape
         FillNow(e)

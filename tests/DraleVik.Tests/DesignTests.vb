@@ -172,4 +172,40 @@ Public Class DesignTests
         End Using
         Varie.Lingua = 0
     End Sub
+
+    ' After Set default properties the design view shows the control as it paints itself anew.
+    <Theory>
+    <InlineData("Led")> <InlineData("Shape")>
+    Public Sub SetDefaultPropertiesLeavesNoStaleShapeInTheView(ByVal name As String)
+        Using surface As New DesignSurface(), f As New Form With {.Size = New Size(600, 500)}
+            Dim c As Control = Make(surface, name)
+            CType(CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).RootComponent, Form).Controls.Add(c)
+            surface.View.Dock = DockStyle.Fill
+            f.Controls.Add(surface.View)
+            f.Show()
+            TypeDescriptor.GetProperties(c)("Shape").SetValue(c, Shapes.Heart)
+            Dim seen As Func(Of Bitmap) = Function()
+                                              For i As Integer = 1 To 10
+                                                  Application.DoEvents()
+                                                  Threading.Thread.Sleep(20)
+                                              Next
+                                              Dim bmp As New Bitmap(c.Width, c.Height)
+                                              Graphics.FromImage(bmp).CopyFromScreen(c.PointToScreen(Point.Empty), Point.Empty, c.Size)
+                                              Return bmp
+                                          End Function
+            seen()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "Set default properties").Invoke()
+            Dim after As Bitmap = seen()
+            c.Refresh()
+            Dim anew As Bitmap = seen()
+            Dim stale As Integer = 0
+            For x As Integer = 0 To c.Width - 1
+                For y As Integer = 0 To c.Height - 1
+                    If after.GetPixel(x, y) <> anew.GetPixel(x, y) Then stale += 1
+                Next
+            Next
+            Assert.Equal(0, stale)
+        End Using
+        Varie.Lingua = 0
+    End Sub
 End Class
