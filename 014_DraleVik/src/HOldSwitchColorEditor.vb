@@ -110,7 +110,7 @@ Namespace DraleVik
         Public Overrides Sub PaintValue(ByVal e As PaintValueEventArgs)
             Dim g As Graphics = e.Graphics
             Dim br As New SolidBrush(CType(e.Value, Color))
-            g.FillRectangle(br, 1, 1, e.Bounds.Width, e.Bounds.Height)
+            g.FillRectangle(br, e.Bounds)
         End Sub
     End Class
 End Namespace

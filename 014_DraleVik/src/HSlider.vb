@@ -488,7 +488,7 @@ Public Class HSliderColorEditor
     Overrides Sub PaintValue(ByVal e As PaintValueEventArgs)
         Dim g As Graphics = e.Graphics
         Dim b As New SolidBrush(CType(e.Value, Color))
-        g.FillRectangle(b, 1, 1, e.Bounds.Width, e.Bounds.Height)
+        g.FillRectangle(b, e.Bounds)
     End Sub
 
 #End Region

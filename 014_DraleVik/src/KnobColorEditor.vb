@@ -65,7 +65,7 @@ Public Class KnobColorEditor
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
         Dim g As Graphics = e.Graphics
         Dim b As New SolidBrush(CType(e.Value, System.Drawing.Color))
-        g.FillRectangle(b, 1, 1, e.Bounds.Width, e.Bounds.Height)
+        g.FillRectangle(b, e.Bounds)
     End Sub
 
 End Class

@@ -68,8 +68,8 @@ Public Class LedColorEditor
    Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
       Dim g As Graphics = e.Graphics
       Dim blackbrush As New SolidBrush(DirectCast(e.Value, Drawing.Color))
-      ' The swatch fills the preview box from (1,1) with the current colour.
-      g.FillRectangle(blackbrush, 1, 1, e.Bounds.Width, e.Bounds.Height)
+      ' The swatch fills the preview box the grid gives with the current colour.
+      g.FillRectangle(blackbrush, e.Bounds)
    End Sub
 
 End Class

@@ -244,7 +244,7 @@ Public Class MDisplayColorEditor : Inherits UITypeEditor
 
         ' Paints a swatch of the current colour in the property grid.
         Dim SB As SolidBrush = New SolidBrush(CType(e.Value, Color))
-        g.FillRectangle(SB, 1, 1, e.Bounds.Width, e.Bounds.Height)
+        g.FillRectangle(SB, e.Bounds)
     End Sub
 End Class
 #End Region

@@ -81,7 +81,7 @@ Namespace DraleVik
         Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
             Dim g As Graphics = e.Graphics
             Dim b As New SolidBrush(e.Value)
-            g.FillRectangle(b, 1, 1, e.Bounds.Width, e.Bounds.Height)
+            g.FillRectangle(b, e.Bounds)
         End Sub
 
     End Class

@@ -208,4 +208,23 @@ Public Class DesignTests
         End Using
         Varie.Lingua = 0
     End Sub
+
+    ' Each colour editor paints its swatch in the box the property grid gives it.
+    <Theory>
+    <InlineData("Led", "ColorON")>
+    <InlineData("Knob", "Appearance.BorderProperties.BorderLight")>
+    <InlineData("Meter", "Appearance.FrontColor")>
+    <InlineData("HSlider", "Appearance.BackgroundProperties.StartColor")>
+    <InlineData("HOldSwitch", "LightColor")>
+    <InlineData("MDisplay", "BackColor")>
+    Public Sub ColourSwatchFillsItsBox(ByVal name As String, ByVal path As String)
+        Using surface As New DesignSurface(), bmp As New Bitmap(60, 40), g As Graphics = Graphics.FromImage(bmp)
+            Dim owner As Object = Nothing
+            Dim pd As PropertyDescriptor = Find(Make(surface, name), path, owner)
+            CType(pd.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).PaintValue(New Drawing.Design.PaintValueEventArgs(Nothing, Color.Red, g, New Rectangle(30, 20, 20, 13)))
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(40, 26).ToArgb())
+            Assert.Equal(0, bmp.GetPixel(10, 10).ToArgb())
+        End Using
+        Varie.Lingua = 0
+    End Sub
 End Class
