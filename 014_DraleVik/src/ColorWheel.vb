@@ -71,6 +71,8 @@ Friend Class ColorWheel
                 Dim v As Double = 255.0 * (brightnessRect.Bottom - 1 - y) / Math.Max(1, brightnessRect.Height - 1)
                 SetHsv(New ColorHandler.HSV(curHsv.Hue, curHsv.Saturation, CInt(Math.Round(v))))
         End Select
+        ' A click's paint can come after its MouseUp: the pick stands, but no drag goes on.
+        If Control.MouseButtons = MouseButtons.None Then drag = DragMode.None
         PaintAll(g)
     End Sub
 

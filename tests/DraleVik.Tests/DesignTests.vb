@@ -227,4 +227,28 @@ Public Class DesignTests
         End Using
         Varie.Lingua = 0
     End Sub
+
+    ' A click on the colour wheel picks a colour; a press on the picker's X corner after it leaves that colour.
+    <Fact>
+    Public Sub ColourPickerKeepsThePickAfterAPressOutsideTheWheel()
+        Dim picked As Color
+        Dim result As Object = ShapeTests.Edit(New Led(), "ColorON", Sub(sc)
+                                                                          Using f As New Form()
+                                                                              f.Controls.Add(sc)
+                                                                              f.Show()
+                                                                              Shot(sc).Dispose()
+                                                                              ' The click's paint comes after its release; the press on X paints while held.
+                                                                              Fire(sc, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 50, 110, 0))
+                                                                              Fire(sc, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 50, 110, 0))
+                                                                              Shot(sc).Dispose()
+                                                                              picked = CType(sc, SetColor).Color
+                                                                              Fire(sc, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 8, 8, 0))
+                                                                              Shot(sc).Dispose()
+                                                                              Fire(sc, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 8, 8, 0))
+                                                                              f.Controls.Remove(sc)
+                                                                          End Using
+                                                                      End Sub)
+        Assert.NotEqual(Color.FromArgb(142, 255, 86), picked)
+        Assert.Equal(picked, result)
+    End Sub
 End Class
