@@ -102,4 +102,162 @@ Public Class DesignTests
             If pd.Converter.GetPropertiesSupported() AndAlso path.Length < 40 Then Walk(pd.GetValue(o), path & pd.Name & ".", missing)
         Next
     End Sub
+
+    ' Meter's Register dialog refuses a wrong code with its message and stays open; its About box opens.
+    <Fact>
+    Public Sub MeterRegisterRefusesAWrongCodeAndAboutOpens()
+        Using surface As New DesignSurface()
+            Dim c As Control = Make(surface, "Meter"), cl As Short = Varie.cl
+            Dim verbs As DesignerVerbCollection = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs
+            Dim seen As New List(Of String)
+            ' Two timers: a timer does not tick again while its handler waits on the message box.
+            Dim timers As Timer() = {New Timer With {.Interval = 200}, New Timer With {.Interval = 200}}
+            For Each t As Timer In timers
+                AddHandler t.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If f.GetType().Name = "MessageBoxForm" Then
+                                               seen.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                               f.Close()
+                                           ElseIf f.Modal AndAlso Not seen.Contains(f.Text & f.Width) Then
+                                               seen.Add(f.Text & f.Width)
+                                               Dim boxes = f.Controls.OfType(Of TextBox)().ToArray()
+                                               If boxes.Length = 2 Then
+                                                   boxes(1).Text = "0000"
+                                                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
+                                                   seen.Add("open after refusal: " & f.Visible)
+                                               End If
+                                               f.Close()
+                                           End If
+                                       Next
+                                   End Sub
+                t.Start()
+            Next
+            verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "Register").Invoke()
+            verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "About").Invoke()
+            For Each t As Timer In timers
+                t.Dispose()
+            Next
+            Assert.Equal({"500", "Not valid code.", "open after refusal: True", "About Meter control600"}, seen)
+            Assert.Equal(cl, Varie.cl)
+        End Using
+    End Sub
+
+    ' The Values drop-down hands back the track bar's value as the Double that Value takes, rounded as a Single.
+    <Fact>
+    Public Sub ValuesDropDownHandsBackADouble()
+        Using surface As New DesignSurface()
+            Dim m As Meter = Make(surface, "Meter")
+            Dim v As Object = ShapeTests.Edit(m.Values, "Value", Sub(tb) CType(tb, TrackBarValue).Value = 123456789)
+            Assert.IsType(Of Double)(v)
+            Assert.Equal(123456792.0, v)
+        End Using
+    End Sub
+
+    ' Opening a set-up dialog and closing it leaves the control's keys as they are, and its key lists show them.
+    <Theory>
+    <InlineData("Meter")> <InlineData("Knob")> <InlineData("HSlider")> <InlineData("VSlider")>
+    <InlineData("Led7")> <InlineData("DCounter")> <InlineData("PushButton")>
+    Public Sub SetUpDialogKeepsTheKeysAndShowsThem(ByVal name As String)
+        Using surface As New DesignSurface()
+            Dim c As Object = Make(surface, name)
+            Dim keys As Integer() = If(name = "PushButton", {CInt(c.Key)}, {CInt(c.KeyInput.KeyDecrement), CInt(c.KeyInput.KeyIncrement)})
+            Dim shown As New List(Of Integer)
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal Then
+                                           Dim lists = f.Controls.OfType(Of ComboBox)().Where(Function(b) b.DataSource IsNot Nothing AndAlso b.DataSource.GetType() Is GetType(Windows.Forms.Keys()))
+                                           shown.AddRange(lists.Select(Function(b) CInt([Enum].Parse(GetType(Windows.Forms.Keys), b.Text))))
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs(0).Invoke()
+            t.Stop()
+            Assert.Equal(keys, If(name = "PushButton", {CInt(c.Key)}, {CInt(c.KeyInput.KeyDecrement), CInt(c.KeyInput.KeyIncrement)}))
+            Assert.Equal(keys, shown)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
+    ' After Set default properties the design view shows the control as it paints itself anew.
+    <Theory>
+    <InlineData("Led")> <InlineData("Shape")>
+    Public Sub SetDefaultPropertiesLeavesNoStaleShapeInTheView(ByVal name As String)
+        Using surface As New DesignSurface(), f As New Form With {.Size = New Size(600, 500)}
+            Dim c As Control = Make(surface, name)
+            CType(CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).RootComponent, Form).Controls.Add(c)
+            surface.View.Dock = DockStyle.Fill
+            f.Controls.Add(surface.View)
+            f.Show()
+            TypeDescriptor.GetProperties(c)("Shape").SetValue(c, Shapes.Heart)
+            Dim seen As Func(Of Bitmap) = Function()
+                                              For i As Integer = 1 To 10
+                                                  Application.DoEvents()
+                                                  Threading.Thread.Sleep(20)
+                                              Next
+                                              Dim bmp As New Bitmap(c.Width, c.Height)
+                                              Graphics.FromImage(bmp).CopyFromScreen(c.PointToScreen(Point.Empty), Point.Empty, c.Size)
+                                              Return bmp
+                                          End Function
+            seen()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs.Cast(Of DesignerVerb).First(Function(v) v.Text = "Set default properties").Invoke()
+            Dim after As Bitmap = seen()
+            c.Refresh()
+            Dim anew As Bitmap = seen()
+            Dim stale As Integer = 0
+            For x As Integer = 0 To c.Width - 1
+                For y As Integer = 0 To c.Height - 1
+                    If after.GetPixel(x, y) <> anew.GetPixel(x, y) Then stale += 1
+                Next
+            Next
+            Assert.Equal(0, stale)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
+    ' Each colour editor paints its swatch in the box the property grid gives it.
+    <Theory>
+    <InlineData("Led", "ColorON")>
+    <InlineData("Knob", "Appearance.BorderProperties.BorderLight")>
+    <InlineData("Meter", "Appearance.FrontColor")>
+    <InlineData("HSlider", "Appearance.BackgroundProperties.StartColor")>
+    <InlineData("HOldSwitch", "LightColor")>
+    <InlineData("MDisplay", "BackColor")>
+    Public Sub ColourSwatchFillsItsBox(ByVal name As String, ByVal path As String)
+        Using surface As New DesignSurface(), bmp As New Bitmap(60, 40), g As Graphics = Graphics.FromImage(bmp)
+            Dim owner As Object = Nothing
+            Dim pd As PropertyDescriptor = Find(Make(surface, name), path, owner)
+            CType(pd.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).PaintValue(New Drawing.Design.PaintValueEventArgs(Nothing, Color.Red, g, New Rectangle(30, 20, 20, 13)))
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(40, 26).ToArgb())
+            Assert.Equal(0, bmp.GetPixel(10, 10).ToArgb())
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
+    ' A click on the colour wheel picks a colour; a press on the picker's X corner after it leaves that colour.
+    <Fact>
+    Public Sub ColourPickerKeepsThePickAfterAPressOutsideTheWheel()
+        Dim picked As Color
+        Dim result As Object = ShapeTests.Edit(New Led(), "ColorON", Sub(sc)
+                                                                          Using f As New Form()
+                                                                              f.Controls.Add(sc)
+                                                                              f.Show()
+                                                                              Shot(sc).Dispose()
+                                                                              ' The click's paint comes after its release; the press on X paints while held.
+                                                                              Fire(sc, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 50, 110, 0))
+                                                                              Fire(sc, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 50, 110, 0))
+                                                                              Shot(sc).Dispose()
+                                                                              picked = CType(sc, SetColor).Color
+                                                                              Fire(sc, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 8, 8, 0))
+                                                                              Shot(sc).Dispose()
+                                                                              Fire(sc, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 8, 8, 0))
+                                                                              f.Controls.Remove(sc)
+                                                                          End Using
+                                                                      End Sub)
+        Assert.NotEqual(Color.FromArgb(142, 255, 86), picked)
+        Assert.Equal(picked, result)
+    End Sub
 End Class
