@@ -107,7 +107,7 @@ Public Class DesignTests
     <Fact>
     Public Sub MeterRegisterRefusesAWrongCodeAndAboutOpens()
         Using surface As New DesignSurface()
-            Dim c As Control = Make(surface, "Meter"), cl As Short = Varie.cl
+            Dim c As Control = DesignHost.Create(surface, "Meter"), cl As Short = Varie.cl
             Dim verbs As DesignerVerbCollection = CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs
             Dim seen As New List(Of String)
             ' Two timers: a timer does not tick again while its handler waits on the message box.
@@ -146,7 +146,7 @@ Public Class DesignTests
     <Fact>
     Public Sub ValuesDropDownHandsBackADouble()
         Using surface As New DesignSurface()
-            Dim m As Meter = Make(surface, "Meter")
+            Dim m As Meter = DesignHost.Create(surface, "Meter")
             Dim v As Object = ShapeTests.Edit(m.Values, "Value", Sub(tb) CType(tb, TrackBarValue).Value = 123456789)
             Assert.IsType(Of Double)(v)
             Assert.Equal(123456792.0, v)
@@ -159,7 +159,7 @@ Public Class DesignTests
     <InlineData("Led7")> <InlineData("DCounter")> <InlineData("PushButton")>
     Public Sub SetUpDialogKeepsTheKeysAndShowsThem(ByVal name As String)
         Using surface As New DesignSurface()
-            Dim c As Object = Make(surface, name)
+            Dim c As Object = DesignHost.Create(surface, name)
             Dim keys As Integer() = If(name = "PushButton", {CInt(c.Key)}, {CInt(c.KeyInput.KeyDecrement), CInt(c.KeyInput.KeyIncrement)})
             Dim shown As New List(Of Integer)
             Dim t As New Timer With {.Interval = 200}
@@ -187,8 +187,7 @@ Public Class DesignTests
     <InlineData("Led")> <InlineData("Shape")>
     Public Sub SetDefaultPropertiesLeavesNoStaleShapeInTheView(ByVal name As String)
         Using surface As New DesignSurface(), f As New Form With {.Size = New Size(600, 500)}
-            Dim c As Control = Make(surface, name)
-            CType(CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).RootComponent, Form).Controls.Add(c)
+            Dim c As Control = DesignHost.Create(surface, name)
             surface.View.Dock = DockStyle.Fill
             f.Controls.Add(surface.View)
             f.Show()
@@ -229,7 +228,7 @@ Public Class DesignTests
     Public Sub ColourSwatchFillsItsBox(ByVal name As String, ByVal path As String)
         Using surface As New DesignSurface(), bmp As New Bitmap(60, 40), g As Graphics = Graphics.FromImage(bmp)
             Dim owner As Object = Nothing
-            Dim pd As PropertyDescriptor = Find(Make(surface, name), path, owner)
+            Dim pd As PropertyDescriptor = Find(DesignHost.Create(surface, name), path, owner)
             CType(pd.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).PaintValue(New Drawing.Design.PaintValueEventArgs(Nothing, Color.Red, g, New Rectangle(30, 20, 20, 13)))
             Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(40, 26).ToArgb())
             Assert.Equal(0, bmp.GetPixel(10, 10).ToArgb())
