@@ -7,12 +7,6 @@ Imports Xunit
 
 Public Class ShapeTests
 
-    Private Shared Function Render(ByVal s As Shape) As Bitmap
-        Dim bmp As New Bitmap(s.Width, s.Height)
-        s.DrawToBitmap(bmp, New Rectangle(0, 0, s.Width, s.Height))
-        Return bmp
-    End Function
-
     Private Shared Function NewShape(ByVal kind As Shapes) As Shape
         Dim s As New Shape With {.Shape = kind, .Size = New Size(40, 40)}
         s.BorderProperties.Border = False
@@ -58,12 +52,12 @@ Public Class ShapeTests
     <Fact>
     Public Sub RegionFollowsTheOutlineOnlyWhenBackgroundTransparent()
         Dim s = NewShape(Shapes.Ellipse)
-        Render(s)
+        Shot(s)
         Assert.False(s.Region.IsVisible(1, 1))
         Assert.True(s.Region.IsVisible(20, 20))
         s.BackgroundTransparent = False
         s.BackColor = Color.Blue
-        Dim bmp = Render(s)
+        Dim bmp = Shot(s)
         Assert.True(s.Region.IsVisible(1, 1))
         Assert.Equal(Color.Blue.ToArgb(), bmp.GetPixel(1, 1).ToArgb())
     End Sub
@@ -72,18 +66,18 @@ Public Class ShapeTests
     Public Sub FillGradientTextureAndHatchEachChangeThePixels()
         Dim s = NewShape(Shapes.Rectangle)
         s.FillColor = Color.Red
-        Assert.Equal(Color.Red.ToArgb(), Render(s).GetPixel(20, 20).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), Shot(s).GetPixel(20, 20).ToArgb())
         s.GradientProperties.Gradient = True
-        Assert.NotEqual(Color.Red.ToArgb(), Render(s).GetPixel(20, 20).ToArgb())
+        Assert.NotEqual(Color.Red.ToArgb(), Shot(s).GetPixel(20, 20).ToArgb())
         Dim tex As New Bitmap(4, 4)
         Graphics.FromImage(tex).Clear(Color.Blue)
         s.TextureProperties.BackgroundTexture = tex
         s.TextureProperties.Texture = True
-        Assert.Equal(Color.Blue.ToArgb(), Render(s).GetPixel(20, 20).ToArgb())
+        Assert.Equal(Color.Blue.ToArgb(), Shot(s).GetPixel(20, 20).ToArgb())
         ' Hatch and texture exclude each other.
         s.HatchProperties.Hatch = True
         Assert.False(s.TextureProperties.Texture)
-        Dim row = Render(s)
+        Dim row = Shot(s)
         Dim seen = Enumerable.Range(5, 30).Select(Function(x) row.GetPixel(x, 20).ToArgb()).Distinct().ToList()
         Assert.Contains(Color.Green.ToArgb(), seen)
         Assert.DoesNotContain(Color.Blue.ToArgb(), seen)
@@ -100,7 +94,7 @@ Public Class ShapeTests
         s.TextProperties.TextAlignment = ContentAlignment.BottomCenter
         s.TextProperties.TextColor = Color.Blue
         s.TextProperties.DrawText = True
-        Dim bmp = Render(s)
+        Dim bmp = Shot(s)
         Dim blue = From x In Enumerable.Range(0, 120), y In Enumerable.Range(0, 120)
                    Where bmp.GetPixel(x, y).ToArgb() = Color.Blue.ToArgb() Select y
         Assert.NotEmpty(blue)
