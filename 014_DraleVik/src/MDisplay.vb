@@ -397,7 +397,7 @@ Public Class MDisplay
 
     ''' <summary>
     ''' Each tick moves the text by one character cell or one line, or rotates displayText, then
-    ''' repaints.
+    ''' requests a repaint.
     ''' </summary>
     Private Sub MDisplayTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MDisplayTimer.Tick
         '// If need wordWrap direction
@@ -514,10 +514,6 @@ Public Class MDisplay
             End If
         End If
         Me.Invalidate(False)
-        ' Paint at once. Under Mono a control stays at the head of the paint queue until its frame is
-        ' painted after its client area; a tick due sooner than this paint takes would ask for the
-        ' client area again first, for ever, and the window's other controls would get no paint.
-        Me.Update()
     End Sub
 
     ''' <summary>
@@ -615,6 +611,7 @@ Public Class MDisplay
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         If Varie.cl = -1 Then Exit Sub
         On Error Resume Next
+        Dim began As Date = Now
         '/// Your user control paint code here
 
         '// Configure Rectangle
@@ -1160,6 +1157,12 @@ Public Class MDisplay
         bufferBitmap = Nothing
         ' The border is drawn last so that no text or background covers it.
         ControlPaint.DrawBorder3D(e.Graphics, 0, 0, Width, Height, Appearance.Border3DStyle)
+        ' A paint that outlasts the interval restarts the timer, so that the next tick comes a whole
+        ' interval after it, as on Windows, where a paint is served before a timer. Mono runs every due
+        ' timer first, before each paint and each key it reads: a tick due again by now would ask for
+        ' the client area anew while this control's frame still waited at the head of the paint queue,
+        ' and the window's other controls would get no paint.
+        If startValue AndAlso (Now - began).TotalMilliseconds > MDisplayTimer.Interval Then MDisplayTimer.Stop() : MDisplayTimer.Start()
     End Sub
 #End Region
 

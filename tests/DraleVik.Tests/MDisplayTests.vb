@@ -128,15 +128,51 @@ Public Class MDisplayTests
         End Using
     End Sub
 
+    ' A person's pointer and keys, through the X server that the program reads them from.
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XFlush Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+    Private Declare Function XKeysymToKeycode Lib "libX11.so.6" (ByVal display As IntPtr, ByVal keysym As IntPtr) As Byte
+    Private Declare Function XTestFakeMotionEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal screen As Integer, ByVal x As Integer, ByVal y As Integer, ByVal delay As IntPtr) As Integer
+    Private Declare Function XTestFakeButtonEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal button As Integer, ByVal press As Integer, ByVal delay As IntPtr) As Integer
+    Private Declare Function XTestFakeKeyEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal keycode As Integer, ByVal press As Integer, ByVal delay As IntPtr) As Integer
+
+    ' Clicks at a point of the screen, then types the letters at twenty a second; gives the time since the last key.
+    Private Shared Function ClickAndType(ByVal at As Point, ByVal letters As String) As Stopwatch
+        Dim x As IntPtr = XOpenDisplay(IntPtr.Zero)
+        XTestFakeMotionEvent(x, -1, at.X, at.Y, IntPtr.Zero)
+        XTestFakeButtonEvent(x, 1, 1, IntPtr.Zero)
+        XTestFakeButtonEvent(x, 1, 0, IntPtr.Zero)
+        XFlush(x)
+        Threading.Thread.Sleep(500)
+        For Each k As Char In letters
+            XTestFakeKeyEvent(x, XKeysymToKeycode(x, New IntPtr(AscW(k))), 1, IntPtr.Zero)
+            XTestFakeKeyEvent(x, XKeysymToKeycode(x, New IntPtr(AscW(k))), 0, IntPtr.Zero)
+            XFlush(x)
+            Threading.Thread.Sleep(50)
+        Next
+        Return Stopwatch.StartNew()
+    End Function
+
     <Fact>
-    Public Sub DemoWindowIsWholeWithNoInputDespiteItsFastMarquees()
+    Public Sub DemoWindowIsWholeWithNoInputDespiteItsFastMarqueesAndShowsTypedTextAtOnce()
         Dim f As New DemoMDisplay_VB.Form1()
+        Dim box As TextBox = CType(f.Controls.Find("TextBox1", True)(0), TextBox)
         Dim black As New List(Of String)
+        Dim typed As String = "abcdefghijklmnopqrst", shown As String = Nothing
+        Dim person As Threading.Thread = Nothing, lastKey As Stopwatch = Nothing
         Dim look As New Timer With {.Interval = 2500, .Enabled = True}
         ' The look is taken from the running program's loop: Application.DoEvents never returns
         ' while the paint queue is stuck.
         AddHandler look.Tick, Sub()
-                                  look.Stop()
+                                  If person IsNot Nothing Then
+                                      ' A second after the last key, the box and MDisplay5 hold all that was typed.
+                                      If lastKey Is Nothing OrElse lastKey.ElapsedMilliseconds < 1000 Then Return
+                                      look.Stop()
+                                      shown = box.Text & "|" & CType(f.Controls.Find("MDisplay5", True)(0), MDisplay).ScreenText
+                                      f.Close()
+                                      Return
+                                  End If
+                                  look.Interval = 50
                                   ' A control that has had no paint yet shows the black of its bare window on the screen.
                                   For Each c As Control In f.Controls
                                       Dim r As Rectangle = Rectangle.Intersect(c.RectangleToScreen(c.ClientRectangle), Screen.PrimaryScreen.Bounds)
@@ -145,9 +181,13 @@ Public Class MDisplayTests
                                           If Not Enumerable.Range(0, r.Width * r.Height).Any(Function(i) bmp.GetPixel(i Mod r.Width, i \ r.Width).ToArgb() <> Color.Black.ToArgb()) Then black.Add(c.Name)
                                       End Using
                                   Next
-                                  f.Close()
+                                  ' Then a click into the box and twenty letters at twenty a second.
+                                  Dim at As Point = box.PointToScreen(New Point(box.Width \ 2, box.Height \ 2))
+                                  person = New Threading.Thread(Sub() lastKey = ClickAndType(at, typed))
+                                  person.Start()
                               End Sub
         Application.Run(f)
         Assert.Empty(black)
+        Assert.Equal(typed & "|" & typed, shown)
     End Sub
 End Class
