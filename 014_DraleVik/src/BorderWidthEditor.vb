@@ -79,6 +79,7 @@ Friend Class BorderWidthEditor
         Dim i As PointF
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
         ' The white 10-pixel bar down the middle is the gauge track; the red tick is drawn over
         ' it.
@@ -98,6 +99,7 @@ Friend Class BorderWidthEditor
         piccoinf = New PointF(CSng(r.Width / 2 + 5), bt)
 
         e.Graphics.DrawLine(Pens.Red, PiccoSup, piccoinf)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
 
     End Sub
 

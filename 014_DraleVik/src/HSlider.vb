@@ -95,6 +95,7 @@ Class ValuesEditorHSlider
         ' 300,000,000 (1.5) becomes 2 and row 5.
         Dim posizione As Single = 7 - CInt(e.Value / 200000000)
         e.Graphics.FillRectangle(Brushes.Black, area)
+        e.Graphics.TranslateTransform(area.X, area.Y) ' what follows is drawn from the corner of the box the grid gives
         ' A white band 10 pixels wide runs the full height, one pixel right of the middle.
         Dim HpointTop As New PointF(CSng(area.Width / 2) + 1, 0)
         Dim HpointBottom As New PointF(CSng(area.Width / 2) + 1, area.Height)
@@ -106,6 +107,7 @@ Class ValuesEditorHSlider
         Dim zero As New PointF(CSng(area.Width / 2) - 5, posizione)
         Dim zero2 As New PointF(CSng(area.Width / 2) + 5, posizione)
         e.Graphics.DrawLine(Pens.Red, zero, zero2)
+        e.Graphics.TranslateTransform(-area.X, -area.Y)
     End Sub
 #End Region
 
@@ -353,6 +355,7 @@ Class CursorEditorHSlider
         Dim area As Rectangle = e.Bounds
         Dim posizione As Single = 7 - CInt(e.Value / 200000000)
         e.Graphics.FillRectangle(Brushes.Black, area)
+        e.Graphics.TranslateTransform(area.X, area.Y) ' what follows is drawn from the corner of the box the grid gives
         Dim zeroTop As New PointF(CSng(area.Width / 2) + 1, 0)
         Dim zeroBottom As New PointF(CSng(area.Width / 2) + 1, area.Height)
         Dim p As New Pen(Color.White, 10)
@@ -363,6 +366,7 @@ Class CursorEditorHSlider
         Dim zero As New PointF(CSng(area.Width / 2) - 5, posizione)
         Dim zero2 As New PointF(CSng(area.Width / 2) + 5, posizione)
         e.Graphics.DrawLine(Pens.Red, zero, zero2)
+        e.Graphics.TranslateTransform(-area.X, -area.Y)
     End Sub
 #End Region
 End Class

@@ -68,6 +68,7 @@ Class HSliderNumeroDiDivisioni
 
             Dim r As Rectangle = .Bounds
             .Graphics.FillRectangle(Brushes.Black, r)
+            .Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
 
             Dim p1 As New PointF(r.Width / 2 + 1, 0)
@@ -81,6 +82,7 @@ Class HSliderNumeroDiDivisioni
             Dim p4 As New PointF(r.Width / 2 + 5, i)
 
             .Graphics.DrawLine(Pens.Red, p3, p4)
+            .Graphics.TranslateTransform(-r.X, -r.Y)
         End With
     End Sub
 

@@ -67,8 +67,8 @@ errore:
       g.FillPath(Brushes.Yellow, gr_path)
       g.DrawPath(Pens.Red, gr_path)
 
-      ' Only the bounds-sized top-left part of the bitmap is copied, drawn at an offset of 3 px.
-      e.Graphics.DrawImage(myGraphics, 3, 3, New Rectangle(New Point(0, 0), New Size(e.Bounds.Width, e.Bounds.Height)), GraphicsUnit.Pixel)
+      ' Only the bounds-sized top-left part of the bitmap is copied, drawn 3 px in from the box's corner.
+      e.Graphics.DrawImage(myGraphics, e.Bounds.X + 3, e.Bounds.Y + 3, New Rectangle(New Point(0, 0), New Size(e.Bounds.Width, e.Bounds.Height)), GraphicsUnit.Pixel)
       gr_path.Dispose()
    End Sub
 

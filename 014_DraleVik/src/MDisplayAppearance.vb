@@ -308,6 +308,7 @@ Friend Class MDisplayGridEditor : Inherits UITypeEditor
         ' marker sits at y = 7, and 100 gives y = 0.
         Dim off As Single = 14 - CInt(e.Value / 7.142)
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
         ' A 10-pixel-wide white bar down the middle stands for the slider track.
         Dim p1 As PointF = New PointF(r.Width / 2.0! + 1, 0)
         Dim p2 As PointF = New PointF(r.Width / 2.0! + 1, r.Height)
@@ -320,6 +321,7 @@ Friend Class MDisplayGridEditor : Inherits UITypeEditor
         Dim p3 As PointF = New PointF(r.Width / 2.0! - 5, off)
         Dim p4 As PointF = New PointF(r.Width / 2.0! + 5, off)
         e.Graphics.DrawLine(Pens.Red, p3, p4)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class
@@ -377,6 +379,7 @@ Friend Class MDisplayValuesEditor : Inherits UITypeEditor
         ' example, 3000 / 200000000 is 0.000015, which rounds to 0.
         Dim off As Single = 7 - CInt(e.Value / 200000000)
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
         Dim p1 As PointF = New PointF(r.Width / 2.0! + 1, 0)
         Dim p2 As PointF = New PointF(r.Width / 2.0! + 1, r.Height)
 
@@ -387,6 +390,7 @@ Friend Class MDisplayValuesEditor : Inherits UITypeEditor
         Dim p3 As PointF = New PointF(r.Width / 2.0! - 5, off)
         Dim p4 As PointF = New PointF(r.Width / 2.0! + 5, off)
         e.Graphics.DrawLine(Pens.Red, p3, p4)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class

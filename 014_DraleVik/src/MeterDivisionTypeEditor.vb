@@ -63,6 +63,7 @@ Friend Class MeterDivisionTypeEditor
         ' so larger values draw the red tick higher.
         s -= (13 * CType(e.Value / 100, Single))
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
         p1 = New PointF((r.Width / 2) + 1, 0)
         p2 = New PointF((r.Width / 2) + 1, r.Height)
         Dim p As New Pen(Color.White, 10)
@@ -71,6 +72,7 @@ Friend Class MeterDivisionTypeEditor
         p1 = New PointF((r.Width / 2) - 5, s)
         p2 = New PointF((r.Width / 2) + 5, s)
         e.Graphics.DrawLine(Pens.Red, p1, p2)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class

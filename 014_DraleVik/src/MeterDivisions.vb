@@ -204,6 +204,7 @@ Friend Class MeterNumeroDiDivisioni
         Dim val As Single = 13 - CInt(e.Value / 71.42857)
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
         ' A 10-pixel white bar down the middle of the box serves as the track.
         Dim p1 = New PointF(r.Width / 2 + 1, 0)
@@ -216,6 +217,7 @@ Friend Class MeterNumeroDiDivisioni
         Dim p3 = New PointF(r.Width / 2 - 5, val)
         Dim p4 = New PointF(r.Width / 2 + 5, val)
         e.Graphics.DrawLine(Pens.Red, p3, p4)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class

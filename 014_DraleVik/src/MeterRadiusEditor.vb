@@ -62,6 +62,7 @@ Friend Class MeterRadiusEditor
         ' 7.5.
         s -= (13 * CSng(e.Value / 1000))
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
         p1 = New PointF((r.Width / 2) + 1, 0)
         p2 = New PointF((r.Width / 2) + 1, r.Height)
         Dim p As New Pen(Color.White, 10)
@@ -70,6 +71,7 @@ Friend Class MeterRadiusEditor
         p1 = New PointF((r.Width / 2) - 5, s)
         p2 = New PointF((r.Width / 2) + 5, s)
         e.Graphics.DrawLine(Pens.Red, p1, p2)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class

@@ -75,8 +75,10 @@ Friend Class MeterRotateAngleEditor
         Dim p As PointF = New PointF(CSng(c.X + System.Math.Cos(i) * cx), CSng(c.Y - System.Math.Sin(i) * cx))
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
         e.Graphics.FillEllipse(Brushes.White, (r.Width / 2.0!) - cx, (r.Height / 2.0!) - cx, cx * 2, cx * 2)
         e.Graphics.DrawLine(Pens.Red, c, p)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 #End Region
 End Class

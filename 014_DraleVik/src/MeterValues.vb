@@ -206,6 +206,7 @@ Friend Class MeterValuesEditor
         Dim val As Single = 7 - CInt(e.Value / 200000000)
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
         Dim p1 = New PointF(r.Width / 2 + 1, 0)
         Dim p2 = New PointF(r.Width / 2 + 1, r.Height)
@@ -216,6 +217,7 @@ Friend Class MeterValuesEditor
         Dim p3 = New PointF(r.Width / 2 - 5, val)
         Dim p4 = New PointF(r.Width / 2 + 5, val)
         e.Graphics.DrawLine(Pens.Red, p3, p4)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
     End Sub
 
 End Class

@@ -82,6 +82,7 @@ Friend Class NumeroDiDivisioni
         Dim i As PointF
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
         a = New PointF(r.Width / 2 + 1, 0)
         i = New PointF(r.Width / 2 + 1, r.Height)
@@ -99,6 +100,7 @@ Friend Class NumeroDiDivisioni
         piccoinf = New PointF(CSng(r.Width / 2 + 5), bt)
 
         e.Graphics.DrawLine(Pens.Red, PiccoSup, piccoinf)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
 
     End Sub
 End Class

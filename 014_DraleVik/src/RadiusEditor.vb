@@ -64,6 +64,7 @@ Namespace DraleVik
             Dim pn As Pen
 
             e.Graphics.FillRectangle(Brushes.Black, r1)
+            e.Graphics.TranslateTransform(r1.X, r1.Y) ' what follows is drawn from the corner of the box the grid gives
             p1 = New PointF(r1.Width / 2 + 1, 0)
             p2 = New PointF(r1.Width / 2 + 1, r1.Height)
             pn = New Pen(Color.White, 10)
@@ -73,6 +74,7 @@ Namespace DraleVik
             p1 = New PointF(r1.Width / 2 - 5, scala)
             p2 = New PointF(r1.Width / 2 + 5, scala)
             e.Graphics.DrawLine(Pens.Red, p1, p2)
+            e.Graphics.TranslateTransform(-r1.X, -r1.Y)
         End Sub
 
     End Class

@@ -71,8 +71,10 @@ Namespace DraleVik
                 p1.Y - Math.Sin(rad) * raggio)
 
             e.Graphics.FillRectangle(Brushes.Black, r1)
+            e.Graphics.TranslateTransform(r1.X, r1.Y) ' what follows is drawn from the corner of the box the grid gives
             e.Graphics.FillEllipse(Brushes.White, (r1.Width / 2.0F) - raggio, (r1.Height / 2.0F) - raggio, raggio * 2, raggio * 2)
             e.Graphics.DrawLine(Pens.Red, p1, p2)
+            e.Graphics.TranslateTransform(-r1.X, -r1.Y)
 
         End Sub
     End Class

@@ -215,6 +215,7 @@ Friend Class ValuesEditorTank
 
         'Clear the rectangle
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
         'Find start and end points for the line	
         Dim st As New PointF(((r.Width / 2) + 1), CSng(0))
@@ -230,6 +231,7 @@ Friend Class ValuesEditorTank
         Dim tnza As New PointF(((r.Width / 2) - 5), CSng(Val))
         Dim tnzb As New PointF(((r.Width / 2) + 5), CSng(Val))
         e.Graphics.DrawLine(Pens.Red, tnza, tnzb)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
 
     End Sub
 #End Region

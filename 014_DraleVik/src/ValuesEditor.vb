@@ -83,6 +83,7 @@ Friend Class ValuesEditor
         Dim i As PointF
 
         e.Graphics.FillRectangle(Brushes.Black, r)
+        e.Graphics.TranslateTransform(r.X, r.Y) ' what follows is drawn from the corner of the box the grid gives
 
 
         a = New PointF(r.Width / 2 + 1, 0)
@@ -101,6 +102,7 @@ Friend Class ValuesEditor
         piccoinf = New PointF(CSng(r.Width / 2 + 5), bt)
 
         e.Graphics.DrawLine(Pens.Red, PiccoSup, piccoinf)
+        e.Graphics.TranslateTransform(-r.X, -r.Y)
 
     End Sub
 End Class

@@ -236,6 +236,33 @@ Public Class DesignTests
         Varie.Lingua = 0
     End Sub
 
+    ' The value previews draw their bar and mark, disc and needle, or shape in the box the grid gives,
+    ' nothing outside it, and hand the grid's Graphics back as they found it.
+    <Theory>
+    <InlineData("Meter", "Appearance.Radius", "500")>
+    <InlineData("Meter", "Appearance.ArcStart", "45")>
+    <InlineData("MDisplay", "ScrollSpeed", "50")>
+    <InlineData("Led", "Shape", "Heart")>
+    Public Sub ValuePreviewDrawsInsideItsBox(ByVal name As String, ByVal path As String, ByVal value As String)
+        Using surface As New DesignSurface(), bmp As New Bitmap(60, 40), g As Graphics = Graphics.FromImage(bmp)
+            Dim owner As Object = Nothing, box As New Rectangle(30, 20, 20, 13), red As Integer = 0
+            Dim pd As PropertyDescriptor = Find(DesignHost.Create(surface, name), path, owner)
+            CType(pd.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).PaintValue(New Drawing.Design.PaintValueEventArgs(Nothing, pd.Converter.ConvertFromInvariantString(value), g, box))
+            For x As Integer = 0 To bmp.Width - 1
+                For y As Integer = 0 To bmp.Height - 1
+                    If box.Contains(x, y) Then
+                        If bmp.GetPixel(x, y).R > 200 And bmp.GetPixel(x, y).G < 80 Then red += 1
+                    Else
+                        Assert.Equal(0, bmp.GetPixel(x, y).ToArgb())
+                    End If
+                Next
+            Next
+            Assert.True(red > 0)
+            Assert.True(g.Transform.IsIdentity)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
     ' A click on the colour wheel picks a colour; a press on the picker's X corner after it leaves that colour.
     <Fact>
     Public Sub ColourPickerKeepsThePickAfterAPressOutsideTheWheel()
