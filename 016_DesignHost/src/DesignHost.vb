@@ -15,9 +15,10 @@ Public Module DesignHost
         Return CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs
     End Function
 
-    ' Listed alphabetically: Mono's PropertyGrid drops a category named Appearance that holds a property named Appearance.
+    ' Listed alphabetically, with no toolbar to sort by category: Mono's PropertyGrid drops a category named
+    ' Appearance that holds a property named Appearance, and switched to categories it ends the program.
     Function Properties(ByVal c As Control) As PropertyGrid
-        Return New PropertyGrid With {.Dock = DockStyle.Right, .Width = 360, .PropertySort = PropertySort.Alphabetical, .SelectedObject = c}
+        Return New PropertyGrid With {.Dock = DockStyle.Right, .Width = 360, .PropertySort = PropertySort.Alphabetical, .ToolbarVisible = False, .SelectedObject = c}
     End Function
 
     <STAThread()> Sub Main(ByVal args() As String)

@@ -75,11 +75,13 @@ Public Class DesignTests
         Varie.Lingua = 0
     End Sub
 
-    ' The host's grid lists the Appearance option object, which opens to its options, and the rest of its category.
+    ' The host's grid lists the Appearance option object, which opens to its options, and the rest of its category;
+    ' it offers no button that sorts it by category, which under Mono ends the host.
     <Fact>
-    Public Sub HostGridReachesTheAppearanceOptions()
-        Using surface As New DesignSurface()
-            Dim root As GridItem = DesignHost.Properties(DesignHost.Create(surface, "Meter")).SelectedGridItem
+    Public Sub HostGridReachesTheAppearanceOptionsAndCannotBeSortedByCategory()
+        Using surface As New DesignSurface(), f As New Form()
+            Dim grid As PropertyGrid = DesignHost.Properties(DesignHost.Create(surface, "Meter"))
+            Dim root As GridItem = grid.SelectedGridItem
             While root.Parent IsNot Nothing
                 root = root.Parent
             End While
@@ -87,6 +89,10 @@ Public Class DesignTests
             Assert.True(items("Appearance").Expandable)
             Assert.Contains("ArcStart", items("Appearance").GridItems.Cast(Of GridItem)().Select(Function(i) i.Label))
             Assert.True(items.ContainsKey("BackColor") And items.ContainsKey("ForeColor") And items.ContainsKey("BackgroundTransparent"))
+            ' Shown, it has no button to press: pressing the Categorized one overflows Mono's stack, which no test survives.
+            f.Controls.Add(grid)
+            f.Show()
+            Assert.Empty(grid.Controls.OfType(Of ToolStrip)().Where(Function(bar) bar.Visible).SelectMany(Function(bar) bar.Items.Cast(Of ToolStripItem)()))
         End Using
     End Sub
 
