@@ -131,6 +131,7 @@ Public Class MDisplayTests
     ' A person's pointer and keys, through the X server that the program reads them from.
     Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
     Private Declare Function XFlush Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
     Private Declare Function XKeysymToKeycode Lib "libX11.so.6" (ByVal display As IntPtr, ByVal keysym As IntPtr) As Byte
     Private Declare Function XTestFakeMotionEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal screen As Integer, ByVal x As Integer, ByVal y As Integer, ByVal delay As IntPtr) As Integer
     Private Declare Function XTestFakeButtonEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal button As Integer, ByVal press As Integer, ByVal delay As IntPtr) As Integer
@@ -145,11 +146,13 @@ Public Class MDisplayTests
         XFlush(x)
         Threading.Thread.Sleep(500)
         For Each k As Char In letters
-            XTestFakeKeyEvent(x, XKeysymToKeycode(x, New IntPtr(AscW(k))), 1, IntPtr.Zero)
-            XTestFakeKeyEvent(x, XKeysymToKeycode(x, New IntPtr(AscW(k))), 0, IntPtr.Zero)
+            Dim key As Byte = XKeysymToKeycode(x, New IntPtr(AscW(k)))
+            XTestFakeKeyEvent(x, key, 1, IntPtr.Zero)
+            XTestFakeKeyEvent(x, key, 0, IntPtr.Zero)
             XFlush(x)
             Threading.Thread.Sleep(50)
         Next
+        XCloseDisplay(x)
         Return Stopwatch.StartNew()
     End Function
 
