@@ -59,6 +59,7 @@ Module Install_Tab_in_ToolBox
 
     Private Sub UnistallControls(ByVal tabName As String, ByVal typ As Type)
         Dim dte2 As EnvDTE.DTE = Activator.CreateInstance(typ)
+        Try
         Dim tab As EnvDTE.ToolBoxTab
         Dim tabs As EnvDTE.ToolBoxTabs = GetTabs(dte2)
 
@@ -74,6 +75,10 @@ Module Install_Tab_in_ToolBox
                 Exit For
             End If
         Next i
+        Finally
+            dte2.Quit()
+            If Marshal.IsComObject(dte2) Then Marshal.ReleaseComObject(dte2)
+        End Try
 
     End Sub
 
