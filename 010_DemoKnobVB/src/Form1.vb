@@ -22,6 +22,9 @@ Partial Public Class Form1
 
 
     Private Sub btnCreateKnob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreateKnob.Click
+        If Not IsNothing(knb) Then
+            knb.Dispose()
+        End If
         ' Then the knob is created in code
         knb = New Knob
         knb.Name = "knbMyKnob"
