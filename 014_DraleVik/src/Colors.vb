@@ -127,6 +127,7 @@ Public Class HSwitchColorEditor
 
         ' The swatch is filled from (1,1), one pixel in from the top and left edges.
         gr.FillRectangle(brush, 1, 1, e.Bounds.Width, e.Bounds.Height)
+        brush.Dispose()
     End Sub
 
 End Class
@@ -167,7 +168,11 @@ Public Class HSwitchTypeEditor
 
 gestErrore:
         MsgBox(Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "EditValue")
-        Return retval
+        If st IsNot Nothing Then
+            st.Dispose()
+            st = Nothing
+        End If
+        Return Value
 
     End Function
 
@@ -200,6 +205,9 @@ gestErrore:
         gra.FillPath(Brushes.Yellow, grip)
         gra.DrawPath(Pens.Red, grip)
         e.Graphics.DrawImage(bm, 3, 3, New Rectangle(New Point(0, 0), New Size(e.Bounds.Width, e.Bounds.Height)), GraphicsUnit.Pixel)
+        grip.Dispose()
+        gra.Dispose()
+        bm.Dispose()
     End Sub
 End Class
 End Namespace
