@@ -77,7 +77,7 @@ Friend Class DCounterControlDesigner
     ''' ANSI entry point of ShellExecute. The strings are passed as ANSI text, so links and subjects
     ''' must keep to characters of the system code page.
     ''' </summary>
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     ''' <summary>
     ''' The collection is built anew on each read, so the captions follow the current Language and
@@ -169,7 +169,6 @@ Friend Class DCounterControlDesigner
         PicBx.Top = 1
         PicBx.Left = 1
         PicBx.Image = New Bitmap(key1)
-        key1.Close()
         frm.Controls.Add(PicBx)
         ' The picture click handlers get the PictureBox as sender, so they close the form through
         ' frmPtr.
@@ -185,7 +184,6 @@ Friend Class DCounterControlDesigner
         PicBx1.Left = 280
         PicBx1.Image = New Bitmap(key2)
         PicBx1.Refresh()
-        key2.Close()
         frm.Controls.Add(PicBx1)
         AddHandler PicBx1.Click, AddressOf PicBx1_Click
 
@@ -228,12 +226,18 @@ Friend Class DCounterControlDesigner
         RemoveHandler PicBx.Click, AddressOf frm1_Click
         RemoveHandler PicBx1.Click, AddressOf PicBx1_Click
         RemoveHandler lnkLabel_info_dralevik_com.Click, AddressOf lnkLabel_info_dralevik_com_Click
+        PicBx.Image.Dispose()
+        PicBx1.Image.Dispose()
+        frm.Dispose()
+        key1.Close()
+        key2.Close()
         fontAbout.Dispose()
         fontAbout = Nothing
         frm = Nothing
         lnkLabel_info_dralevik_com = Nothing
         If Varie.cl = 1 Or Varie.cl = -1 Then
             RemoveHandler lnkLabel_dralevik_com.Click, AddressOf lnkLabel_dralevik_com_Click
+            lnkLabel_dralevik_com.Font.Dispose()
             lnkLabel_dralevik_com = Nothing
         End If
         PicBx = Nothing
@@ -601,6 +605,7 @@ Friend Class DCounterControlDesigner
         cmdCanc = Nothing
         FONT1.Dispose()
         FONT1 = Nothing
+        frmCode.Dispose()
         frmCode = Nothing
         frm = Nothing
     End Sub
@@ -1354,10 +1359,9 @@ Friend Class DCounterControlDesigner
 
 
         RemoveHandler newdc.MouseUp, AddressOf frm_MouseUp
-        RemoveHandler newdc.KeyUp, AddressOf dcc_KeyDown
+        RemoveHandler newdc.KeyDown, AddressOf dcc_KeyDown
         RemoveHandler newdc.KeyUp, AddressOf frm_KeyUp
         RemoveHandler LBL_BackColor.Click, AddressOf lblBackColor_Click
-        frm = Nothing
 
         ' Pushes the preview's edits to the designed control through the change notifications.
         ' Changes made directly to the designed control during the dialog are not recorded this
@@ -1375,6 +1379,8 @@ Friend Class DCounterControlDesigner
         sourcedc.Refresh()
 
         dcc = Nothing
+        frm.Dispose()
+        frm = Nothing
 
     End Sub
 
@@ -1626,7 +1632,7 @@ Friend Class DCounterControlDesigner
     End Sub
     ''' <summary>
     ''' Acts only while the preview has KeyInput switched on, and changes the designed control
-    ''' directly. Increment key: 7 goes to 8, and 8 or more goes to 0. Decrement key: 5 goes to 4,
+    ''' directly. Increment key: 8 goes to 9, and 9 or more goes to 0. Decrement key: 5 goes to 4,
     ''' and 0 goes to 9.
     ''' </summary>
     Private Sub dcc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -1635,7 +1641,7 @@ Friend Class DCounterControlDesigner
         sourcedc = CType(MyBase.Control, DCounter)
         If sender.KeyInput.KeyInput = True Then
             If e.KeyCode = sender.KeyInput.KeyIncrement Then
-                If sourcedc.Value < 8 Then
+                If sourcedc.Value < 9 Then
                     sourcedc.Value += 1
                 Else
                     sourcedc.Value = 0
