@@ -61,6 +61,9 @@ Private Sub DashStyleControlLoad(ByVal sender As Object, ByVal e As EventArgs) H
         ' Line runs across the middle of the 40x25 bitmap, 2 px from each side.
         gp.AddLine(New PointF(2, 12), New PointF(38, 12))
         g.DrawPath(p, gp)
+        gp.Dispose()
+        g.Dispose()
+        p.Dispose()
 
         Dim l As PictureBox = New PictureBox()
         ' CStr of an enum gives its numeric value as text, so the click handlers can convert Name
@@ -87,6 +90,7 @@ Private Sub DashStyleControlLoad(ByVal sender As Object, ByVal e As EventArgs) H
         ' Each row is 25 px high plus a 1 px gap.
         top += 26
     Next
+    gfx.Dispose()
 End Sub 'DashStyleControlLoad
 
 Private Sub LDashControlClick(ByVal sender As Object, ByVal e As MouseEventArgs)
