@@ -17,7 +17,7 @@ Namespace DraleVik
     Private TbUserNameInCB As New TextBox
     Private TbRegistrationCodeINCB As New TextBox
     Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
-   (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+   (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get
             Dim myVerbs As New DesignerVerbCollection()
@@ -70,7 +70,6 @@ Namespace DraleVik
         lb1.Top = 1
         lb1.Left = 1
         lb1.Image = New Bitmap(FileLogo)
-        FileLogo.Close()
         frm.Controls.Add(lb1)
         frmPtr = frm
         AddHandler lb1.Click, AddressOf frmAboutTGLOSECL
@@ -132,6 +131,7 @@ Namespace DraleVik
             WWWlb = Nothing
         End If
         lb1 = Nothing
+        FileLogo.Close()
         FileLogo = Nothing
         frmPtr = Nothing
     End Sub
@@ -677,7 +677,7 @@ Namespace DraleVik
         SetDigitAppearance03(New DigitAppearance(Color.Red, 10))
         SetIniValue(8)
         SetBackColor05(Color.Transparent)
-        sender.refresh()
+        Control.Refresh()
     End Sub
 
 End Class
