@@ -22,7 +22,7 @@ Friend Class HOldSwitchControlDesigner
             ByVal lpFile As String, _
             ByVal lpParameters As String, _
             ByVal lpDirectory As String, _
-            ByVal nShowCmd As Long) As Long
+            ByVal nShowCmd As Integer) As IntPtr
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get
             Dim verbList As New DesignerVerbCollection
@@ -83,7 +83,9 @@ Friend Class HOldSwitchControlDesigner
         abimg.Height = 350
         abimg.Top = 1
         abimg.Left = 1
-        abimg.Image = New Drawing.Bitmap(strm)
+        Using tmp As New Drawing.Bitmap(strm)
+            abimg.Image = New Drawing.Bitmap(tmp)
+        End Using
         strm.Close()
         frm.Controls.Add(abimg)
         ' frmPtr lets MySub01 and MySub02 close the form. Their sender is the PictureBox, not the
@@ -96,7 +98,9 @@ Friend Class HOldSwitchControlDesigner
         logoimg.Height = 45
         logoimg.Top = 35
         logoimg.Left = 280
-        logoimg.Image = New Drawing.Bitmap(strm)
+        Using tmp As New Drawing.Bitmap(strm)
+            logoimg.Image = New Drawing.Bitmap(tmp)
+        End Using
         logoimg.Refresh()
         strm.Close()
         frm.Controls.Add(logoimg)
@@ -148,10 +152,14 @@ Friend Class HOldSwitchControlDesigner
         RemoveHandler LinkLabel1.Click, AddressOf MySub03
         fnt.Dispose()
         fnt = Nothing
+        abimg.Image.Dispose()
+        logoimg.Image.Dispose()
+        frm.Dispose()
         frm = Nothing
         LinkLabel1 = Nothing
         If Varie.cl = 1 Or Varie.cl = -1 Then
             RemoveHandler LinkLabel2.Click, AddressOf MySub04
+            LinkLabel2.Font.Dispose()
             LinkLabel2 = Nothing
         End If
         abimg = Nothing
@@ -736,7 +744,7 @@ Friend Class HOldSwitchControlDesigner
 
     Public Sub SetDefaultProperties(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Any failing step is skipped and the remaining defaults are still applied. This includes
-        ' the late-bound refresh at the end.
+        ' the refresh at the end.
         On Error Resume Next
         ' These are the defaults the verb restores, one designer-tracked change per property.
         SetValueProperty(False)
@@ -748,7 +756,7 @@ Friend Class HOldSwitchControlDesigner
         SetDarkColorProperty(Drawing.Color.Black)
         SetBaseColorProperty(Drawing.Color.Gray)
 
-        sender.refresh()
+        Me.Control.Refresh()
 
     End Sub
 End Class
