@@ -102,8 +102,8 @@ Namespace DraleVik
     Private slider As HSlider
 
     ''' <summary>
-    ''' Computed from the preview slider when InitProperties opens. Only halves_find is read, as the
-    ''' divisor in the mouse handlers.
+    ''' Computed from the preview slider when InitProperties opens, and not read: the preview maps
+    ''' the pointer to its value itself.
     ''' </summary>
     Dim hscale As Single
     Dim min1_3 As Single
@@ -123,7 +123,7 @@ Namespace DraleVik
     ''' <summary>
     ''' nShowCmd 5 is SW_SHOW and 1 is SW_SHOWNORMAL in the Win32 API.
     ''' </summary>
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     ''' <summary>
     ''' Rebuilt on every read. The captions therefore follow the current Language, and the Register
@@ -208,7 +208,6 @@ Namespace DraleVik
         imglef.Top = 1
         imglef.Left = 1
         imglef.Image = New System.Drawing.Bitmap(iostreamimglef)
-        iostreamimglef.Close()
         aForm.Controls.Add(imglef)
         ' Must be set before the dialog opens, because img_DoubleClick and img_Click_ close the
         ' form through it.
@@ -225,7 +224,6 @@ Namespace DraleVik
         imgrig.Left = 280
         imgrig.Image = New System.Drawing.Bitmap(iostreamimgrig)
         imgrig.Refresh()
-        iostreamimgrig.Close()
         aForm.Controls.Add(imgrig)
 
         AddHandler imgrig.Click, AddressOf img_Click_
@@ -286,6 +284,7 @@ Namespace DraleVik
 
         fnt5.Dispose()
         fnt5 = Nothing
+        aForm.Dispose()
         aForm = Nothing
         Label5 = Nothing
 
@@ -297,6 +296,8 @@ Namespace DraleVik
 
         End If
         imglef = Nothing
+        iostreamimglef.Close()
+        iostreamimgrig.Close()
         iostreamimglef = Nothing
         frmPtr = Nothing
 
@@ -726,6 +727,7 @@ Namespace DraleVik
 
         fnt6.Dispose()
         fnt6 = Nothing
+        frm.Dispose()
         frm = Nothing
         frmInserireCodice = Nothing
 
@@ -2256,11 +2258,13 @@ Namespace DraleVik
         RemoveHandler previewSlider.KeyUp, AddressOf Slider_KeyUp
 
 
+        frm.Dispose()
         frm = Nothing
 
         ' Raises change notifications with the designed control's current values, so the designer
         ' serialises whatever the dialog left on that control.
         Chg_Appearance(HSliderControl.Appearance)
+        Chg_KeyInput(HSliderControl.KeyInput)
         Chg_Values(HSliderControl.Values)
         Chg_ScaleProperties(HSliderControl.ScaleProperties)
         Chg_Language(HSliderControl.Language)
@@ -2763,8 +2767,7 @@ Namespace DraleVik
 
     End Sub
     ''' <summary>
-    ''' The dialog result is not checked. After Cancel, FD still holds the preview's font and
-    ''' colour, so those are applied again unchanged.
+    ''' Nothing is applied when the dialog is cancelled.
     ''' </summary>
     Public Sub lblFontHSlider_Click(ByVal sender As Object, ByVal e As EventArgs)
 
@@ -2773,17 +2776,18 @@ Namespace DraleVik
         FD.Font = slider.Font
         FD.ShowColor = True
         FD.Color = slider.ForeColor
-        FD.ShowDialog()
+        If FD.ShowDialog() = DialogResult.OK Then
 
-        slider.Font = FD.Font
-        slider.ForeColor = FD.Color
+            slider.Font = FD.Font
+            slider.ForeColor = FD.Color
 
-        lblFontHSlider.ForeColor = FD.Color
-        lblFontHSlider.Text = slider.Font.Name & " - " & slider.Font.Size
-        ' Only the name and size reach the designed control. A style picked in the dialog stays on
-        ' the preview only.
-        Chg_Font(New Font(FD.Font.Name, FD.Font.Size))
-        Chg_ForeColor(FD.Color)
+            lblFontHSlider.ForeColor = FD.Color
+            lblFontHSlider.Text = slider.Font.Name & " - " & slider.Font.Size
+            ' Only the name and size reach the designed control. A style picked in the dialog stays on
+            ' the preview only.
+            Chg_Font(New Font(FD.Font.Name, FD.Font.Size))
+            Chg_ForeColor(FD.Color)
+        End If
 
         FD.Dispose()
         FD = Nothing
@@ -3009,14 +3013,12 @@ Namespace DraleVik
     End Sub
 
     ''' <summary>
-    ''' Sets the value where the preview is pressed and draws the value as text near the pointer
-    ''' when Tooltip is on.
+    ''' Shows the value the preview took where it was pressed, and draws it as text near the
+    ''' pointer when Tooltip is on.
     ''' </summary>
     Private Sub Slider_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
 
-        Dim editPoint As Single = halves_find
-
-        sender.Values.Value = sender.Values.Max - (((e.Y - sender.Appearance.OffsetFromExtremes) / editPoint) * (sender.Values.Max - sender.Values.Min))
+        b_mouseDown = True
         nudValues(2).Value = sender.Values.Value
 
         If sender.Values.Tooltip = True Then
@@ -3053,9 +3055,6 @@ Namespace DraleVik
 
         If b_mouseDown = True Then
 
-            Dim editPoint As Single = halves_find
-
-            sender.Values.Value = sender.Values.Max - (((e.Y - sender.Appearance.OffsetFromExtremes) / editPoint) * (sender.Values.Max - sender.Values.Min))
             nudValues(2).Value = sender.Values.Value
 
             xText = e.X
