@@ -33,6 +33,7 @@ Namespace DraleVik
             AutoScroll = True
 
             Dim g As Graphics = CreateGraphics()
+            g.Dispose()
 
             Dim y As Single = 0
 
@@ -47,8 +48,12 @@ Namespace DraleVik
 
                 Dim g1 As Graphics = Graphics.FromImage(myBitmap)
 
-                g1.DrawRectangle(New Pen(Color.Black, 2), 2, 2, 21, 21)
+                Using rectPen As New Pen(Color.Black, 2)
+                    g1.DrawRectangle(rectPen, 2, 2, 21, 21)
+                End Using
                 g1.FillRectangle(hBrush, New Rectangle(2, 2, 21, 21))
+                g1.Dispose()
+                hBrush.Dispose()
 
                 Dim p1 As New PictureBox()
                 ' The name carries the style's numeric value as text, which the click handlers
