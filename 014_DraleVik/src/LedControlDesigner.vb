@@ -14,7 +14,7 @@ Namespace DraleVik
         Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
            (ByVal hwnd As IntPtr, ByVal lpOperation As String, _
             ByVal lpFile As String, ByVal lpParameters As String, _
-            ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+            ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
 
 #Region " Costruttore della classe "
         Public Sub New()
@@ -559,7 +559,7 @@ Namespace DraleVik
             SetSmooth(False)
             Set3DRender(True)
             SetBackgroundTransparent(True)
-            sender.refresh()
+            Control.Refresh()
         End Sub
 
 
@@ -720,11 +720,15 @@ Namespace DraleVik
             theFont.Dispose()
             theFont = Nothing
 
+            txt.Image.Dispose()
+            img.Image.Dispose()
+            aboutFrm.Dispose()
             aboutFrm = Nothing
             lb = Nothing
 
             If Varie.cl = 1 Or Varie.cl = -1 Then
                 RemoveHandler webLink.Click, AddressOf WebLinkClick
+                webLink.Font.Dispose()
                 webLink = Nothing
             End If
 
