@@ -38,6 +38,7 @@ Public Class LedTypeEditor
       Exit Function
 errore:
       MsgBox(Err.Description, vbCritical, "EditValue")
+      EditValue = Value
    End Function
 
    ''' <summary>
@@ -70,6 +71,8 @@ errore:
       ' Only the bounds-sized top-left part of the bitmap is copied, drawn 3 px in from the box's corner.
       e.Graphics.DrawImage(myGraphics, e.Bounds.X + 3, e.Bounds.Y + 3, New Rectangle(New Point(0, 0), New Size(e.Bounds.Width, e.Bounds.Height)), GraphicsUnit.Pixel)
       gr_path.Dispose()
+      g.Dispose()
+      myGraphics.Dispose()
    End Sub
 
 End Class
