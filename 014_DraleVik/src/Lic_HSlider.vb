@@ -977,7 +977,9 @@ error_avoidance:
                 Dim rm As Resources.ResourceManager = New Resources.ResourceManager(baseName, assembly)
                 ' to read from the resources:
                 Dim cursorImage_Error As String = rm.GetString("CursorImage_Error")
-                MsgBox(cursorImage_Error, MsgBoxStyle.Critical, "Error")
+                Dim ts_err As New SolidBrush(Me.ForeColor)
+                e.DrawString(cursorImage_Error, Me.Font, ts_err, 0, 0)
+                ts_err.Dispose()
 
             End If
 
@@ -1188,6 +1190,7 @@ error_avoidance:
         myRegion.Union(Scaleregion)
         Scale_font_region.Dispose()
         ts_p3.Dispose()
+        ts_p2.Dispose()
         Scaleregion.Dispose()
 
     End Sub
@@ -1300,6 +1303,7 @@ error_avoidance:
         myRegion.Union(Scaleregion)
         Scale_font_region.Dispose()
         ts_p3.Dispose()
+        ts_p2.Dispose()
         Scaleregion.Dispose()
     End Sub
 #End Region
@@ -1325,7 +1329,7 @@ error_avoidance:
             CursorPath.Dispose()
             ScaleRegion2.Dispose()
         ElseIf Me.Appearance.CursorProperties.CursorType = Varie.SliderCursors.Image Then
-            Dim pattern As New Region
+            Dim pattern As Region = Nothing
             Dim ScaleWidth_1 As Single
             Dim scaileHeiht As Single
             ' The image's top-left pixel is the colour that is cut away. If that corner belongs to
@@ -1618,6 +1622,7 @@ Public Class HSliderControlDesigner
     End Sub
 
     Protected Overloads Overrides Sub PreFilterProperties(ByVal properties As System.Collections.IDictionary)
+        MyBase.PreFilterProperties(properties)
 
     End Sub
 
