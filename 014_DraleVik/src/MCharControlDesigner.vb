@@ -37,7 +37,7 @@ Namespace DraleVik
         ''' <summary>
         ''' Declared Ansi with the "A" entry point, so the strings are marshalled as ANSI text.
         ''' </summary>
-        Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+        Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
         Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
             Get
@@ -110,7 +110,6 @@ Namespace DraleVik
                     .Top = 1
                     .Left = 1
                     .Image = New Bitmap(Imm)
-                    Imm.Close()
                 End With
                 frm.Controls.Add(picBox)
                 ' frmPtr is assigned before the picture handlers are wired, so a click never finds
@@ -129,7 +128,6 @@ Namespace DraleVik
                     .Left = 280
                     .Image = New Bitmap(im)
                     .Refresh()
-                    im.Close()
                 End With
                 frm.Controls.Add(pic)
                 AddHandler pic.Click, AddressOf pic_Click
@@ -183,6 +181,11 @@ Namespace DraleVik
                 ft.Dispose()
                 ft = Nothing
 
+                picBox.Image.Dispose()
+                pic.Image.Dispose()
+                frm.Dispose()
+                Imm.Close()
+                im.Close()
                 frm = Nothing
                 lnkMail = Nothing
                 ' This repeats the condition that created lnkWeb, because lnkWeb is only wired up
@@ -539,6 +542,7 @@ Namespace DraleVik
                 btnCancel = Nothing
                 ft.Dispose()
                 ft = Nothing
+                frm.Dispose()
                 frm = Nothing
                 Me.frm = Nothing
             End With
@@ -802,7 +806,7 @@ Namespace DraleVik
             SetLanguage(MChar.LocalLanguage.English)
             SetPointType(MChar.PointTypes.Circle)
             SetForeColor1(Color.Transparent)
-            sender.refresh()
+            CType(Control, MChar).Refresh()
 
         End Sub
 
@@ -1017,6 +1021,8 @@ Namespace DraleVik
                 cboLanguage = Nothing
                 RemoveHandler lblBackColor.Click, AddressOf lblBackColor_Click
                 lblBackColor = Nothing
+                .Controls.Remove(preview)
+                .Dispose()
                 dlg = Nothing
 
             End With
@@ -1032,6 +1038,7 @@ Namespace DraleVik
             ' Clearing tmpCtrl here means the editor handlers must not run after the dialog has
             ' closed.
             tmpCtrl = Nothing
+            preview.Dispose()
         End Sub
 
         Sub lblCharBackColor_Click(ByVal sender As Object, ByVal e As EventArgs)
