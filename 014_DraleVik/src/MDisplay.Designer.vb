@@ -8,8 +8,10 @@ Partial Class MDisplay
                 components.Dispose()
             End If
         End If
-        imageAttr.Dispose()
-        imageAttr = Nothing
+        If Not (imageAttr Is Nothing) Then
+            imageAttr.Dispose()
+            imageAttr = Nothing
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
