@@ -24,7 +24,7 @@ Namespace DraleVik
     Friend Class MDisplayControlDesigner
         Inherits ControlDesigner
 
-        Public Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+        Public Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
         Public frmPtr As Form
 
@@ -97,7 +97,8 @@ Namespace DraleVik
             Logo.Top = 1
             Logo.Left = 1
             Logo.Image = New Bitmap(st)
-            st.Close()
+            'The stream stays open while the image is in use
+            Dim stLogo As System.IO.Stream = st
             frm.Controls.Add(Logo)
             'Me.frmPtr keeps the form so that the click handlers can close it
             Me.frmPtr = frm
@@ -116,8 +117,7 @@ Namespace DraleVik
             Raffigura.Left = 280
             Raffigura.Image = New Bitmap(st)
             Raffigura.Refresh()
-            'Release the resources
-            st.Close()
+            'The stream stays open while the image is in use
             frm.Controls.Add(Raffigura)
             AddHandler Raffigura.Click, AddressOf Picture_Click
 
@@ -166,12 +166,18 @@ Namespace DraleVik
 
             linkFont.Dispose()
             linkFont = Nothing
+            Logo.Image.Dispose()
+            Raffigura.Image.Dispose()
+            frm.Dispose()
             frm = Nothing
             strWeb = Nothing
             If Varie.cl = 1 Or Varie.cl = -1 Then
                 RemoveHandler Me.lnkWebSite.Click, AddressOf WebLink_Click
+                Me.lnkWebSite.Font.Dispose()
                 Me.lnkWebSite = Nothing
             End If
+            stLogo.Close()
+            st.Close()
             Logo = Nothing
             st = Nothing
             Me.frmPtr = Nothing
@@ -406,8 +412,8 @@ Namespace DraleVik
             sender.close()
             Me.frmPtr = Nothing
         End Sub
-        Private Const SW_SHOWNORMAL As Long = 1
-        Private Const SW_SHOW As Long = 5
+        Private Const SW_SHOWNORMAL As Integer = 1
+        Private Const SW_SHOW As Integer = 5
 
         Private Sub EmailLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
