@@ -320,7 +320,7 @@ Public Class MeterAppearance
 	''' itself accepts any Single.
 	''' </summary>
 	<EditorAttribute(GetType(MeterRotateAngleEditor), GetType(System.Drawing.Design.UITypeEditor)), _
-	DefaultValueAttribute(250)> _
+	DefaultValueAttribute(250.0F)> _
 	<Meter.Description("ArcStart")> _
 	<NotifyParentProperty(True)> _
 	<Browsable(True)> _
@@ -340,7 +340,7 @@ Public Class MeterAppearance
 
     <NotifyParentProperty(True)> _
     <Browsable(True)> _
-    <DefaultValue(290)> _
+    <DefaultValue(290.0F)> _
     <Meter.Description("ArcEnd")> _
     <EditorAttribute(GetType(MeterRotateAngleEditor), GetType(System.Drawing.Design.UITypeEditor))> _
     Public Property ArcEnd() As Single
@@ -389,7 +389,7 @@ Public Class MeterAppearance
     ''' </summary>
     Public Overrides Function ToString() As String
         'Format for the string
-        Dim struct As String = "{0},{1},{2},{3},{4},{5},{6},{7},{8},{9}"
+        Dim struct As String = "{0},{1},{2},{3},{4},{5},{6},{7},{8},{9},{10}"
         Dim objects(10) As Object
         objects(0) = Me.ArcEnd & "°"
         objects(1) = Me.ArcStart & "°"
