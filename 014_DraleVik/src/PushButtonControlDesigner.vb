@@ -89,7 +89,6 @@ Namespace DraleVik
         picLogo.Top = 1
         picLogo.Left = 1
         picLogo.Image = New Bitmap(AboutStream)
-        AboutStream.Close()
         frm.Controls.Add(picLogo)
         ' The picture handlers receive the PictureBox as sender, so they close the form through
         ' frmPtr. frmPtr must be set before ShowDialog.
@@ -104,7 +103,6 @@ Namespace DraleVik
         picLogo2.Left = 280
         picLogo2.Image = New Bitmap(LogoStream)
         picLogo2.Refresh()
-        LogoStream.Close()
         frm.Controls.Add(picLogo2)
         AddHandler picLogo2.Click, AddressOf chiudiFormAbout
         ' add lindLabel
@@ -149,6 +147,9 @@ Namespace DraleVik
         RemoveHandler picLogo.Click, AddressOf fchiudiFormAbout
         RemoveHandler picLogo2.Click, AddressOf chiudiFormAbout
         RemoveHandler btn.Click, AddressOf linkclickIT
+        frm.Dispose()
+        AboutStream.Close()
+        LogoStream.Close()
         ' The font is disposed only after the dialog closes, because the link label draws with it
         ' while shown.
         f.Dispose()
@@ -391,7 +392,7 @@ Namespace DraleVik
     ''' <summary>
     ''' The ANSI entry point, so the strings are converted to the system code page before the call.
     ''' </summary>
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 #Region "Registration Form"
     ''' <summary>
     ''' Modal registration dialog. The two text boxes are fields so OK_Click can read them, and
@@ -479,6 +480,7 @@ Namespace DraleVik
         btnCel = Nothing
         f.Dispose()
         f = Nothing
+        frmR.Dispose()
         frmR = Nothing
         frmRPtr = Nothing
     End Sub
@@ -723,7 +725,7 @@ Namespace DraleVik
         ' 128,128,128, DarkRed off LED, Red on LED, LED on. Keep both places in step.
         Me.SetAppearance(New PushButtonAppearance(Color.Black, True, Color.FromArgb(255, 128, 128, 128), Color.DarkRed, Color.Red, True))
         SetBackgroundTransparent(False)
-        sender.refresh()
+        Control.Refresh()
     End Sub
 #End Region
 
@@ -1028,7 +1030,6 @@ Namespace DraleVik
         RemoveHandler pulsanteDefault.MouseUp, AddressOf preso
         RemoveHandler pulsanteDefault.KeyDown, AddressOf premuto
         RemoveHandler pulsanteDefault.KeyUp, AddressOf rilasciato
-        frm1 = Nothing
         ' The wizard handlers write to the designed control directly, which bypasses change
         ' notification. Replaying the final preview values through the setters here is what makes
         ' the designer register the result.
@@ -1037,7 +1038,10 @@ Namespace DraleVik
         SetKey(objPushButton1.Key)
         SetLanguage(objPushButton1.Language)
         SetAppearance(objPushButton1.Appearance)
+        SetBackgroundTransparent(objPushButton1.BackgroundTransparent)
         Default_Button.Refresh()
+        frm1.Dispose()
+        frm1 = Nothing
         ' The handlers and the replay above dereference objPushButton1, so it may only be cleared
         ' after both are done.
         objPushButton1 = Nothing
