@@ -15,7 +15,7 @@ Friend Class SetColor
     End Sub
 
     Private Sub SetColor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If e.KeyChar.Equals(Keys.Escape) Then
+        If e.KeyChar = ChrW(Keys.Escape) Then
             Me.colore = Me.old_color
         End If
     End Sub
@@ -161,6 +161,7 @@ Friend Class SetColor
     Private WithEvents myColorWheel As ColorWheel
     Private Sub myColorWheel_ColorChanged(ByVal sender As Object, ByVal e As ColorChangedEventArgs) Handles myColorWheel.ColorChanged
         SetColorWheel(e.RGB)
+        Me.colore = Color.FromArgb(trackBarAlpha.Value, trackBarRed.Value, trackBarGreen.Value, trackBarBlue.Value)
     End Sub
     Private Sub SetColor_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Select Case myDrawType
@@ -172,8 +173,11 @@ Friend Class SetColor
         Me.labelColor.BackColor = Color.FromArgb(trackBarAlpha.Value, trackBarRed.Value, trackBarGreen.Value, trackBarBlue.Value)
         Dim f As Pen = New System.Drawing.Pen(Color.Red, 2)
         e.Graphics.DrawRectangle(f, 2, 2, 15, 15)
-        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Bold), Brushes.Red, _
+        f.Dispose()
+        Dim fnt As Font = New Font("Arial", 10, FontStyle.Bold)
+        e.Graphics.DrawString("X", fnt, Brushes.Red, _
                       New RectangleF(3, 1, 14, 14))
+        fnt.Dispose()
     End Sub
 End Class
 End Namespace
