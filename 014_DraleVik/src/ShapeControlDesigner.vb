@@ -14,7 +14,7 @@ Partial Friend Class ShapeControlDesigner
     Private txtLicenseUserName As New TextBox
     Private txtLicenseKey As New TextBox
     Private CurrentComponent As Shape
-    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get
             Dim AboutString As String
@@ -65,7 +65,6 @@ Partial Friend Class ShapeControlDesigner
         PicboxAbout.Top = 1
         PicboxAbout.Left = 1
         PicboxAbout.Image = New Bitmap(s)
-        s.Close()
         FormAbout.Controls.Add(PicboxAbout)
         frmPtr = FormAbout
         AddHandler PicboxAbout.Click, AddressOf Me.PicBoxClick
@@ -78,7 +77,6 @@ Partial Friend Class ShapeControlDesigner
         Icona.Left = 280
         Icona.Image = New Bitmap(S1)
         Icona.Refresh()
-        S1.Close()
         FormAbout.Controls.Add(Icona)
         AddHandler Icona.Click, AddressOf Me.IconClick
         FontDralevik = New System.Windows.Forms.LinkLabel
@@ -115,6 +113,11 @@ Partial Friend Class ShapeControlDesigner
         RemoveHandler FontDralevik.Click, AddressOf Me.LinklClick
         FontGenerica.Dispose()
         FontGenerica = Nothing
+        PicboxAbout.Image.Dispose()
+        Icona.Image.Dispose()
+        FormAbout.Dispose()
+        s.Close()
+        S1.Close()
         FormAbout = Nothing
         FontDralevik = Nothing
         If cl = 1 Or cl = -1 Then
