@@ -81,7 +81,9 @@ Friend Class TGraphControlDesigner
         PictureBox1.Height = 350
         PictureBox1.Top = 1
         PictureBox1.Left = 1
-        PictureBox1.Image() = New Bitmap(myStream)
+        Dim tmpBmp As New Bitmap(myStream)
+        PictureBox1.Image() = New Bitmap(tmpBmp)
+        tmpBmp.Dispose()
         myStream.Close()
         frm.Controls.Add(PictureBox1)
 
@@ -148,11 +150,15 @@ Friend Class TGraphControlDesigner
 
         linkls2a.Dispose()
         linkls2a = Nothing
+        PictureBox1.Image.Dispose()
+        PictureBox2.Image.Dispose()
+        frm.Dispose()
         frm = Nothing
         LinkLabel2 = Nothing
         ' The handler is removed under the same test as the one that added it.
         If cl = 1 Or cl = -1 Then
             RemoveHandler LinkLabel1.Click, AddressOf Me.LinkOpen2
+            LinkLabel1.Font.Dispose()
             LinkLabel1 = Nothing
         End If
         PictureBox1 = Nothing
@@ -424,7 +430,7 @@ Friend Class TGraphControlDesigner
     ''' point. The last argument is the show command: 5 shows the window and 1 shows it in normal
     ''' state.
     ''' </summary>
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     ' click su label opens default e-mail for say to us anything... 
     Private Sub LinkOpen(ByVal sender As Object, ByVal e As EventArgs)
@@ -925,7 +931,7 @@ Friend Class TGraphControlDesigner
         SetProperty(100) ' ms of refresh 
         SetProperty(True) ' (left->to right scroll) or (right->left scroll)
         SetProperty3(0.0!) ' default value
-        sender.Refresh()
+        zc1.Refresh()
 
 
     End Sub
