@@ -22,7 +22,7 @@ Friend Class ToggleControlDesigner
 #Region " Fields "
 #Region "DLL"
     Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, _
-    ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 #End Region
 
     Public frmPtr As Form
@@ -117,7 +117,6 @@ Friend Class ToggleControlDesigner
         pctbox.Left = 1
         pctbox.Image = New Bitmap(StremResourceAbout)
 
-        StremResourceAbout.Close()
 
         abtFrame.Controls.Add(pctbox)
         frmPtr = abtFrame
@@ -135,7 +134,6 @@ Friend Class ToggleControlDesigner
         pctbox1.Image = New Bitmap(streamResourceAbout1)
         pctbox1.Refresh()
 
-        streamResourceAbout1.Close()
 
         abtFrame.Controls.Add(pctbox1)
 
@@ -182,16 +180,22 @@ Friend Class ToggleControlDesigner
         RemoveHandler lblWeb.Click, AddressOf serialit
         arnormal.Dispose()
         arnormal = Nothing
+        pctbox.Image.Dispose()
+        pctbox1.Image.Dispose()
+        abtFrame.Dispose()
         abtFrame = Nothing
         lblWeb = Nothing
 
         If Varie.cl = 1 Or Varie.cl = -1 Then
 
             RemoveHandler motsmall.Click, AddressOf serial
+            motsmall.Font.Dispose()
             motsmall = Nothing
 
         End If
 
+        StremResourceAbout.Close()
+        streamResourceAbout1.Close()
         pctbox = Nothing
         StremResourceAbout = Nothing
         frmPtr = Nothing
@@ -768,7 +772,7 @@ Friend Class ToggleControlDesigner
         setKey(Keys.Enter)
         setLanguage(Toggle.LocalLanguage.English)
         setAppearance(New ToggleAppearance(System.Drawing.Color.DarkGray, True, System.Drawing.Color.Gray, System.Drawing.Color.Red, System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal, System.Drawing.Color.Red, System.Drawing.Color.Lime, False))
-        sender.refresh()
+        Me.Control.Refresh()
 
     End Sub
 #End Region
