@@ -26,7 +26,7 @@ Namespace DraleVik
     Private codice As New TextBox
 
     'Shell function
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     ''' <summary>
     ''' The verbs are rebuilt on every read, so captions follow the control's current Language. The
@@ -110,7 +110,6 @@ Namespace DraleVik
         ' If the resource name does not match an embedded resource, GetManifestResourceStream
         ' returns Nothing and the Bitmap constructor throws.
         pBox.Image = New System.Drawing.Bitmap(r)
-        r.Close()
         frmObj.Controls.Add(pBox)
         ' frmPtr must be set before the dialog opens. The picture and logo click handlers receive
         ' their own control as sender and can reach the form only through this field.
@@ -127,7 +126,6 @@ Namespace DraleVik
         lBox.Left = 280
         lBox.Image = New System.Drawing.Bitmap(e33)
         lBox.Refresh()
-        e33.Close()
         frmObj.Controls.Add(lBox)
         AddHandler lBox.Click, AddressOf ClosFrmLogo
 
@@ -174,6 +172,11 @@ Namespace DraleVik
         RemoveHandler pBox.Click, AddressOf ClosFrmPicture
         RemoveHandler lBox.Click, AddressOf ClosFrmLogo
         RemoveHandler lb.Click, AddressOf lbClick
+        pBox.Image.Dispose()
+        lBox.Image.Dispose()
+        frmObj.Dispose()
+        r.Close()
+        e33.Close()
         ' f is disposed only after ShowDialog returns, because lb draws with it while the box is
         ' open.
         f.Dispose()
@@ -185,6 +188,7 @@ Namespace DraleVik
         ' when its handler is removed.
         If cl = 1 Or cl = -1 Then
             RemoveHandler lz.Click, AddressOf lbWebClick
+            lz.Font.Dispose()
             lz = Nothing
         End If
 
@@ -665,6 +669,7 @@ Namespace DraleVik
             cancel = Nothing
             f.Dispose()
             f = Nothing
+            frm.Dispose()
             frm = Nothing
             ' formObj is cleared only after ShowDialog returns, so no button handler can run while
             ' it is Nothing.
@@ -1105,7 +1110,7 @@ Namespace DraleVik
         SetDarkColor(Color.Black)
         SetBaseColor(Color.Gray)
 
-        sender.refresh()
+        Me.Control.Refresh()
 
     End Sub
 
