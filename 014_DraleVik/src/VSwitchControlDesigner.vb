@@ -11,7 +11,7 @@ Friend Class VSwitchControlDesigner
     Dim Version As LinkLabel
     Dim frmIC As Form
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" _
-    (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     Public Overrides ReadOnly Property Verbs() As System.ComponentModel.Design.DesignerVerbCollection
         Get
@@ -65,7 +65,9 @@ Friend Class VSwitchControlDesigner
             .Height = 350
             .Top = 1
             .Left = 1
-            .Image = New Bitmap(Str)
+            Using Tmp As New Bitmap(Str)
+                .Image = New Bitmap(Tmp)
+            End Using
         End With
         Str.Close()
         About.Controls.Add(PictureB)
@@ -133,6 +135,9 @@ Friend Class VSwitchControlDesigner
         RemoveHandler PictureB.Click, AddressOf chiudi
         RemoveHandler PictB.Click, AddressOf chiudi2
         RemoveHandler Mail.Click, AddressOf CliccaSuVersion
+        PictureB.Image.Dispose() : PictB.Image.Dispose()
+        If Varie.cl = 1 Or Varie.cl = -1 Then Version.Font.Dispose()
+        About.Dispose()
         Ang.Dispose() : Ang = Nothing
         About = Nothing : Mail = Nothing
         If Varie.cl = 1 Or Varie.cl = -1 Then
@@ -415,6 +420,7 @@ Friend Class VSwitchControlDesigner
         RemoveHandler Acq.Click, AddressOf CliccaAcq
         RemoveHandler Canc.Click, AddressOf CliccaCanc
         TxtUtente = Nothing : TxtCodice = Nothing : OK = Nothing : Acq = Nothing
+        IC.Dispose()
         Canc = Nothing : font1.Dispose() : font1 = Nothing : IC = Nothing : frmIC = Nothing
     End Sub
 
