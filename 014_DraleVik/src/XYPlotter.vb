@@ -286,11 +286,13 @@ Public Class XYPlotter
                     nX = CType(Me.Appearance.Ox + (Math.Log10(Points(i).X) * UnitXSize), Single)
                     nY = CType(Me.Appearance.Oy - (Math.Log10(Points(i).Y) * UnitYSize), Single)
                 Else
-                    ' Non-positive input has no logarithm. A modal message box is shown for each
-                    ' such point, and the loop carries on with the remaining points instead of
+                    ' Non-positive input has no logarithm. A modal message box is shown, and
+                    ' Points is set to Nothing so the caller stores no shape, instead of
                     ' throwing.
                     Beep()
                     MsgBox("CoordinatesType = Coordinates.Logarithmic:    Points(i).X<=0 or Points(i).Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                    Points = Nothing
+                    Exit Sub
                 End If
             ElseIf CoordinatesType = Coordinates.Log10X Then
                 If Points(i).X > 0 Then
@@ -299,6 +301,8 @@ Public Class XYPlotter
                 Else
                     Beep()
                     MsgBox("CoordinatesType = Coordinates.Log10X:     Points(i).X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                    Points = Nothing
+                    Exit Sub
                 End If
             ElseIf CoordinatesType = Coordinates.Log10Y Then
                 If Points(i).Y > 0 Then
@@ -307,6 +311,8 @@ Public Class XYPlotter
                 Else
                     Beep()
                     MsgBox("CoordinatesType = Coordinates.Log10Y:    Points(i).Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                    Points = Nothing
+                    Exit Sub
                 End If
             ElseIf CoordinatesType = Coordinates.Polar Then
                 ' In polar mode X is the radius and Y the angle in radians, counterclockwise on
@@ -381,6 +387,7 @@ Public Class XYPlotter
     ''' </summary>
     Public Sub DrawSpline(ByVal Points() As PointF, ByVal Color As Color, ByVal tension As Single)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_Splines) Then
             ReDim m_Splines(0)
         Else
@@ -394,6 +401,7 @@ Public Class XYPlotter
     End Sub
     Public Sub DrawClosedSpline(ByVal Points() As PointF, ByVal Color As Color, ByVal tension As Single)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_ClosedSplines) Then
             ReDim m_ClosedSplines(0)
         Else
@@ -406,6 +414,7 @@ Public Class XYPlotter
     End Sub
     Public Sub DrawLines(ByVal Points() As PointF, ByVal Color As Color)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_Lines) Then
             ReDim m_Lines(0)
         Else
@@ -430,6 +439,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic: rect.X<=0 or rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If rect.X > 0 Then
@@ -438,6 +448,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X: rect.X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10Y Then
             If rect.Y > 0 Then
@@ -446,6 +457,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y: rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Polar Then
             xN = CType(Me.Appearance.Ox + (rect.X * Math.Cos(rect.Y) * UnitXSize), Single)
@@ -483,6 +495,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic: rect.X<=0 or rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If rect.X > 0 Then
@@ -491,6 +504,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X: rect.X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10Y Then
             If rect.Y > 0 Then
@@ -499,6 +513,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y: rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Polar Then
             xN = CType(Me.Appearance.Ox + (rect.X * Math.Cos(rect.Y) * UnitXSize), Single)
@@ -533,6 +548,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic: rect.X<=0 or rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If rect.X > 0 Then
@@ -541,6 +557,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X: rect.X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10Y Then
             If rect.Y > 0 Then
@@ -549,6 +566,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y: rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Polar Then
             xN = CType(Me.Appearance.Ox + (rect.X * Math.Cos(rect.Y) * UnitXSize), Single)
@@ -574,6 +592,7 @@ Public Class XYPlotter
     End Sub
     Public Sub DrawPolygon(ByVal Points() As PointF, ByVal color As Color)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_Polygons) Then
             ReDim m_Polygons(0)
         Else
@@ -590,7 +609,9 @@ Public Class XYPlotter
     ''' is stored, so reusing it afterwards changes what is painted.
     ''' </summary>
     Public Sub DrawPath(ByVal Path As GraphicsPath, ByVal color As Color)
-        Path.Transform(New Matrix(CType(UnitXSize, Single), 0, 0, -UnitYSize, Me.Appearance.Ox, Me.Appearance.Oy))
+        Dim m As New Matrix(CType(UnitXSize, Single), 0, 0, -UnitYSize, Me.Appearance.Ox, Me.Appearance.Oy)
+        Path.Transform(m)
+        m.Dispose()
         If IsNothing(m_Paths) Then
             ReDim m_Paths(0)
         Else
@@ -700,6 +721,7 @@ Public Class XYPlotter
     End Sub
     Public Sub FillPolygon(ByVal Points() As PointF, ByVal Color As Color)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_FilledPolygons) Then
             ReDim m_FilledPolygons(0)
         Else
@@ -710,7 +732,9 @@ Public Class XYPlotter
         Me.Invalidate()
     End Sub
     Public Sub FillPath(ByVal Path As GraphicsPath, ByVal color As Color)
-        Path.Transform(New Matrix(CType(UnitXSize, Single), 0, 0, -UnitYSize, Me.Appearance.Ox, Me.Appearance.Oy))
+        Dim m As New Matrix(CType(UnitXSize, Single), 0, 0, -UnitYSize, Me.Appearance.Ox, Me.Appearance.Oy)
+        Path.Transform(m)
+        m.Dispose()
         If IsNothing(m_FilledPaths) Then
             ReDim m_FilledPaths(0)
         Else
@@ -725,6 +749,7 @@ Public Class XYPlotter
     ''' </summary>
     Public Sub FillClosedSpline(ByVal Points() As PointF, ByVal Color As Color, ByVal tension As Single)
         ConvertPoints(Points)
+        If IsNothing(Points) Then Exit Sub
         If IsNothing(m_FilledClosedSplines) Then
             ReDim m_FilledClosedSplines(0)
         Else
@@ -749,6 +774,7 @@ Public Class XYPlotter
         r = Me.ClientRectangle
         g = Graphics.FromImage(bmp)
         eg = New PaintEventArgs(g, New Rectangle(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height))
+        Try
         ' The background goes first so the chart drawn by InvokePaint lands on top of it.
         InvokePaintBackground(Me, eg)
         InvokePaint(Me, eg)
@@ -776,9 +802,11 @@ Public Class XYPlotter
             ' MemoryBmp is written with the .Bmp extension too.
             bmp.Save(FileName & ".Bmp", ImageFormat)
         End If
+        Finally
         g.Dispose()
         bmp.Dispose()
         eg.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -800,7 +828,9 @@ Public Class XYPlotter
         m_FilledPolygons = Nothing
         m_FilledPaths = Nothing
         m_FilledClosedSplines = Nothing
-        Me.CreateGraphics.Clear(Me.BackColor)
+        Dim g As Graphics = Me.CreateGraphics
+        g.Clear(Me.BackColor)
+        g.Dispose()
         Me.Invalidate()
     End Sub
 
