@@ -20,7 +20,7 @@ Namespace DraleVik
     ''' nShowCmd takes the standard Win32 show values: 1 shows the window normally and 5 shows it as
     ''' is. The return value is not used by any caller here.
     ''' </summary>
-    Public Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
     ''' <summary>
     ''' The collection is rebuilt on every read. The menu therefore follows the current Language and
     ''' Cl each time the host asks for it.
@@ -102,7 +102,6 @@ Namespace DraleVik
             .Left = 1
             .Image = New Bitmap(str)
         End With
-        str.Close()
         ' Aggiungo il PictureBox al form per mezzo di ritorno chiamata
         frmX.Controls.Add(imgPictureBox)
         ' Faccio puntare l'handle al form appena creato
@@ -124,7 +123,6 @@ Namespace DraleVik
             .Image = New Bitmap(str1)
             .Refresh()
         End With
-        str1.Close()
         ' Aggiungo il PictureBox al form per mezzo di ritorno chiamata
         frmX.Controls.Add(LogoPictureBox)
         ' Aggiungo all'PictureBox l'evento che mi farà chiudere,al click
@@ -190,6 +188,11 @@ Namespace DraleVik
         RemoveHandler imgPictureBox.Click, AddressOf imgPictureBox_Click
         RemoveHandler LogoPictureBox.Click, AddressOf LogoPictureBox_Click
         RemoveHandler LinkLabel.Click, AddressOf LinkLabel_Click
+        imgPictureBox.Image.Dispose()
+        LogoPictureBox.Image.Dispose()
+        frmX.Dispose()
+        str.Close()
+        str1.Close()
         ' The font is disposed only after the form has closed, because the link label draws with
         ' it while the form is shown.
         myfont.Dispose()
@@ -201,6 +204,7 @@ Namespace DraleVik
         ' tests agree.
         If cl = 1 Or cl = -1 Then
             RemoveHandler URL.Click, AddressOf l_Click
+            URL.Font.Dispose()
             URL = Nothing
         End If
         imgPictureBox = Nothing
@@ -958,7 +962,7 @@ Namespace DraleVik
         SetUnitYSize(1)
         SetForeColor(Color.White)
         ' Refresh the control
-        sender.refresh()
+        ctrl.Refresh()
     End Sub
 
 End Class
