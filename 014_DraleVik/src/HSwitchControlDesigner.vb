@@ -13,7 +13,7 @@ Friend Class HSwitchControlDesigner
     Private registerForm As Form
     Private userNameBox As New TextBox
     Private codeBox As New TextBox
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get
             Dim ProDef As String 'variabile per settare le proprieta di default

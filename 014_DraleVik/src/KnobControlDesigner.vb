@@ -45,7 +45,7 @@ Namespace DraleVik
     Private frmPwd As Form
     Private txtUser As TextBox = New TextBox
     Private txtRegCode As TextBox = New TextBox
-    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+    Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get

@@ -62,7 +62,7 @@ Namespace DraleVik
      Alias "ShellExecuteA" (ByVal hwnd As IntPtr, _
      ByVal lpOperation As String, ByVal lpFile As String, _
      ByVal lpParameters As String, ByVal lpDirectory As String, _
-     ByVal nShowCmd As Long) As Long
+     ByVal nShowCmd As Integer) As Long
 
   ''' <summary>
   ''' Rebuilt on every read, so the captions follow the control's current Language and the

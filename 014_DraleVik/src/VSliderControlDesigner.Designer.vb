@@ -53,7 +53,7 @@ Friend Class VSliderControlDesigner
     ByVal lpFile As String, _
     ByVal lpParameters As String, _
     ByVal lpDirectory As String, _
-    ByVal nShowCmd As Long) As Long
+    ByVal nShowCmd As Integer) As Long
 
     Public Overrides ReadOnly Property Verbs() As System.ComponentModel.Design.DesignerVerbCollection
         Get
