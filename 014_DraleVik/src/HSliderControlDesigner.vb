@@ -1141,7 +1141,7 @@ Namespace DraleVik
         Chg_Font(New Font(FontFamily.GenericSansSerif, 10, FontStyle.Regular, GraphicsUnit.Point))
 
         'refresh del slider
-        sender.Refresh()
+        Control.Refresh()
 
     End Sub
     ''' <summary>

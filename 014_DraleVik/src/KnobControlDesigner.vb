@@ -175,7 +175,7 @@ Namespace DraleVik
             pth.Dispose()
             Control.Region = CtrlRegion
             SetProp(False) : End If
-        sender.Refresh()
+        Control.Refresh()
     End Sub
 
     Sub nud_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -899,7 +899,7 @@ Namespace DraleVik
    Me.txtBackColor(Drawing.Color.Transparent)
 
    '
-   sender.refresh()
+   Control.Refresh()
 
   End Sub
 

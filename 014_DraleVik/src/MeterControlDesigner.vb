@@ -144,7 +144,7 @@ Friend Class MeterControlDesigner
             meterTarget.Region = rg
             changeAppearance(False)
         End If
-        sender.Refresh()
+        Control.Refresh()
     End Sub
     Public Sub InitProperties(ByVal sender As Object, ByVal e As System.EventArgs)
         Varie.IniziaProprieta = True

@@ -669,7 +669,7 @@ Partial Friend Class ShapeControlDesigner
         SetHatchColor(New HatchOptions(False, Color.Red, Color.Green, Drawing2D.HatchStyle.BackwardDiagonal))
         SetTextColor(New TextOptions(False, "", New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Pixel), Color.Black, ContentAlignment.MiddleCenter))
         SetTextureBordo(New TextureOptions(False, Nothing))
-        sender.refresh()
+        Control.Refresh()
     End Sub
 
 End Class

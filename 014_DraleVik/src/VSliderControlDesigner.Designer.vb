@@ -744,7 +744,7 @@ Friend Class VSliderControlDesigner
         SetBackColor(Color.Transparent)
 
         SetFont(New Font(FontFamily.GenericSansSerif, 10, FontStyle.Regular, GraphicsUnit.Pixel))
-        sender.refresh()
+        Control.Refresh()
     End Sub
 
     Public Sub InitProperties(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -672,7 +672,7 @@ Friend Class VSwitchControlDesigner
         In2(True)
         Imp1(New VSwitchColorOptions(Color.Black, Color.White, Color.FromArgb(255, 206, 211, 213), Color.FromArgb(255, 236, 236, 236), Color.White, Color.FromArgb(255, 248, 248, 248), Color.White))
         textp1(New TextOptionsVS(Color.Black, Color.Black, "I", "O", New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point)))
-        sender.refresh()
+        Control.Refresh()
     End Sub
 
 
