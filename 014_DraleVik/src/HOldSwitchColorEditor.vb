@@ -111,6 +111,7 @@ Namespace DraleVik
             Dim g As Graphics = e.Graphics
             Dim br As New SolidBrush(CType(e.Value, Color))
             g.FillRectangle(br, e.Bounds)
+            br.Dispose()
         End Sub
     End Class
 End Namespace

@@ -493,6 +493,7 @@ Public Class HSliderColorEditor
         Dim g As Graphics = e.Graphics
         Dim b As New SolidBrush(CType(e.Value, Color))
         g.FillRectangle(b, e.Bounds)
+        b.Dispose()
     End Sub
 
 #End Region

@@ -66,6 +66,7 @@ Public Class KnobColorEditor
         Dim g As Graphics = e.Graphics
         Dim b As New SolidBrush(CType(e.Value, System.Drawing.Color))
         g.FillRectangle(b, e.Bounds)
+        b.Dispose()
     End Sub
 
 End Class

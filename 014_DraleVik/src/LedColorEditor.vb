@@ -70,6 +70,7 @@ Public Class LedColorEditor
       Dim blackbrush As New SolidBrush(DirectCast(e.Value, Drawing.Color))
       ' The swatch fills the preview box the grid gives with the current colour.
       g.FillRectangle(blackbrush, e.Bounds)
+      blackbrush.Dispose()
    End Sub
 
 End Class

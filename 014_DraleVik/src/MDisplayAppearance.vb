@@ -245,6 +245,7 @@ Public Class MDisplayColorEditor : Inherits UITypeEditor
         ' Paints a swatch of the current colour in the property grid.
         Dim SB As SolidBrush = New SolidBrush(CType(e.Value, Color))
         g.FillRectangle(SB, e.Bounds)
+        SB.Dispose()
     End Sub
 End Class
 #End Region

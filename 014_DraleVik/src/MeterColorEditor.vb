@@ -82,6 +82,7 @@ Namespace DraleVik
             Dim g As Graphics = e.Graphics
             Dim b As New SolidBrush(e.Value)
             g.FillRectangle(b, e.Bounds)
+            b.Dispose()
         End Sub
 
     End Class
