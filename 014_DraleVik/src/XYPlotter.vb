@@ -344,6 +344,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic:    X<=0 or Y<=0", MsgBoxStyle.Critical, "XYPlotter - DrawPoint")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If x > 0 Then
@@ -351,6 +352,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X:    X<=0", MsgBoxStyle.Critical, "XYPlotter - DrawPoint")
+                Exit Sub
             End If
             yN = y * UnitYSize
         ElseIf CoordinatesType = Coordinates.Log10Y Then
@@ -360,6 +362,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y:    Y<=0", MsgBoxStyle.Critical, "XYPlotter - DrawPoint")
+                Exit Sub
             End If
         Else
             xN = x * UnitXSize
@@ -633,6 +636,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic: rect.X<=0 or rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If rect.X > 0 Then
@@ -641,6 +645,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X: rect.X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10Y Then
             If rect.Y > 0 Then
@@ -649,6 +654,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y: rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Polar Then
             xN = CType(Me.Appearance.Ox + (rect.X * Math.Cos(rect.Y) * UnitXSize), Single)
@@ -682,6 +688,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Logarithmic: rect.X<=0 or rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10X Then
             If rect.X > 0 Then
@@ -690,6 +697,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10X: rect.X<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Log10Y Then
             If rect.Y > 0 Then
@@ -698,6 +706,7 @@ Public Class XYPlotter
             Else
                 Beep()
                 MsgBox("CoordinatesType = Coordinates.Log10Y: rect.Y<=0", MsgBoxStyle.Critical, "XYPlotter")
+                Exit Sub
             End If
         ElseIf CoordinatesType = Coordinates.Polar Then
             xN = CType(Me.Appearance.Ox + (rect.X * Math.Cos(rect.Y) * UnitXSize), Single)
