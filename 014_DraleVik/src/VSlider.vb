@@ -932,8 +932,7 @@ err_:
 
             Else
 
-                ' Without a CursorImage, a localized message box is shown instead. This runs
-                ' during painting, so the box appears on each repaint until an image is set.
+                ' Without a CursorImage, a localized message is drawn at the top left instead.
                 ' Lingua 1 picks the Italian resources, 2 the Chinese ones, and any other value
                 ' English.
                 Dim aaaa As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
@@ -946,7 +945,9 @@ err_:
                 End If
                 Dim resourceManager As New ResourceManager(resourceNamespace, aaaa)
                 Dim QuestoProblema As String = resourceManager.GetString("CursorImage_Error")
-                MsgBox(QuestoProblema, MsgBoxStyle.Critical, "Error")
+                Dim pennello As New SolidBrush(Me.ForeColor)
+                e.DrawString(QuestoProblema, Me.Font, pennello, 0, 0)
+                pennello.Dispose()
 
 
             End If
