@@ -83,7 +83,6 @@ Namespace DraleVik
         picLogo.Left = 280
         picLogo.Image = New Bitmap(Flog)
         picLogo.Refresh()
-        Flog.Close()
         frm.Controls.Add(picLogo)
         AddHandler picLogo.Click, AddressOf frmAboutTGLOSECL3
 
@@ -124,6 +123,9 @@ Namespace DraleVik
 
         Cback.Dispose()
         Cback = Nothing
+        lb1.Image.Dispose()
+        picLogo.Image.Dispose()
+        frm.Dispose()
         frm = Nothing
         lb = Nothing
         If cl = 1 Or cl = -1 Then
@@ -132,6 +134,7 @@ Namespace DraleVik
         End If
         lb1 = Nothing
         FileLogo.Close()
+        Flog.Close()
         FileLogo = Nothing
         frmPtr = Nothing
     End Sub
@@ -454,6 +457,7 @@ Namespace DraleVik
         cancel = Nothing
         cb.Dispose()
         cb = Nothing
+        frm.Dispose()
         frm = Nothing
         frmRegistration = Nothing
     End Sub

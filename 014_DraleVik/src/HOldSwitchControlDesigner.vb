@@ -464,6 +464,7 @@ Friend Class HOldSwitchControlDesigner
         btnCancel = Nothing
         fnti.Dispose()
         fnti = Nothing
+        frm.Dispose()
         frm = Nothing
         frmReg = Nothing
     End Sub

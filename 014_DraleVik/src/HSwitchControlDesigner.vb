@@ -73,7 +73,6 @@ Friend Class HSwitchControlDesigner
         pic.Width = 250 : pic.Height = 350 : pic.Top = 1
         pic.Left = 1
         pic.Image = New Bitmap(s)
-        s.Close()
         frm.Controls.Add(pic)
         frmPtr = frm
         AddHandler pic.Click, AddressOf frmAbout1_chiqiu
@@ -88,7 +87,6 @@ Friend Class HSwitchControlDesigner
         pic1.Left = 280
         pic1.Image = New Bitmap(s1)
         pic1.Refresh()
-        s1.Close()
         frm.Controls.Add(pic1)
         AddHandler pic1.Click, AddressOf frmAbout2_chiqiu
         '-----------------------------------------------------------------------------------------------1
@@ -137,9 +135,11 @@ Friend Class HSwitchControlDesigner
         RemoveHandler aux1.Click, AddressOf auxclack
 
         f1.Dispose() : f1 = Nothing
+        pic.Image.Dispose() : pic1.Image.Dispose() : frm.Dispose() : s.Close() : s1.Close()
         frm = Nothing : aux1 = Nothing
         If cl = 1 Or cl = -1 Then
             RemoveHandler siteLink.Click, AddressOf auxclack1
+            siteLink.Font.Dispose()
             siteLink = Nothing
         End If
         pic = Nothing : s = Nothing : frmPtr = Nothing
@@ -413,7 +413,7 @@ Friend Class HSwitchControlDesigner
 
         userNameBox = Nothing : codeBox = Nothing : lk1 = Nothing
         lnk = Nothing : lnb = Nothing : sl.Dispose()
-        sl = Nothing : frm = Nothing : registerForm = Nothing
+        sl = Nothing : frm.Dispose() : frm = Nothing : registerForm = Nothing
 
     End Sub
     Private Sub PaintAll1(ByVal frm As Object, ByVal e As PaintEventArgs)

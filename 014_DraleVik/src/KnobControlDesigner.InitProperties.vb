@@ -107,6 +107,7 @@ Partial Friend Class KnobControlDesigner
         SetProp(CByte(_Contr.Language))
         SetProp(_Contr.BackgroundTransparent)
         _Contr.Refresh()
+        frm.Dispose()
     End Sub
 
     ' A caption and its editor in column col (0 or 1), row r of the set-up form.

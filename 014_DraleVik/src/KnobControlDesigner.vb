@@ -517,7 +517,9 @@ Namespace DraleVik
         fr = System.Reflection.Assembly.GetExecutingAssembly
         frA = fr.GetManifestResourceStream("DraleVik.About.gif")
         PictureBox.Width = 250 : PictureBox.Height = 350 : PictureBox.Top = 1 : PictureBox.Left = 1
-        PictureBox.Image = New System.Drawing.Bitmap(frA)
+        Using gif As New System.Drawing.Bitmap(frA)
+            PictureBox.Image = New System.Drawing.Bitmap(gif)
+        End Using
         frA.Close()
         frm.Controls.Add(PictureBox)
         frmPtr = frm
@@ -526,7 +528,9 @@ Namespace DraleVik
         frA = fr.GetManifestResourceStream("DraleVik.Logo.gif")
         Logo.Width = 46 : Logo.Height = 45 : Logo.Top = 35
         Logo.Left = 280
-        Logo.Image = New System.Drawing.Bitmap(frA)
+        Using gif As New System.Drawing.Bitmap(frA)
+            Logo.Image = New System.Drawing.Bitmap(gif)
+        End Using
         Logo.Refresh()
 
         frA.Close()
@@ -567,10 +571,14 @@ Namespace DraleVik
         RemoveHandler llAbout.Click, AddressOf LinkAbout_Click
         llfn.Dispose()
         llfn = Nothing
+        PictureBox.Image.Dispose()
+        Logo.Image.Dispose()
+        frm.Dispose()
         frm = Nothing
         llAbout = Nothing
         If cl = 1 Or cl = -1 Then
             RemoveHandler llTr.Click, AddressOf LinkSito_Click
+            llTr.Font.Dispose()
             llTr = Nothing
         End If
         PictureBox = Nothing
@@ -834,6 +842,7 @@ Namespace DraleVik
         bottone2 = Nothing
         fnt.Dispose()
         fnt = Nothing
+        frm.Dispose()
         frm = Nothing
         frmPwd = Nothing
     End Sub

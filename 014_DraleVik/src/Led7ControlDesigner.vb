@@ -142,7 +142,6 @@ Namespace DraleVik
    PicBox.Top = 1
    PicBox.Left = 1
    PicBox.Image = New Bitmap(ResourceStream)
-   ResourceStream.Close()
    frmInfo.Controls.Add(PicBox)
    ' Must be set before ShowDialog, because the picture handlers close the form through it.
    frmPtr = frmInfo
@@ -157,7 +156,6 @@ Namespace DraleVik
    PicLogo.Left = 280
    PicLogo.Image = New Bitmap(ResourceStream2)
    PicLogo.Refresh()
-   ResourceStream2.Close()
    frmInfo.Controls.Add(PicLogo)
    AddHandler PicLogo.Click, AddressOf frmLogoClick
 
@@ -201,12 +199,16 @@ Namespace DraleVik
    RemoveHandler lblInfo.Click, AddressOf frmInfoClick4
 
    fnt.Dispose() : fnt = Nothing
+   PicBox.Image.Dispose() : PicLogo.Image.Dispose()
+   frmInfo.Dispose()
+   ResourceStream.Close() : ResourceStream2.Close()
    frmInfo = Nothing
    lblInfo = Nothing
 
    ' Same condition as at creation, so lblAbout2 is only touched when it was built.
    If Varie.cl = 1 Or Varie.cl = -1 Then
     RemoveHandler lblAbout2.Click, AddressOf frmInfoClick3
+    lblAbout2.Font.Dispose()
     lblAbout2 = Nothing
    End If
    '
@@ -550,6 +552,7 @@ Namespace DraleVik
    btnCancella = Nothing
    font1.Dispose()
    font1 = Nothing
+   frmCodice.Dispose()
    frmCodice = Nothing
    frmWho = Nothing
 
@@ -1260,7 +1263,6 @@ Namespace DraleVik
    RemoveHandler w.MouseUp, New System.Windows.Forms.MouseEventHandler(AddressOf Me.txtImageClick)
    RemoveHandler w.KeyDown, New KeyEventHandler(AddressOf Me.txtImageKeyDown)
    RemoveHandler w.KeyUp, New KeyEventHandler(AddressOf Me.txtKeyUp)
-   frm = Nothing
    '
    'Reimpostazione di un controllo con le proprieta nuove
    '
@@ -1270,6 +1272,8 @@ Namespace DraleVik
    txtLanguage(ctlTemp.Language)
    txtBackgroundTransparent(ctlTemp.BackgroundTransparent)
    ctlTemp.Refresh()
+   frm.Dispose()
+   frm = Nothing
    '
    ctl = Nothing
    '

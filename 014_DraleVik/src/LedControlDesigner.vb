@@ -654,7 +654,6 @@ Namespace DraleVik
             txt.Left = 1
 
             txt.Image = New Bitmap(stream1)
-            stream1.Close()
             aboutFrm.Controls.Add(txt)
 
             frmPtr = aboutFrm
@@ -671,7 +670,6 @@ Namespace DraleVik
             img.Left = 280
             img.Image = New Bitmap(stream)
             img.Refresh()
-            stream.Close()
             aboutFrm.Controls.Add(img)
             AddHandler img.Click, AddressOf Me.LogoClick
 
@@ -723,6 +721,8 @@ Namespace DraleVik
             txt.Image.Dispose()
             img.Image.Dispose()
             aboutFrm.Dispose()
+            stream1.Close()
+            stream.Close()
             aboutFrm = Nothing
             lb = Nothing
 
@@ -864,6 +864,7 @@ Namespace DraleVik
             cancelButton = Nothing
             theFont.Dispose()
             theFont = Nothing
+            fr.Dispose()
             fr = Nothing
             registerForm = Nothing
         End Sub

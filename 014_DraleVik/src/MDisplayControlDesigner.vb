@@ -526,6 +526,7 @@ Namespace DraleVik
             btnCancel = Nothing
             myFont.Dispose()
             myFont = Nothing
+            regForm.Dispose()
             regForm = Nothing
             Me.frmRegister = Nothing
         End Sub

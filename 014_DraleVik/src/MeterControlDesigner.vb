@@ -1091,6 +1091,7 @@ Friend Class MeterControlDesigner
         RemoveHandler S1.MouseMove, AddressOf frm_MouseMove
         RemoveHandler S1.KeyDown, AddressOf frm_KeyDown
 
+        frm.Dispose()
         frm = Nothing
 
         changeAppearance(S.Appearance)
@@ -1750,7 +1751,9 @@ Friend Class MeterControlDesigner
         myPictureBox1.Height = 350
         myPictureBox1.Top = 1
         myPictureBox1.Left = 1
-        myPictureBox1.Image = New System.Drawing.Bitmap(myStream)
+        Using gif As New System.Drawing.Bitmap(myStream)
+            myPictureBox1.Image = New System.Drawing.Bitmap(gif)
+        End Using
         myStream.Close()
         form.Controls.Add(myPictureBox1)
         frmPtr = form
@@ -1764,7 +1767,9 @@ Friend Class MeterControlDesigner
         logoB.Height = 45
         logoB.Top = 35
         logoB.Left = 280
-        logoB.Image = New System.Drawing.Bitmap(myStream)
+        Using gif As New System.Drawing.Bitmap(myStream)
+            logoB.Image = New System.Drawing.Bitmap(gif)
+        End Using
         logoB.Refresh()
         myStream.Close()
         form.Controls.Add(logoB)
@@ -1810,11 +1815,15 @@ Friend Class MeterControlDesigner
         RemoveHandler LinkAbout.Click, AddressOf frmAbous_LinkAbout_Click
         f.Dispose()
         f = Nothing
+        myPictureBox1.Image.Dispose()
+        logoB.Image.Dispose()
+        form.Dispose()
         form = Nothing
         LinkAbout = Nothing
 
         If (cl = 1) Or (cl = -1) Then
             RemoveHandler lnkSite.Click, AddressOf frmdaytospend_LinkAbout_Click
+            lnkSite.Font.Dispose()
             lnkSite = Nothing
         End If
 
@@ -2118,6 +2127,7 @@ Friend Class MeterControlDesigner
         Z0 = Nothing
         f0.Dispose()
         f0 = Nothing
+        frm.Dispose()
         frm = Nothing
         frmvecchio = Nothing
     End Sub

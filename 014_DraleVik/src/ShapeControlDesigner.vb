@@ -420,6 +420,7 @@ Partial Friend Class ShapeControlDesigner
         BtnCancel = Nothing
         FontGenerico.Dispose()
         FontGenerico = Nothing
+        FrmInserimentoCodice.Dispose()
         FrmInserimentoCodice = Nothing
         frmRegister = Nothing
     End Sub

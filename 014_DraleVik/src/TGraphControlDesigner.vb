@@ -99,7 +99,9 @@ Friend Class TGraphControlDesigner
         PictureBox2.Height = 45
         PictureBox2.Top = 35
         PictureBox2.Left = 280
-        PictureBox2.Image() = New Bitmap(myStream2)
+        Dim tmpBmp2 As New Bitmap(myStream2)
+        PictureBox2.Image() = New Bitmap(tmpBmp2)
+        tmpBmp2.Dispose()
         PictureBox2.Refresh()
         myStream2.Close()
         frm.Controls.Add(PictureBox2)
@@ -559,6 +561,7 @@ Friend Class TGraphControlDesigner
         ButtonCancel = Nothing
         fonts.Dispose()
         fonts = Nothing
+        frm.Dispose()
         frm = Nothing
         frmSet = Nothing
     End Sub

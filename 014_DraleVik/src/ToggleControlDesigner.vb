@@ -549,6 +549,7 @@ Friend Class ToggleControlDesigner
         no_button = Nothing
         font1.Dispose()
         font1 = Nothing
+        farm1.Dispose()
         farm1 = Nothing
         frmInsert = Nothing
     End Sub

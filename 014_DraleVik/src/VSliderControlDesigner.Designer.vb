@@ -107,7 +107,6 @@ Friend Class VSliderControlDesigner
         pb.Top = 1
         pb.Left = 1
         pb.Image = New System.Drawing.Bitmap(stream)
-        stream.Close()
         frm.Controls.Add(pb)
         frmPtr = frm
         AddHandler pb.Click, AddressOf pbClick
@@ -120,7 +119,6 @@ Friend Class VSliderControlDesigner
         pb1.Left = 280
         pb1.Image = New System.Drawing.Bitmap(stream1)
         pb1.Refresh()
-        stream1.Close()
         frm.Controls.Add(pb1)
         AddHandler pb1.Click, AddressOf pbClick1
 
@@ -160,10 +158,16 @@ Friend Class VSliderControlDesigner
         RemoveHandler lnka.Click, AddressOf lnkClick
         myFont.Dispose()
         myFont = Nothing
+        pb.Image.Dispose()
+        pb1.Image.Dispose()
+        frm.Dispose()
+        stream.Close()
+        stream1.Close()
         frm = Nothing
         lnka = Nothing
         If Varie.cl = 1 Or Varie.cl = -1 Then
             RemoveHandler lnk.Click, AddressOf lnkClick1
+            lnk.Font.Dispose()
             lnk = Nothing
         End If
         pb = Nothing
@@ -470,6 +474,7 @@ Friend Class VSliderControlDesigner
         btnCancella = Nothing
         myFont1.Dispose()
         myFont1 = Nothing
+        frm.Dispose()
         frm = Nothing
         frmR = Nothing
     End Sub
@@ -1672,6 +1677,7 @@ Friend Class VSliderControlDesigner
         RemoveHandler wObj.MouseUp, AddressOf VSlider_MouseUp
         RemoveHandler wObj.KeyDown, AddressOf VSlider_KeyDown
         RemoveHandler wObj.KeyUp, AddressOf VSlider_KeyUp
+        frmI.Dispose()
         frmI = Nothing
 
         Appearence(ctl.Appearance)

@@ -88,7 +88,9 @@ Friend Class VSwitchControlDesigner
             .Height = 45
             .Top = 35
             .Left = 280
-            .Image = New Bitmap(Str2)
+            Using Tmp As New Bitmap(Str2)
+                .Image = New Bitmap(Tmp)
+            End Using
             .Refresh()
         End With
         Str2.Close()

@@ -615,6 +615,7 @@ Namespace DraleVik
         BtnExit = Nothing
         myfont.Dispose()
         myfont = Nothing
+        frmCodice.Dispose()
         frmCodice = Nothing
         frmAggiungo = Nothing
     End Sub
