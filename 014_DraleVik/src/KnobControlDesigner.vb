@@ -448,14 +448,15 @@ Namespace DraleVik
         Dim fd As New FontDialog
         fd.Font = KnobPreview.Font
         fd.ShowColor = True : fd.Color = KnobPreview.ForeColor
-        fd.ShowDialog()
-        KnobPreview.Font = fd.Font
-        KnobPreview.ForeColor = fd.Color
-        lblFontKnob.ForeColor = fd.Color
-        lblFontKnob.Text = KnobPreview.Font.Name & " - " & KnobPreview.Font.Size
+        If fd.ShowDialog() = DialogResult.OK Then
+            KnobPreview.Font = fd.Font
+            KnobPreview.ForeColor = fd.Color
+            lblFontKnob.ForeColor = fd.Color
+            lblFontKnob.Text = KnobPreview.Font.Name & " - " & KnobPreview.Font.Size
 
-        SetProp(New Font(fd.Font.Name, fd.Font.Size))
-        SetProp(fd.Color)
+            SetProp(New Font(fd.Font.Name, fd.Font.Size))
+            SetProp(fd.Color)
+        End If
         fd.Dispose()
         fd = Nothing
     End Sub

@@ -1484,15 +1484,16 @@ Friend Class MeterControlDesigner
         d.Font = meterPtr.Font
         d.ShowColor = True
         d.Color = meterPtr.ForeColor
-        d.ShowDialog()
-        meterPtr.Font = d.Font
-        meterPtr.ForeColor = d.Color
+        If d.ShowDialog() = DialogResult.OK Then
+            meterPtr.Font = d.Font
+            meterPtr.ForeColor = d.Color
 
-        lblFontKnob.ForeColor = d.Color
-        lblFontKnob.Text = meterPtr.Font.Name & " - " & meterPtr.Font.Size
+            lblFontKnob.ForeColor = d.Color
+            lblFontKnob.Text = meterPtr.Font.Name & " - " & meterPtr.Font.Size
 
-        changeAppearance(New System.Drawing.Font(d.Font.Name, d.Font.Size))
-        changeAppearance(d.Color)
+            changeAppearance(New System.Drawing.Font(d.Font.Name, d.Font.Size))
+            changeAppearance(d.Color)
+        End If
 
         d.Dispose()
         d = Nothing

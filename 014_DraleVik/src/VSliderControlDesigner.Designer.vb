@@ -2099,13 +2099,14 @@ Friend Class VSliderControlDesigner
         dlg.Font = oObj.Font
         dlg.ShowColor = True
         dlg.Color = oObj.ForeColor
-        dlg.ShowDialog()
-        oObj.Font = dlg.Font
-        oObj.ForeColor = dlg.Color
-        lblFontVSlider.ForeColor = dlg.Color
-        lblFontVSlider.Text = oObj.Font.Name & " - " & oObj.Font.Size
-        SetFont(New Font(dlg.Font.Name, dlg.Font.Size))
-        SetColor(dlg.Color)
+        If dlg.ShowDialog() = DialogResult.OK Then
+            oObj.Font = dlg.Font
+            oObj.ForeColor = dlg.Color
+            lblFontVSlider.ForeColor = dlg.Color
+            lblFontVSlider.Text = oObj.Font.Name & " - " & oObj.Font.Size
+            SetFont(New Font(dlg.Font.Name, dlg.Font.Size))
+            SetColor(dlg.Color)
+        End If
         dlg.Dispose()
         dlg = Nothing
     End Sub
