@@ -1682,6 +1682,7 @@ Friend Class VSliderControlDesigner
 
         Appearence(ctl.Appearance)
 
+        SetProperty(ctl.KeyInput)
         SetValues(ctl.Values)
 
         SetScaleProperties(ctl.ScaleProperties)
@@ -2232,6 +2233,7 @@ Friend Class VSliderControlDesigner
     Private Sub VSlider_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim step_val As Single
         Dim tPos As Integer
+        bKeypress = True
         step_val = nMinStepBar
         tPos = e.Y
         sender.Values.Value = (sender.Values.Max - (((tPos - sender.Appearance.OffsetFromExtremes) / step_val) * (sender.Values.Max - sender.Values.Min)))
