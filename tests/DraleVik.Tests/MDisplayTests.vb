@@ -106,6 +106,9 @@ Public Class MDisplayTests
         Dim d As MDisplay = Display("MDisplay")
         d.WordWrap = False
         Assert.True(Same(Shot(d), Shot(Display("MDisplay"))))
+        ' A second Dispose, as when a form closes over a display already disposed, throws nothing.
+        d.Dispose()
+        d.Dispose()
     End Sub
 
     <Fact>

@@ -70,6 +70,18 @@ Public Class SliderTests
         Assert.Equal(4, scrolls)
     End Sub
 
+    ' An image cursor with no image: the slider paints on, with no message box from its paint.
+    <Fact>
+    Public Sub MissingCursorImageOpensNoBoxWhilePainting()
+        Dim h As New H(), v As New V()
+        h.Appearance.CursorProperties.CursorType = DraleVik.Varie.SliderCursors.Image
+        v.Appearance.CursorProperties.CursorType = DraleVik.Varie.SliderCursors.Image
+        Assert.Equal(0, BoxesDuring(Sub()
+                                        Shot(h).Dispose()
+                                        Shot(v).Dispose()
+                                    End Sub))
+    End Sub
+
     <Fact>
     Public Sub ScaleTextFollowsUnitAndFormat()
         Dim s As New V()

@@ -13,6 +13,21 @@ Friend Module Ui
         Return bmp
     End Function
 
+    ' Runs the action while a timer closes each modal window that opens, and counts them.
+    Function BoxesDuring(ByVal action As Action) As Integer
+        Dim n As Integer
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If f.Modal Then n += 1 : f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Return n
+    End Function
+
     Function Px(ByVal c As Control, ByVal x As Integer, ByVal y As Integer) As Integer
         Using bmp As Bitmap = Shot(c)
             Return bmp.GetPixel(x, y).ToArgb()

@@ -49,6 +49,12 @@ Public Class XYPlotterTests
         Using b As Bitmap = Shot(p)
             Assert.Equal(Color.Black.ToArgb(), b.GetPixel(255, 185).ToArgb())
         End Using
+        ' A corner with no logarithm is refused with a message, and nothing is drawn.
+        p.CoordinatesType = XYPlotter.Coordinates.Log10X
+        Assert.Equal(1, BoxesDuring(Sub() p.DrawRectangle(New Rectangle(0, 5, 3, 2), Color.White)))
+        Using b As Bitmap = Shot(p)
+            Assert.Equal(0, Lit(b, 0, 0, 60, 60))
+        End Using
     End Sub
 
     <Fact>
