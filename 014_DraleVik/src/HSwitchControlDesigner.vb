@@ -64,50 +64,50 @@ Friend Class HSwitchControlDesigner
         frm.StartPosition = FormStartPosition.CenterScreen
 
         'Imposto l'immagine dell'about del controllo
-        Dim llla As System.Reflection.Assembly
-        llla = System.Reflection.Assembly.GetExecutingAssembly()
+        Dim myAssembly As System.Reflection.Assembly
+        myAssembly = System.Reflection.Assembly.GetExecutingAssembly()
         Dim strName As String = "DraleVik.About.gif" 'nome dell'immagine secondo la
         '                                               dichiarazione dei namespace immagina
-        Dim s As System.IO.Stream = llla.GetManifestResourceStream(strName)
+        Dim s As System.IO.Stream = myAssembly.GetManifestResourceStream(strName)
         Dim pic As New PictureBox
         pic.Width = 250 : pic.Height = 350 : pic.Top = 1
         pic.Left = 1
         pic.Image = New Bitmap(s)
         frm.Controls.Add(pic)
         frmPtr = frm
-        AddHandler pic.Click, AddressOf frmAbout1_chiqiu
+        AddHandler pic.Click, AddressOf pic_Click
 
 
         '-------------------------------Imposto l'immagine del logo------------------------------------1
         Dim pic1 As New System.Windows.Forms.PictureBox
         Dim strName1 As String = "DraleVik.Logo.gif" 'nome dell'immagine secondo la
         '                                               dichiarazione dei namespace immagina
-        Dim s1 As System.IO.Stream = llla.GetManifestResourceStream(strName1)
+        Dim s1 As System.IO.Stream = myAssembly.GetManifestResourceStream(strName1)
         pic1.Width = 46 : pic1.Height = 45 : pic1.Top = 35
         pic1.Left = 280
         pic1.Image = New Bitmap(s1)
         pic1.Refresh()
         frm.Controls.Add(pic1)
-        AddHandler pic1.Click, AddressOf frmAbout2_chiqiu
+        AddHandler pic1.Click, AddressOf pic1_Click
         '-----------------------------------------------------------------------------------------------1
 
-        Dim aux1 As New LinkLabel
+        Dim mailLink As New LinkLabel
 
         'Font
         Dim f1 As New Font("Microsoft Sans Serif", CSng(15.0), FontStyle.Regular, GraphicsUnit.Pixel)
-        aux1.Font = f1
-        aux1.Text = "info@dralevik.com"
-        aux1.AutoSize = True
-        aux1.Top = 190
-        aux1.Left = ((frm.Width + 265) - aux1.Width) / 2
+        mailLink.Font = f1
+        mailLink.Text = "info@dralevik.com"
+        mailLink.AutoSize = True
+        mailLink.Top = 190
+        mailLink.Left = ((frm.Width + 265) - mailLink.Width) / 2
         'Colore dei link
-        aux1.LinkColor = Color.Blue : aux1.ActiveLinkColor = Color.Red
-        frm.Controls.Add(aux1)
+        mailLink.LinkColor = Color.Blue : mailLink.ActiveLinkColor = Color.Red
+        frm.Controls.Add(mailLink)
         'Imposto gli eventi
-        AddHandler frm.Paint, AddressOf PaintAll
-        AddHandler frm.Click, AddressOf frmAbout_chiqiu
-        AddHandler frm.KeyDown, AddressOf frmAbout_chiqiu1
-        AddHandler aux1.Click, AddressOf auxclack
+        AddHandler frm.Paint, AddressOf frmAbout_Paint
+        AddHandler frm.Click, AddressOf frm_Click
+        AddHandler frm.KeyDown, AddressOf frm_KeyDown
+        AddHandler mailLink.Click, AddressOf mailLink_Click
 
         'PARTE INSERITA PER IL LINK DEL SITO------------------------------------------------------
         If cl = 1 Or cl = -1 Then
@@ -120,32 +120,32 @@ Friend Class HSwitchControlDesigner
             'Colore dei link
             siteLink.LinkColor = Color.Blue : siteLink.ActiveLinkColor = Color.Red
             'Imposto gli eventi
-            AddHandler siteLink.Click, AddressOf auxclack1
+            AddHandler siteLink.Click, AddressOf siteLink_Click
             frm.Controls.Add(siteLink)
         End If
         '----------------------------------------------------------------------------------------
 
         frm.ShowDialog()
 
-        RemoveHandler frm.Paint, AddressOf PaintAll
-        RemoveHandler frm.Click, AddressOf frmAbout_chiqiu
-        RemoveHandler frm.KeyDown, AddressOf frmAbout_chiqiu1
-        RemoveHandler pic.Click, AddressOf frmAbout1_chiqiu
-        RemoveHandler pic1.Click, AddressOf frmAbout2_chiqiu
-        RemoveHandler aux1.Click, AddressOf auxclack
+        RemoveHandler frm.Paint, AddressOf frmAbout_Paint
+        RemoveHandler frm.Click, AddressOf frm_Click
+        RemoveHandler frm.KeyDown, AddressOf frm_KeyDown
+        RemoveHandler pic.Click, AddressOf pic_Click
+        RemoveHandler pic1.Click, AddressOf pic1_Click
+        RemoveHandler mailLink.Click, AddressOf mailLink_Click
 
         f1.Dispose() : f1 = Nothing
         pic.Image.Dispose() : pic1.Image.Dispose() : frm.Dispose() : s.Close() : s1.Close()
-        frm = Nothing : aux1 = Nothing
+        frm = Nothing : mailLink = Nothing
         If cl = 1 Or cl = -1 Then
-            RemoveHandler siteLink.Click, AddressOf auxclack1
+            RemoveHandler siteLink.Click, AddressOf siteLink_Click
             siteLink.Font.Dispose()
             siteLink = Nothing
         End If
         pic = Nothing : s = Nothing : frmPtr = Nothing
 
     End Sub
-    Private Sub PaintAll(ByVal frm As Object, ByVal e As PaintEventArgs)
+    Private Sub frmAbout_Paint(ByVal frm As Object, ByVal e As PaintEventArgs)
 
         'Dichiaro e definisco il tipo di controllo a cui appartiene
         Dim sw As HSwitch
@@ -321,22 +321,22 @@ Friend Class HSwitchControlDesigner
         End If
         Return s
     End Function
-    Private Sub frmAbout_chiqiu(ByVal frm As Object, ByVal e As System.EventArgs)
+    Private Sub frm_Click(ByVal frm As Object, ByVal e As System.EventArgs)
         frm.Close() : frmPtr = Nothing
     End Sub
-    Private Sub frmAbout1_chiqiu(ByVal frm As Object, ByVal e As System.EventArgs)
+    Private Sub pic_Click(ByVal frm As Object, ByVal e As System.EventArgs)
         frmPtr.Close() : frmPtr = Nothing
     End Sub
-    Private Sub frmAbout2_chiqiu(ByVal frm As Object, ByVal e As System.EventArgs)
+    Private Sub pic1_Click(ByVal frm As Object, ByVal e As System.EventArgs)
         frmPtr.Close() : frmPtr = Nothing
     End Sub
-    Private Sub frmAbout_chiqiu1(ByVal frm As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frm_KeyDown(ByVal frm As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         frm.Close() : frmPtr = Nothing
     End Sub
-    Private Sub auxclack(ByVal frm As Object, ByVal e As System.EventArgs)
+    Private Sub mailLink_Click(ByVal frm As Object, ByVal e As System.EventArgs)
         ShellExecute(frm.Handle, "open", "mailto:info@dralevik.com?subject=Comunications on the DraleVik controls", vbNullString, vbNullString, 5)
     End Sub
-    Private Sub auxclack1(ByVal frm As Object, ByVal e As System.EventArgs)
+    Private Sub siteLink_Click(ByVal frm As Object, ByVal e As System.EventArgs)
         ShellExecute(frm.Handle, "open", "http://www.dralevik.com", vbNullString, vbNullString, 1)
     End Sub
     Public Sub InserireCodice(ByVal sender As Object, ByVal e As System.EventArgs)
