@@ -59,48 +59,48 @@ Namespace DraleVik
         frm.KeyPreview = True
         frm.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         frm.StartPosition = FormStartPosition.CenterScreen
-        Dim lb As LinkLabel
-        Dim lb1 As New PictureBox
+        Dim mailLink As LinkLabel
+        Dim picAbout As New PictureBox
         assem = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim NameLogo As String = "DraleVik.About.gif"
-        Dim Nomefile As String
-        Dim FileLogo As System.IO.Stream = assem.GetManifestResourceStream(NameLogo)
-        lb1.Width = 250
-        lb1.Height = 350
-        lb1.Top = 1
-        lb1.Left = 1
-        lb1.Image = New Bitmap(FileLogo)
-        frm.Controls.Add(lb1)
+        Dim aboutName As String = "DraleVik.About.gif"
+        Dim logoName As String
+        Dim aboutStream As System.IO.Stream = assem.GetManifestResourceStream(aboutName)
+        picAbout.Width = 250
+        picAbout.Height = 350
+        picAbout.Top = 1
+        picAbout.Left = 1
+        picAbout.Image = New Bitmap(aboutStream)
+        frm.Controls.Add(picAbout)
         frmPtr = frm
-        AddHandler lb1.Click, AddressOf frmAboutTGLOSECL
+        AddHandler picAbout.Click, AddressOf picAbout_Click
         Dim picLogo As PictureBox
         picLogo = New PictureBox
-        Nomefile = "DraleVik.Logo.gif"
-        Dim Flog As System.IO.Stream = assem.GetManifestResourceStream(Nomefile)
+        logoName = "DraleVik.Logo.gif"
+        Dim logoStream As System.IO.Stream = assem.GetManifestResourceStream(logoName)
         picLogo.Width = 46
         picLogo.Height = 45
         picLogo.Top = 35
         picLogo.Left = 280
-        picLogo.Image = New Bitmap(Flog)
+        picLogo.Image = New Bitmap(logoStream)
         picLogo.Refresh()
         frm.Controls.Add(picLogo)
-        AddHandler picLogo.Click, AddressOf frmAboutTGLOSECL3
+        AddHandler picLogo.Click, AddressOf picLogo_Click
 
-        lb = New LinkLabel
+        mailLink = New LinkLabel
         Cback = New Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Pixel)
-        lb.Font = Cback
-        lb.Text = "info@vendor.example"
-        lb.AutoSize = True
-        lb.Top = 190
-        lb.Left = CInt((frm.Width + 265 - lb.Width) / 2)
-        lb.LinkColor = Color.Blue
-        lb.ActiveLinkColor = Color.Red
-        frm.Controls.Add(lb)
-        AddHandler frm.Paint, AddressOf frmAboutTGLOSECL2
-        AddHandler frm.Click, AddressOf frmAboutTGLOSECL1
-        AddHandler frm.KeyDown, AddressOf frmAboutTGLOSECL5
+        mailLink.Font = Cback
+        mailLink.Text = "info@vendor.example"
+        mailLink.AutoSize = True
+        mailLink.Top = 190
+        mailLink.Left = CInt((frm.Width + 265 - mailLink.Width) / 2)
+        mailLink.LinkColor = Color.Blue
+        mailLink.ActiveLinkColor = Color.Red
+        frm.Controls.Add(mailLink)
+        AddHandler frm.Paint, AddressOf frm_Paint
+        AddHandler frm.Click, AddressOf frm_Click
+        AddHandler frm.KeyDown, AddressOf frm_KeyDown
 
-        AddHandler lb.Click, AddressOf frmAboutTGLOSECL4
+        AddHandler mailLink.Click, AddressOf mailLink_Click
         If cl = 1 Or cl = -1 Then
             WWWlb = New LinkLabel
             Dim WWWback As Font
@@ -110,35 +110,35 @@ Namespace DraleVik
             WWWlb.AutoSize = True
             WWWlb.LinkColor = Color.Blue
             WWWlb.ActiveLinkColor = Color.Red
-            AddHandler WWWlb.Click, AddressOf frmAboutTGLOSECL6
+            AddHandler WWWlb.Click, AddressOf WWWlb_Click
             frm.Controls.Add(WWWlb)
         End If
         frm.ShowDialog()
-        RemoveHandler frm.Paint, AddressOf frmAboutTGLOSECL2
-        RemoveHandler frm.Click, AddressOf frmAboutTGLOSECL1
-        RemoveHandler frm.KeyDown, AddressOf frmAboutTGLOSECL5
-        RemoveHandler lb1.Click, AddressOf frmAboutTGLOSECL
-        RemoveHandler picLogo.Click, AddressOf frmAboutTGLOSECL3
-        RemoveHandler lb.Click, AddressOf frmAboutTGLOSECL4
+        RemoveHandler frm.Paint, AddressOf frm_Paint
+        RemoveHandler frm.Click, AddressOf frm_Click
+        RemoveHandler frm.KeyDown, AddressOf frm_KeyDown
+        RemoveHandler picAbout.Click, AddressOf picAbout_Click
+        RemoveHandler picLogo.Click, AddressOf picLogo_Click
+        RemoveHandler mailLink.Click, AddressOf mailLink_Click
 
         Cback.Dispose()
         Cback = Nothing
-        lb1.Image.Dispose()
+        picAbout.Image.Dispose()
         picLogo.Image.Dispose()
         frm.Dispose()
         frm = Nothing
-        lb = Nothing
+        mailLink = Nothing
         If cl = 1 Or cl = -1 Then
-            RemoveHandler WWWlb.Click, AddressOf frmAboutTGLOSECL6
+            RemoveHandler WWWlb.Click, AddressOf WWWlb_Click
             WWWlb = Nothing
         End If
-        lb1 = Nothing
-        FileLogo.Close()
-        Flog.Close()
-        FileLogo = Nothing
+        picAbout = Nothing
+        aboutStream.Close()
+        logoStream.Close()
+        aboutStream = Nothing
         frmPtr = Nothing
     End Sub
-    Private Sub frmAboutTGLOSECL2(ByVal sender As Object, ByVal e As PaintEventArgs)
+    Private Sub frm_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
         Dim InLine As Digit = CType(Control, Digit)
         Dim Stringa As String = "DraleVik™1.5"
         Dim grafico As Graphics
@@ -331,27 +331,27 @@ Namespace DraleVik
         Return RetVal
     End Function
 
-    Private Sub frmAboutTGLOSECL(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub picAbout_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' For when the users click on the picture
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
-    Private Sub frmAboutTGLOSECL1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frm_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' For when the users click on the form 
         sender.close()
         frmPtr = Nothing
     End Sub
-    Private Sub frmAboutTGLOSECL3(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub picLogo_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' For when the users click on the picture
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
-    Private Sub frmAboutTGLOSECL5(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub frm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         ' For when the users press a key on the form 
         sender.close()
         frmPtr = Nothing
     End Sub
-    Private Sub frmAboutTGLOSECL4(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mailLink_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim hwnd As IntPtr = CType(sender.Handle, IntPtr)
         Dim lpVerb As String
         Dim lpFile As String
@@ -364,7 +364,7 @@ Namespace DraleVik
         ShellExecute(hwnd, lpVerb, lpFile, lpParameters, lpDirectory, 5)
 
     End Sub
-    Private Sub frmAboutTGLOSECL6(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub WWWlb_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim hwnd As IntPtr = CType(sender.Handle, IntPtr)
         Dim lpVerb As String
         Dim lpFile As String
