@@ -26,7 +26,7 @@ Friend Class HOldSwitchControlDesigner
     Public Overrides ReadOnly Property Verbs() As DesignerVerbCollection
         Get
             Dim verbList As New DesignerVerbCollection
-            ' DrawMyImage1 centres Varie.NomeControllo, so it must be set before the about box
+            ' frmAbout_Paint centres Varie.NomeControllo, so it must be set before the about box
             ' paints. Setting it here ensures that, because a verb can only be invoked after this
             ' list is read.
             Varie.NomeControllo = "HOldSwitch"
@@ -66,7 +66,7 @@ Friend Class HOldSwitchControlDesigner
         frm.Width = 600
         frm.Height = 351
         ' With KeyPreview on, the form's KeyDown fires even when a child control has focus. Any
-        ' key therefore closes the about box through key_down.
+        ' key therefore closes the about box through frm_KeyDown.
         frm.KeyPreview = True
         ' The borderless form has no title bar or close button. Clicking the form or either
         ' picture, or pressing a key, is the only way out.
@@ -88,10 +88,10 @@ Friend Class HOldSwitchControlDesigner
         End Using
         strm.Close()
         frm.Controls.Add(abimg)
-        ' frmPtr lets MySub01 and MySub02 close the form. Their sender is the PictureBox, not the
+        ' frmPtr lets logoimg_Click and abimg_Click close the form. Their sender is the PictureBox, not the
         ' form. frmPtr is Nothing whenever no about box is open.
         frmPtr = frm
-        AddHandler abimg.Click, AddressOf MySub02
+        AddHandler abimg.Click, AddressOf abimg_Click
         Dim logoimg As New PictureBox()
         strm = asm.GetManifestResourceStream("DraleVik.Logo.gif")
         logoimg.Width = 46
@@ -104,7 +104,7 @@ Friend Class HOldSwitchControlDesigner
         logoimg.Refresh()
         strm.Close()
         frm.Controls.Add(logoimg)
-        AddHandler logoimg.Click, AddressOf MySub01
+        AddHandler logoimg.Click, AddressOf logoimg_Click
 
         Dim LinkLabel1 As New LinkLabel
         Dim fnt As New System.Drawing.Font("Microsoft Sans Serif", 15, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel)
@@ -119,12 +119,12 @@ Friend Class HOldSwitchControlDesigner
         LinkLabel1.LinkColor = Color.Blue
         LinkLabel1.ActiveLinkColor = Color.Red
         frm.Controls.Add(LinkLabel1)
-        AddHandler frm.Paint, AddressOf DrawMyImage1
-        ' closefrm and key_down get the form itself as sender, so they close it directly rather
+        AddHandler frm.Paint, AddressOf frmAbout_Paint
+        ' frm_Click and frm_KeyDown get the form itself as sender, so they close it directly rather
         ' than through frmPtr.
-        AddHandler frm.Click, AddressOf closefrm
-        AddHandler frm.KeyDown, AddressOf key_down
-        AddHandler LinkLabel1.Click, AddressOf MySub03
+        AddHandler frm.Click, AddressOf frm_Click
+        AddHandler frm.KeyDown, AddressOf frm_KeyDown
+        AddHandler LinkLabel1.Click, AddressOf LinkLabel1_Click
         ' LinkLabel2 exists only when cl is 1 or -1. The paint handler sets its position in just
         ' those two states, and the clean-up after ShowDialog tests the same condition. All three
         ' conditions must stay identical, or LinkLabel2 is used while Nothing.
@@ -136,7 +136,7 @@ Friend Class HOldSwitchControlDesigner
             LinkLabel2.AutoSize = True
             LinkLabel2.LinkColor = Color.Blue
             LinkLabel2.ActiveLinkColor = Color.Red
-            AddHandler LinkLabel2.Click, AddressOf MySub04
+            AddHandler LinkLabel2.Click, AddressOf LinkLabel2_Click
             frm.Controls.Add(LinkLabel2)
         End If
 
@@ -144,12 +144,12 @@ Friend Class HOldSwitchControlDesigner
         ' detached and the references cleared.
         frm.ShowDialog()
 
-        RemoveHandler frm.Paint, AddressOf DrawMyImage1
-        RemoveHandler frm.Click, AddressOf closefrm
-        RemoveHandler frm.KeyDown, AddressOf key_down
-        RemoveHandler abimg.Click, AddressOf MySub02
-        RemoveHandler logoimg.Click, AddressOf MySub01
-        RemoveHandler LinkLabel1.Click, AddressOf MySub03
+        RemoveHandler frm.Paint, AddressOf frmAbout_Paint
+        RemoveHandler frm.Click, AddressOf frm_Click
+        RemoveHandler frm.KeyDown, AddressOf frm_KeyDown
+        RemoveHandler abimg.Click, AddressOf abimg_Click
+        RemoveHandler logoimg.Click, AddressOf logoimg_Click
+        RemoveHandler LinkLabel1.Click, AddressOf LinkLabel1_Click
         fnt.Dispose()
         fnt = Nothing
         abimg.Image.Dispose()
@@ -158,7 +158,7 @@ Friend Class HOldSwitchControlDesigner
         frm = Nothing
         LinkLabel1 = Nothing
         If Varie.cl = 1 Or Varie.cl = -1 Then
-            RemoveHandler LinkLabel2.Click, AddressOf MySub04
+            RemoveHandler LinkLabel2.Click, AddressOf LinkLabel2_Click
             LinkLabel2.Font.Dispose()
             LinkLabel2 = Nothing
         End If
@@ -166,7 +166,7 @@ Friend Class HOldSwitchControlDesigner
         strm = Nothing
         Me.frmPtr = Nothing
     End Sub
-    Private Sub DrawMyImage1(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub frmAbout_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim ctrl As HOldSwitch = CType(Me.Control, HOldSwitch)
         Dim s As String = "DraleVik™1.5"
         Dim g As System.Drawing.Graphics
@@ -361,29 +361,29 @@ Friend Class HOldSwitchControlDesigner
         Return rkOdp
     End Function
 
-    Private Sub closefrm(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frm_Click(ByVal sender As Object, ByVal e As EventArgs)
         sender.close()
         Me.frmPtr = Nothing
     End Sub
-    Private Sub MySub02(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub abimg_Click(ByVal sender As Object, ByVal e As EventArgs)
         Me.frmPtr.Close()
         Me.frmPtr = Nothing
     End Sub
-    Private Sub MySub01(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub logoimg_Click(ByVal sender As Object, ByVal e As EventArgs)
         Me.frmPtr.Close()
         Me.frmPtr = Nothing
     End Sub
-    Private Sub key_down(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub frm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         sender.close()
         Me.frmPtr = Nothing
     End Sub
-    Private Sub MySub03(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LinkLabel1_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim handle As IntPtr
         ' The sender's window handle is passed as the owner for the shell call.
         handle = sender.Handle
         ShellExecute(handle, "open", "mailto:info@switchparts.example?subject=Comunications on the DraleVik controls", Nothing, Nothing, 5)
     End Sub
-    Private Sub MySub04(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LinkLabel2_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim handle As IntPtr
         handle = sender.Handle
         ShellExecute(handle, "open", "http://www.switchparts.example", Nothing, Nothing, 1)
@@ -611,7 +611,7 @@ Friend Class HOldSwitchControlDesigner
     Private Sub btnBuy_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim handle As IntPtr
         handle = sender.Handle
-        ' This is the same shell call MySub04 makes from the about box link.
+        ' This is the same shell call LinkLabel2_Click makes from the about box link.
         ShellExecute(handle, "open", "http://www.switchparts.example", Nothing, Nothing, 1)
     End Sub
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs)
