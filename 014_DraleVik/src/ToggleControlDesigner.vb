@@ -26,7 +26,7 @@ Friend Class ToggleControlDesigner
 #End Region
 
     Public frmPtr As Form
-    Private motsmall As LinkLabel
+    Private siteLink As LinkLabel
     Private frmInsert As Form
     Private usernm As New TextBox
     Private regcod As New TextBox
@@ -96,7 +96,7 @@ Friend Class ToggleControlDesigner
     Public Sub frmAbout(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim abtFrame As New Form 'form about.
-        Dim lblWeb As LinkLabel
+        Dim mailLink As LinkLabel
         Dim pctbox As New PictureBox
         Dim asm As Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly
 
@@ -120,7 +120,7 @@ Friend Class ToggleControlDesigner
 
         abtFrame.Controls.Add(pctbox)
         frmPtr = abtFrame
-        AddHandler pctbox.Click, AddressOf toclosept
+        AddHandler pctbox.Click, AddressOf pctbox_Click
 
         Dim pctbox1 As New PictureBox
         Dim fsAbout1 As String = "DraleVik.Logo.gif"
@@ -137,60 +137,60 @@ Friend Class ToggleControlDesigner
 
         abtFrame.Controls.Add(pctbox1)
 
-        AddHandler pctbox1.Click, AddressOf toclosept1
+        AddHandler pctbox1.Click, AddressOf pctbox1_Click
 
-        lblWeb = New LinkLabel
+        mailLink = New LinkLabel
         Dim arnormal As New Font("Microsoft Sans Serif", 15, _
         FontStyle.Regular, GraphicsUnit.Pixel)
-        lblWeb.Font = arnormal
-        lblWeb.Text = "info@dralevik.example"
-        lblWeb.AutoSize = True
-        lblWeb.Top = 190
-        lblWeb.Left = (abtFrame.Width + 265 - lblWeb.Width) / 2
-        lblWeb.LinkColor = Color.Blue
-        lblWeb.ActiveLinkColor = Color.Red
-        abtFrame.Controls.Add(lblWeb)
+        mailLink.Font = arnormal
+        mailLink.Text = "info@dralevik.example"
+        mailLink.AutoSize = True
+        mailLink.Top = 190
+        mailLink.Left = (abtFrame.Width + 265 - mailLink.Width) / 2
+        mailLink.LinkColor = Color.Blue
+        mailLink.ActiveLinkColor = Color.Red
+        abtFrame.Controls.Add(mailLink)
 
-        AddHandler abtFrame.Paint, AddressOf motion
-        AddHandler abtFrame.Click, AddressOf toclose
-        AddHandler abtFrame.KeyDown, AddressOf toclosey
-        AddHandler lblWeb.Click, AddressOf serialit
+        AddHandler abtFrame.Paint, AddressOf abtFrame_Paint
+        AddHandler abtFrame.Click, AddressOf abtFrame_Click
+        AddHandler abtFrame.KeyDown, AddressOf abtFrame_KeyDown
+        AddHandler mailLink.Click, AddressOf mailLink_Click
 
         If Varie.cl = 1 Or Varie.cl = -1 Then
 
-            motsmall = New LinkLabel
+            siteLink = New LinkLabel
             Dim waw As New Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Pixel)
-            motsmall.Font = waw
-            motsmall.Text = "www.dralevik.example"
-            motsmall.AutoSize = True
-            motsmall.LinkColor = Color.Blue
-            motsmall.ActiveLinkColor = Color.Red
-            AddHandler motsmall.Click, AddressOf serial
-            abtFrame.Controls.Add(motsmall)
+            siteLink.Font = waw
+            siteLink.Text = "www.dralevik.example"
+            siteLink.AutoSize = True
+            siteLink.LinkColor = Color.Blue
+            siteLink.ActiveLinkColor = Color.Red
+            AddHandler siteLink.Click, AddressOf siteLink_Click
+            abtFrame.Controls.Add(siteLink)
 
         End If
         abtFrame.ShowDialog()
 
 
-        RemoveHandler abtFrame.Paint, AddressOf motion
-        RemoveHandler abtFrame.Click, AddressOf toclose
-        RemoveHandler abtFrame.KeyDown, AddressOf toclosey
-        RemoveHandler pctbox.Click, AddressOf toclosept
-        RemoveHandler pctbox1.Click, AddressOf toclosept1
-        RemoveHandler lblWeb.Click, AddressOf serialit
+        RemoveHandler abtFrame.Paint, AddressOf abtFrame_Paint
+        RemoveHandler abtFrame.Click, AddressOf abtFrame_Click
+        RemoveHandler abtFrame.KeyDown, AddressOf abtFrame_KeyDown
+        RemoveHandler pctbox.Click, AddressOf pctbox_Click
+        RemoveHandler pctbox1.Click, AddressOf pctbox1_Click
+        RemoveHandler mailLink.Click, AddressOf mailLink_Click
         arnormal.Dispose()
         arnormal = Nothing
         pctbox.Image.Dispose()
         pctbox1.Image.Dispose()
         abtFrame.Dispose()
         abtFrame = Nothing
-        lblWeb = Nothing
+        mailLink = Nothing
 
         If Varie.cl = 1 Or Varie.cl = -1 Then
 
-            RemoveHandler motsmall.Click, AddressOf serial
-            motsmall.Font.Dispose()
-            motsmall = Nothing
+            RemoveHandler siteLink.Click, AddressOf siteLink_Click
+            siteLink.Font.Dispose()
+            siteLink = Nothing
 
         End If
 
@@ -208,7 +208,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub motion(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub abtFrame_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim switchCtrl As Toggle = DirectCast(Me.Control, Toggle)
         Dim strTitoloProvetta = "DraleVik™1.5"
         Dim grap As Graphics = sender.CreateGraphics()
@@ -254,8 +254,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("Acquista la licenza presso:", ar2_1, Brushes.White, 264, 295)
                 grap.DrawString("Acquista la licenza presso:", ar2_1, Brushes.DarkGray, 266, 297)
                 grap.DrawString("Acquista la licenza presso:", ar2_1, Brushes.Purple, 265, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(284 + grap.MeasureString("Buys the licence near:", ar2_1).Width)
+                siteLink.Top = 295
+                siteLink.Left = CSng(284 + grap.MeasureString("Buys the licence near:", ar2_1).Width)
                 ar2_1.Dispose()
                 ar2_1 = Nothing
 
@@ -273,8 +273,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("Acquista la licenza presso:", ar3_1, Brushes.White, 264, 295)
                 grap.DrawString("Acquista la licenza presso:", ar3_1, Brushes.DarkGray, 266, 297)
                 grap.DrawString("Acquista la licenza presso:", ar3_1, Brushes.Purple, 265, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(284 + grap.MeasureString("Buys the licence near:", ar3_1).Width)
+                siteLink.Top = 295
+                siteLink.Left = CSng(284 + grap.MeasureString("Buys the licence near:", ar3_1).Width)
                 ar3_1.Dispose()
                 ar3_1 = Nothing
 
@@ -298,8 +298,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("买执照近 :", artri3, Brushes.White, 316, 295)
                 grap.DrawString("买执照近 :", artri3, Brushes.DarkGray, 318, 297)
                 grap.DrawString("买执照近 :", artri3, Brushes.Purple, 317, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(320 + grap.MeasureString("买执照近 :", artri3).Width + 10)
+                siteLink.Top = 295
+                siteLink.Left = CSng(320 + grap.MeasureString("买执照近 :", artri3).Width + 10)
                 artri3.Dispose()
                 artri3 = Nothing
             End If
@@ -316,8 +316,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("买执照近:", artri5, Brushes.White, 316, 295)
                 grap.DrawString("买执照近:", artri5, Brushes.DarkGray, 318, 297)
                 grap.DrawString("买执照近:", artri5, Brushes.Purple, 317, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(320 + grap.MeasureString("买执照近:", artri5).Width + 10)
+                siteLink.Top = 295
+                siteLink.Left = CSng(320 + grap.MeasureString("买执照近:", artri5).Width + 10)
                 artri5.Dispose()
                 artri5 = Nothing
 
@@ -343,8 +343,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("Buys the licence near:", ar2_2, Brushes.White, 286, 295)
                 grap.DrawString("Buys the licence near:", ar2_2, Brushes.DarkGray, 288, 297)
                 grap.DrawString("Buys the licence near:", ar2_2, Brushes.Purple, 287, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(270 + grap.MeasureString("Buys the licence near:", ar2_2).Width + 10)
+                siteLink.Top = 295
+                siteLink.Left = CSng(270 + grap.MeasureString("Buys the licence near:", ar2_2).Width + 10)
                 ar2_2.Dispose()
                 ar2_2 = Nothing
             End If
@@ -361,8 +361,8 @@ Friend Class ToggleControlDesigner
                 grap.DrawString("Buys the licence near:", ar3_1, Brushes.White, 286, 295)
                 grap.DrawString("Buys the licence near:", ar3_1, Brushes.DarkGray, 288, 297)
                 grap.DrawString("Buys the licence near:", ar3_1, Brushes.Purple, 287, 296)
-                motsmall.Top = 295
-                motsmall.Left = CSng(270 + grap.MeasureString("Buys the licence near:", ar3_1).Width + 10)
+                siteLink.Top = 295
+                siteLink.Left = CSng(270 + grap.MeasureString("Buys the licence near:", ar3_1).Width + 10)
                 ar3_1.Dispose()
                 ar3_1 = Nothing
             End If
@@ -401,7 +401,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub toclose(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub abtFrame_Click(ByVal sender As Object, ByVal e As EventArgs)
         sender.close()
         frmPtr = Nothing
     End Sub
@@ -413,7 +413,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub toclosept(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub pctbox_Click(ByVal sender As Object, ByVal e As EventArgs)
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
@@ -425,7 +425,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub toclosept1(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub pctbox1_Click(ByVal sender As Object, ByVal e As EventArgs)
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
@@ -437,7 +437,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub toclosey(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub abtFrame_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         sender.close()
         frmPtr = Nothing
     End Sub
@@ -449,7 +449,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub serialit(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mailLink_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim wnd As IntPtr = sender.Handle
 
         ShellExecute(wnd, "open", "mailto:info@dralevik.example?subject=Comunications on the DraleVik controls", Nothing, Nothing, 5)
@@ -461,7 +461,7 @@ Friend Class ToggleControlDesigner
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub serial(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub siteLink_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim wnd As IntPtr = sender.Handle
 
         ShellExecute(wnd, "open", "http://www.dralevik.example", Nothing, Nothing, 1)
