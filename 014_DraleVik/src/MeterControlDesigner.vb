@@ -1758,7 +1758,7 @@ Friend Class MeterControlDesigner
         myStream.Close()
         form.Controls.Add(myPictureBox1)
         frmPtr = form
-        AddHandler myPictureBox1.Click, AddressOf piccheck_Click
+        AddHandler myPictureBox1.Click, AddressOf myPictureBox1_Click
 
 
         Dim logoB As Windows.Forms.PictureBox
@@ -1774,7 +1774,7 @@ Friend Class MeterControlDesigner
         logoB.Refresh()
         myStream.Close()
         form.Controls.Add(logoB)
-        AddHandler logoB.Click, AddressOf logoBpiccheck_Click
+        AddHandler logoB.Click, AddressOf logoB_Click
 
 
         Dim f As New System.Drawing.Font("Microsoft Sans Serif", 15, FontStyle.Regular, GraphicsUnit.Point)
@@ -1788,10 +1788,10 @@ Friend Class MeterControlDesigner
         LinkAbout.LinkColor = Color.Blue
         LinkAbout.ActiveLinkColor = Color.Red
         form.Controls.Add(LinkAbout)
-        AddHandler form.Paint, AddressOf PreLabel_Screen
-        AddHandler form.Click, AddressOf closeform_click
-        AddHandler form.KeyDown, AddressOf closeform_KeyDown
-        AddHandler LinkAbout.Click, AddressOf frmAbous_LinkAbout_Click
+        AddHandler form.Paint, AddressOf form_Paint
+        AddHandler form.Click, AddressOf form_Click
+        AddHandler form.KeyDown, AddressOf form_KeyDown
+        AddHandler LinkAbout.Click, AddressOf LinkAbout_Click
 
         If (cl = 1) Or (cl = -1) Then
             lnkSite = New Windows.Forms.LinkLabel()
@@ -1802,18 +1802,18 @@ Friend Class MeterControlDesigner
 
             lnkSite.LinkColor = Color.Blue
             lnkSite.ActiveLinkColor = Color.Red
-            AddHandler lnkSite.Click, AddressOf frmdaytospend_LinkAbout_Click
+            AddHandler lnkSite.Click, AddressOf lnkSite_Click
             form.Controls.Add(lnkSite)
         End If
 
         form.ShowDialog()
 
-        RemoveHandler form.Paint, AddressOf PreLabel_Screen
-        RemoveHandler form.Click, AddressOf closeform_click
-        RemoveHandler form.KeyDown, AddressOf closeform_KeyDown
-        RemoveHandler myPictureBox1.Click, AddressOf piccheck_Click
-        RemoveHandler logoB.Click, AddressOf logoBpiccheck_Click
-        RemoveHandler LinkAbout.Click, AddressOf frmAbous_LinkAbout_Click
+        RemoveHandler form.Paint, AddressOf form_Paint
+        RemoveHandler form.Click, AddressOf form_Click
+        RemoveHandler form.KeyDown, AddressOf form_KeyDown
+        RemoveHandler myPictureBox1.Click, AddressOf myPictureBox1_Click
+        RemoveHandler logoB.Click, AddressOf logoB_Click
+        RemoveHandler LinkAbout.Click, AddressOf LinkAbout_Click
         f.Dispose()
         f = Nothing
         myPictureBox1.Image.Dispose()
@@ -1823,7 +1823,7 @@ Friend Class MeterControlDesigner
         LinkAbout = Nothing
 
         If (cl = 1) Or (cl = -1) Then
-            RemoveHandler lnkSite.Click, AddressOf frmdaytospend_LinkAbout_Click
+            RemoveHandler lnkSite.Click, AddressOf lnkSite_Click
             lnkSite.Font.Dispose()
             lnkSite = Nothing
         End If
@@ -1832,7 +1832,7 @@ Friend Class MeterControlDesigner
         myStream = Nothing
         frmPtr = Nothing
     End Sub
-    Private Sub PreLabel_Screen(ByVal e As Object, ByVal g As System.Windows.Forms.PaintEventArgs)
+    Private Sub form_Paint(ByVal e As Object, ByVal g As System.Windows.Forms.PaintEventArgs)
         Dim MyControl As Meter = CType(Me.Control, Meter)
         Dim P1 As String
         Dim G1 As Drawing.Graphics
@@ -2025,27 +2025,27 @@ Friend Class MeterControlDesigner
             MsgBox("Registry error", MsgBoxStyle.Critical, "Registry")
         End If
     End Function
-    Private Sub closeform_click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub form_Click(ByVal e As Object, ByVal g As System.EventArgs)
         e.close()
         frmPtr = Nothing
     End Sub
-    Private Sub piccheck_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub myPictureBox1_Click(ByVal e As Object, ByVal g As System.EventArgs)
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
-    Private Sub logoBpiccheck_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub logoB_Click(ByVal e As Object, ByVal g As System.EventArgs)
         frmPtr.Close()
         frmPtr = Nothing
     End Sub
 
-    Private Sub closeform_KeyDown(ByVal e As Object, ByVal g As System.Windows.Forms.KeyEventArgs)
+    Private Sub form_KeyDown(ByVal e As Object, ByVal g As System.Windows.Forms.KeyEventArgs)
         e.close()
         frmPtr = Nothing
     End Sub
-    Private Sub frmAbous_LinkAbout_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub LinkAbout_Click(ByVal e As Object, ByVal g As System.EventArgs)
         ShellExecute(e.Handle, "open", "mailto:info@dralevik.example?subject=Comunications on the DraleVik controls", vbNullString, vbNullString, 5)
     End Sub
-    Private Sub frmdaytospend_LinkAbout_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub lnkSite_Click(ByVal e As Object, ByVal g As System.EventArgs)
         ShellExecute(e.Handle, "open", "http://www.dralevik.example", vbNullString, vbNullString, 1)
     End Sub
 
