@@ -82,7 +82,7 @@ Namespace DraleVik
     Sub frmAbout(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim frmObj As Form, pBox As PictureBox
-        Dim as1 As Reflection.Assembly, strResourceName = "DraleVik.About.gif", strStreamName As String, r As Stream, lb As LinkLabel
+        Dim as1 As Reflection.Assembly, strResourceName = "DraleVik.About.gif", strStreamName As String, aboutStream As Stream, lb As LinkLabel
 
         Dim f As System.Drawing.Font = Nothing
 
@@ -102,14 +102,14 @@ Namespace DraleVik
         'Graphic
         pBox = New System.Windows.Forms.PictureBox()
         as1 = System.Reflection.Assembly.GetExecutingAssembly()
-        r = as1.GetManifestResourceStream(strResourceName)
+        aboutStream = as1.GetManifestResourceStream(strResourceName)
         pBox.Width = 250
         pBox.Height = 350
         pBox.Top = 1
         pBox.Left = 1
         ' If the resource name does not match an embedded resource, GetManifestResourceStream
         ' returns Nothing and the Bitmap constructor throws.
-        pBox.Image = New System.Drawing.Bitmap(r)
+        pBox.Image = New System.Drawing.Bitmap(aboutStream)
         frmObj.Controls.Add(pBox)
         ' frmPtr must be set before the dialog opens. The picture and logo click handlers receive
         ' their own control as sender and can reach the form only through this field.
@@ -119,12 +119,12 @@ Namespace DraleVik
         'Logo
         Dim lBox As New PictureBox
         strStreamName = "DraleVik.Logo.gif"
-        Dim e33 As Stream = as1.GetManifestResourceStream(strStreamName)
+        Dim logoStream As Stream = as1.GetManifestResourceStream(strStreamName)
         lBox.Width = 46
         lBox.Height = 45
         lBox.Top = 35
         lBox.Left = 280
-        lBox.Image = New System.Drawing.Bitmap(e33)
+        lBox.Image = New System.Drawing.Bitmap(logoStream)
         lBox.Refresh()
         frmObj.Controls.Add(lBox)
         AddHandler lBox.Click, AddressOf ClosFrmLogo
@@ -175,8 +175,8 @@ Namespace DraleVik
         pBox.Image.Dispose()
         lBox.Image.Dispose()
         frmObj.Dispose()
-        r.Close()
-        e33.Close()
+        aboutStream.Close()
+        logoStream.Close()
         ' f is disposed only after ShowDialog returns, because lb draws with it while the box is
         ' open.
         f.Dispose()
@@ -193,7 +193,7 @@ Namespace DraleVik
         End If
 
         pBox = Nothing
-        r = Nothing
+        aboutStream = Nothing
         frmPtr = Nothing
 
     End Sub
