@@ -1331,21 +1331,21 @@ error_avoidance:
         ElseIf Me.Appearance.CursorProperties.CursorType = Varie.SliderCursors.Image Then
             Dim pattern As Region = Nothing
             Dim ScaleWidth_1 As Single
-            Dim scaileHeiht As Single
+            Dim scaleHeight As Single
             ' The image's top-left pixel is the colour that is cut away. If that corner belongs to
             ' the knob, every pixel of that colour is lost from the shape.
             If Not IsNothing(Me.Appearance.CursorProperties.CursorImage) Then
                 'immagine associata:
                 pattern = cursor3Method(Me.Appearance.CursorProperties.CursorImage, Me.Appearance.CursorProperties.CursorImage.GetPixel(0, 0))
                 ScaleWidth_1 = Me.Appearance.CursorProperties.CursorImage.Width
-                scaileHeiht = Me.Appearance.CursorProperties.CursorImage.Height
+                scaleHeight = Me.Appearance.CursorProperties.CursorImage.Height
                 ' cursor3Method returns a shape in image coordinates starting at 0,0. Translate
                 ' moves it to where DrawImage puts the image. Example: an image 20 wide and 21
                 ' high, Height 137 and ts_w 78.5 give left 68.5 and top 58.
-                pattern.Translate(ts_w - ScaleWidth_1 / 2.0F, (Me.Height - scaileHeiht) / 2.0F)
+                pattern.Translate(ts_w - ScaleWidth_1 / 2.0F, (Me.Height - scaleHeight) / 2.0F)
                 ' The image is drawn again here, after TransparencyRegionMethod has filled the
                 ' ticks and labels, so the knob stays on top of them.
-                e.DrawImage(Me.Appearance.CursorProperties.CursorImage, ts_w - ScaleWidth_1 / 2.0F, (Me.Height - scaileHeiht) / 2.0F)
+                e.DrawImage(Me.Appearance.CursorProperties.CursorImage, ts_w - ScaleWidth_1 / 2.0F, (Me.Height - scaleHeight) / 2.0F)
             Else
                 ' With no image, nothing is added to the region for the cursor. cursorMethod has
                 ' already shown the missing-image message in this paint.

@@ -81,7 +81,7 @@ Public Class MeterAppearance
     ''' This is the gradient text shown by ToString. Only the GradientStyle setter fills it. The
     ''' constructor writes the field directly, so it stays Nothing until GradientStyle is set.
     ''' </summary>
-    Dim a_Graient_Style_String As String
+    Dim a_Gradient_Style_String As String
 
     ''' <summary>
     ''' Set or get the start arc of the meter
@@ -301,12 +301,12 @@ Public Class MeterAppearance
             RaiseEvent AppearancePropertyChanged("GradientStyle")
             ' Any mode other than the three named ones is shown as "Vertical".
             If Me.a_Gradient_Style = LinearGradientMode.ForwardDiagonal Then
-                Me.a_Graient_Style_String = "ForwardDiagonal"
+                Me.a_Gradient_Style_String = "ForwardDiagonal"
             ElseIf Me.a_Gradient_Style = LinearGradientMode.BackwardDiagonal Then
-                Me.a_Graient_Style_String = "BackwardDiagonal"
+                Me.a_Gradient_Style_String = "BackwardDiagonal"
             ElseIf Me.a_Gradient_Style = LinearGradientMode.Horizontal Then
-                Me.a_Graient_Style_String = "Horizontal"
-            Else : Me.a_Graient_Style_String = "Vertical"
+                Me.a_Gradient_Style_String = "Horizontal"
+            Else : Me.a_Gradient_Style_String = "Vertical"
             End If
         End Set
     End Property
@@ -411,7 +411,7 @@ Public Class MeterAppearance
         'LblText
         objects(7) = CBool(Me.Labels)
         'gradient string
-        objects(8) = CStr(Me.a_Graient_Style_String)
+        objects(8) = CStr(Me.a_Gradient_Style_String)
         'string of the meter radius
         objects(9) = CSng(Me.Radius)
         'string of the meter style

@@ -2076,13 +2076,13 @@ Friend Class VSliderControlDesigner
     End Sub
 
     Public Sub cboKeyDecrement_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim CtlInJektive As VSlider = CType(Me.Control, VSlider)
-        CtlInJektive.KeyInput.KeyDecrement = CType([Enum].Parse(GetType(Keys), cboDec.SelectedValue.ToString(), True), Integer).ToString
+        Dim ctl As VSlider = CType(Me.Control, VSlider)
+        ctl.KeyInput.KeyDecrement = CType([Enum].Parse(GetType(Keys), cboDec.SelectedValue.ToString(), True), Integer).ToString
     End Sub
 
     Public Sub cboKeyIncrement_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim CtlInJektive As VSlider = CType(Me.Control, VSlider)
-        CtlInJektive.KeyInput.KeyIncrement = CType([Enum].Parse(GetType(Keys), cboIncr.SelectedValue.ToString(), True), Integer).ToString
+        Dim ctl As VSlider = CType(Me.Control, VSlider)
+        ctl.KeyInput.KeyIncrement = CType([Enum].Parse(GetType(Keys), cboIncr.SelectedValue.ToString(), True), Integer).ToString
     End Sub
 
     Public Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
