@@ -101,14 +101,6 @@ Namespace DraleVik
     'Slider
     Private slider As HSlider
 
-    ''' <summary>
-    ''' Computed from the preview slider when InitProperties opens, and not read: the preview maps
-    ''' the pointer to its value itself.
-    ''' </summary>
-    Dim hscale As Single
-    Dim min1_3 As Single
-    Dim halves_find As Single
-
     Dim xText As Single
     Dim yText As Single
     ''' <summary>
@@ -1219,13 +1211,6 @@ Namespace DraleVik
         ' Must be set before any editor can fire, since every editor handler writes through
         ' slider.
         slider = previewSlider
-
-
-        ' The preview has the same size as the designed control, so a 200 by 40 control gives 50,
-        ' 100 and 40.
-        hscale = slider.ClientRectangle.Width / 4
-        min1_3 = slider.ClientRectangle.Width / 2
-        halves_find = slider.ClientRectangle.Height
 
 
         frm.Controls.Add(previewSlider)
