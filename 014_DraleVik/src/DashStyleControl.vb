@@ -43,7 +43,6 @@ Private Sub DashStyleControlLoad(ByVal sender As Object, ByVal e As EventArgs) H
     AutoScroll = True
 
 
-    Dim gfx As Graphics = CreateGraphics()
     Dim top As Single = 0
 
     ' One row per DashStyle name; each name is parsed back to its value for the pen.
@@ -90,7 +89,6 @@ Private Sub DashStyleControlLoad(ByVal sender As Object, ByVal e As EventArgs) H
         ' Each row is 25 px high plus a 1 px gap.
         top += 26
     Next
-    gfx.Dispose()
 End Sub 'DashStyleControlLoad
 
 Private Sub LDashControlClick(ByVal sender As Object, ByVal e As MouseEventArgs)

@@ -32,9 +32,6 @@ Namespace DraleVik
             VScroll = False
             AutoScroll = True
 
-            Dim g As Graphics = CreateGraphics()
-            g.Dispose()
-
             Dim y As Single = 0
 
 
