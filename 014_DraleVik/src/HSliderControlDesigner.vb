@@ -104,7 +104,7 @@ Namespace DraleVik
     Dim xText As Single
     Dim yText As Single
     ''' <summary>
-    ''' Slider_MouseMove updates the value only while this is True.
+    ''' Slider_MouseMove copies the preview's value to its box only while this is True.
     ''' </summary>
     Dim b_mouseDown As Boolean
 
