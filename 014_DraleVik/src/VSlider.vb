@@ -1365,8 +1365,8 @@ err_:
         lastEventArgs = New ControlEventArgs(0, e.Button)
         ' Maps mouse y linearly to a value: the bar top gives Max and the bar bottom gives Min.
         ' Example: OffsetFromExtremes 10, barHeight 191, Min 0, Max 100 and y 105.5 give 100 -
-        ' (95.5 / 191) × 100 = 50. Nothing clamps here, so a click in the margin above or below
-        ' the bar gives a value beyond Max or Min. valueRange and barHeight come from the last
+        ' (95.5 / 191) × 100 = 50. A click in the margin above or below the bar gives Max or Min,
+        ' as the Value setter holds it between them. valueRange and barHeight come from the last
         ' paint or the last Max/Min change.
         Me.Values.Value = Me.Values.Max - ((CType(e.Y, Double) - Me.Appearance.OffsetFromExtremes) / hhh) * valueRange
         If Me.Values.Tooltip Then
