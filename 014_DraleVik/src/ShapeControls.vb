@@ -434,9 +434,8 @@ Namespace DraleVik
 
         Public Overrides Function ToString() As String
             Dim str As String = "{0},{1},{2},{3},{4}"
-            ' Text and TextFont must not be Nothing here, because calling ToString on them would
-            ' throw.
-            Dim objs As Object() = {bDrawText.ToString, txt.ToString, txtAlign_.ToString, txtColor.ToString(), txtFont.ToString}
+            ' A Text or TextFont that is Nothing gives an empty field.
+            Dim objs As Object() = {bDrawText.ToString, txt, txtAlign_.ToString, txtColor.ToString(), txtFont}
             Return String.Format(str, objs)
         End Function
 
@@ -469,8 +468,8 @@ Namespace DraleVik
     End Class
 
     ''' <summary>
-    ''' Converts TextOptions to and from a comma-separated string, and to an InstanceDescriptor for
-    ''' code generation.
+    ''' Converts TextOptions to and from a string of "|"-separated fields, and to an
+    ''' InstanceDescriptor for code generation.
     ''' </summary>
     Public Class TextPropertiesConverter
         Inherits ExpandableObjectConverter
@@ -504,9 +503,10 @@ Namespace DraleVik
                             culture = CultureInfo.CurrentCulture
                         End If
 
-                        ' Input with fewer than four comma-separated fields makes the indexing
-                        ' below throw.
-                        Dim strArray() As String = str.Split(","c)
+                        ' The fields are DrawText, Text, TextFont, TextColor and TextAlignment,
+                        ' split at "|" because a font's text holds commas. Input with fewer than
+                        ' five fields makes the indexing below throw.
+                        Dim strArray() As String = str.Split("|"c)
                         Dim DrawText As Boolean
                         Dim Text As String = strArray(1)
                         Dim TextFont As Font
@@ -516,30 +516,30 @@ Namespace DraleVik
                         If IsNothing(strArray(0)) OrElse strArray(0) = "" Then
                             DrawText = False
                         Else
-                            DrawText = CBool(New FontConverter().ConvertFromString(strArray(0)))
-                        End If
-
-                        If IsNothing(strArray(1)) OrElse strArray(1) = "" Then
-                            TextFont = Nothing
-                        Else
-                            TextFont = CType(New FontConverter().ConvertFromString(strArray(1)), Font)
+                            DrawText = CBool(strArray(0))
                         End If
 
                         If IsNothing(strArray(2)) OrElse strArray(2) = "" Then
+                            TextFont = Nothing
+                        Else
+                            TextFont = CType(New FontConverter().ConvertFromString(strArray(2)), Font)
+                        End If
+
+                        If IsNothing(strArray(3)) OrElse strArray(3) = "" Then
                             TextColor = Color.Empty
                         Else
                             ' FromHtml accepts "#RRGGBB" or a known color name; for example,
                             ' "#FF0000" and "Red" both give red.
-                            TextColor = ColorTranslator.FromHtml(strArray(2))
+                            TextColor = ColorTranslator.FromHtml(strArray(3))
                         End If
 
-                        If IsNothing(strArray(3)) OrElse strArray(3) = "" Then
+                        If IsNothing(strArray(4)) OrElse strArray(4) = "" Then
                             ' Zero matches none of the ContentAlignment members.
                             TextAlignment = 0
                         Else
                             ' Alignment is stored as its numeric value, so "32" becomes
                             ' MiddleCenter.
-                            TextAlignment = CType(CInt(strArray(3)), ContentAlignment)
+                            TextAlignment = CType(CInt(strArray(4)), ContentAlignment)
                         End If
 
                         Return New TextOptions(DrawText, Text, TextFont, TextColor, TextAlignment)
@@ -567,9 +567,9 @@ Namespace DraleVik
                 ' An InstanceDescriptor lets the designer's code serializer emit a constructor
                 ' call instead of setting each property.
                 If destinationType Is GetType(InstanceDescriptor) Then
-                    Dim types As Type() = {GetType(String), GetType(Font), GetType(Color), GetType(ContentAlignment)}
+                    Dim types As Type() = {GetType(Boolean), GetType(String), GetType(Font), GetType(Color), GetType(ContentAlignment)}
                     Dim ci As ConstructorInfo = GetType(TextOptions).GetConstructor(types)
-                    Dim Ownership_args As Object() = {opt.Text, opt.TextFont, opt.TextColor(), opt.TextAlignment()}
+                    Dim Ownership_args As Object() = {opt.DrawText, opt.Text, opt.TextFont, opt.TextColor(), opt.TextAlignment()}
 
                     Return New InstanceDescriptor(ci, Ownership_args)
                 End If
@@ -578,16 +578,17 @@ Namespace DraleVik
                     If culture Is Nothing Then
                         culture = CultureInfo.CurrentCulture
                     End If
-                    Dim ele(3) As String
+                    Dim ele(4) As String
 
-                    ele(0) = opt.Text
-                    ele(1) = TypeDescriptor.GetConverter(GetType(Font)).ConvertToString(opt.TextFont())
+                    ele(0) = CStr(opt.DrawText)
+                    ele(1) = opt.Text
+                    ele(2) = TypeDescriptor.GetConverter(GetType(Font)).ConvertToString(opt.TextFont())
                     ' ToHtml writes known colors by name, such as "Red", and others as "#RRGGBB".
-                    ele(2) = ColorTranslator.ToHtml(opt.TextColor)
+                    ele(3) = ColorTranslator.ToHtml(opt.TextColor)
                     ' CStr on an enum yields its number, for example MiddleCenter gives "32". This
                     ' matches the CInt parse in ConvertFrom.
-                    ele(3) = CStr(opt.TextAlignment())
-                    Return Join(ele, ",")
+                    ele(4) = CStr(opt.TextAlignment())
+                    Return Join(ele, "|")
 
                 End If
 

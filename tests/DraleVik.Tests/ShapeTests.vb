@@ -101,6 +101,17 @@ Public Class ShapeTests
         Assert.True(blue.Max() < 90, blue.Max().ToString())
     End Sub
 
+    ' Text options go to a string and back, and to a constructor call, whole; a string with empty fields reads back too.
+    <Fact>
+    Public Sub TextOptionsConvertToAStringAndBackAndToAConstructorCall()
+        Dim c As New TextPropertiesConverter()
+        Dim o As New TextOptions(True, "Hi, there", New Font("Arial", 12, FontStyle.Bold), Color.Red, ContentAlignment.TopLeft)
+        Dim described = Function(t As TextOptions) String.Join(";", t.DrawText, t.Text, t.TextFont, t.TextColor.ToArgb(), t.TextAlignment)
+        Assert.Equal(described(o), described(CType(c.ConvertFrom(c.ConvertToString(o)), TextOptions)))
+        Assert.Equal(described(o), described(CType(CType(c.ConvertTo(o, GetType(Design.Serialization.InstanceDescriptor)), Design.Serialization.InstanceDescriptor).Invoke(), TextOptions)))
+        Assert.Equal("False,,0,Color [Empty],", c.ConvertFrom("||||").ToString())
+    End Sub
+
     <Fact>
     Public Sub ChangingAnOptionRepaintsTheShape()
         Using f As New Form()
