@@ -148,11 +148,12 @@ Namespace DraleVik
                 GradientPathYes(e)
             End If
             If BackgroundTransparent Then
-                Me.GraphicsSmooth()
+                Me.GraphicsSmooth(e)
             Else
                 ' With transparency off, the region is reset to the whole rectangle so that a clip
                 ' left by an earlier transparent paint does not persist.
-                Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+                Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+                If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, e) Then Me.Region = full
             End If
         End Sub
         ''' <summary>
@@ -161,7 +162,7 @@ Namespace DraleVik
         ''' GradientPathYes and GradientPathNo point for point, or the clip will cut the drawn lever
         ''' or leave a strip of background beside it.
         ''' </summary>
-        Private Sub GraphicsSmooth()
+        Private Sub GraphicsSmooth(ByVal e As Graphics)
             Dim f1, f2, f3 As Single
             f1 = Me.Width / 2
             f2 = Me.Height / 2
@@ -183,7 +184,7 @@ Namespace DraleVik
                 f.AddCurve(New Point() {New Point(Me.Height / 2, 0), New Point(CInt(f1), CInt(f2 - f3 / 2))})
                 f.CloseFigure()
                 oRegion.Union(f)
-                Me.Region = oRegion
+                If IsNothing(Me.Region) OrElse Not Me.Region.Equals(oRegion, e) Then Me.Region = oRegion
                 f.Dispose()
             Else
                 Dim oRoundedCorner As New Drawing2D.GraphicsPath
@@ -200,7 +201,7 @@ Namespace DraleVik
                 f.AddCurve(New Point() {New Point(Me.Width - Me.Height / 2, Me.Height), New Point(CInt(f1), CInt(f2 + f3 / 2))})
                 f.CloseFigure()
                 oRegion.Union(f)
-                Me.Region = oRegion
+                If IsNothing(Me.Region) OrElse Not Me.Region.Equals(oRegion, e) Then Me.Region = oRegion
                 f.Dispose()
             End If
         End Sub

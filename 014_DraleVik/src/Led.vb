@@ -870,10 +870,11 @@ Public Class Led
         ' Region is rebuilt on every paint, so a new size or Shape takes effect at the next
         ' repaint.
         If BackgroundTransparent Then
-            Me.setControlRegion()
+            Me.setControlRegion(e)
         Else
             ' Define the region of the control.
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, e) Then Me.Region = full
         End If
         ' Under Mono this paint stays clipped to the Region it began with (Windows repaints after a
         ' new window region): clip it to the new one, so a changed outline shows at once.
@@ -890,7 +891,7 @@ Public Class Led
     ''' Builds the Region from a fresh outline. While Smooth is off, this is the same geometry as
     ''' the filled path.
     ''' </summary>
-    Private Sub setControlRegion()
+    Private Sub setControlRegion(ByVal e As Graphics)
         Dim regionControl As Region
         Dim path As GraphicsPath = New GraphicsPath()
         ' Closed as Windows closes it for a Region: under Mono a Region made from an open outline
@@ -898,7 +899,7 @@ Public Class Led
         Me.getControlPathGraphics(path).CloseAllFigures()
         regionControl = New Region(path)
         ' The control keeps this Region, so it is not disposed here.
-        Me.Region = regionControl
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(regionControl, e) Then Me.Region = regionControl
         path.Dispose()
     End Sub
 

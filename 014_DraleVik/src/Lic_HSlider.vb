@@ -310,7 +310,8 @@ Inherits System.Windows.Forms.UserControl
 
             TransparencyRegionMethod(g)
         Else
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, g) Then Me.Region = full
         End If
 
     End Sub
@@ -1058,7 +1059,7 @@ error_avoidance:
         ' The cursor is added last, after the ticks and labels have been painted over it. This
         ' lets cursor2Method redraw an image cursor on top.
         cursor2Method(ScaleRegionRet, e)
-        Me.Region = ScaleRegionRet
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(ScaleRegionRet, e) Then Me.Region = ScaleRegionRet
     End Sub
 #End Region
 

@@ -1989,9 +1989,11 @@ Fine:
         If BackgroundTransparent = True Then
             CreateRegion(g)
         Else
-            ' Without transparency the region is reset to the full rectangle on every paint. This
-            ' also undoes the shape left by an earlier transparent paint.
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            ' Without transparency the region is the full rectangle, set only when it is not already
+            ' (Windows repaints a window whose region is set). This also undoes the shape left by an
+            ' earlier transparent paint.
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, g) Then Me.Region = full
         End If
     End Sub
 End Class

@@ -960,10 +960,11 @@ DescriptionAttribute("BackgroundTransparent")> _
             ' The region is rebuilt on every paint, so changes to Shape, size and
             ' BackgroundTransparent take effect at the next repaint. With the shape region, pixels
             ' and mouse input outside the outline belong to the parent.
-            Make_Region()
+            Make_Region(e)
         ElseIf Me.BackgroundTransparent = False Then
             ' The full client rectangle is used, so the area outside the shape shows BackColor.
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, e) Then Me.Region = full
         End If
         ' Under Mono this paint stays clipped to the Region it began with (Windows repaints after a
         ' new window region): clip it to the new one, so a changed outline shows at once.
@@ -1001,7 +1002,7 @@ DescriptionAttribute("BackgroundTransparent")> _
     End Sub
 
     ' Creates the region for the control
-    Private Sub Make_Region()
+    Private Sub Make_Region(ByVal e As Graphics)
         Dim path As New GraphicsPath
         ' Closed as Windows closes it for a Region: under Mono a Region made from an open outline
         ' (RoundedRectangle, the balloons) leaves every later paint of the control an empty clip.
@@ -1009,7 +1010,7 @@ DescriptionAttribute("BackgroundTransparent")> _
         Dim Ris_Region As New Region(path)
 
         ' The control keeps this Region, so it is not disposed here.
-        Me.Region = Ris_Region
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(Ris_Region, e) Then Me.Region = Ris_Region
         path.Dispose()
 
     End Sub

@@ -311,7 +311,8 @@ Public Property KeyInput() As DraleVik.TankKeyInput
         If BackgroundTransparent = True And ScaleProperties.OffsetFromGlass > 0 Then
             MakeGlass(Gr)
         Else
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, Gr) Then Me.Region = full
         End If
 
     End Sub
@@ -1068,7 +1069,7 @@ Uscita:
 
         ' The Region is assigned only after every union has been made.
         ' The control keeps this Region, so it is not disposed here.
-        Me.Region = glassRegion
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(glassRegion, e) Then Me.Region = glassRegion
 
     End Sub
 

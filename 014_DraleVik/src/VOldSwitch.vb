@@ -242,9 +242,10 @@ Public Class VOldSwitch
         ' input arrives, so with a transparent background only the base and lever take clicks.
         ' Turning transparency off restores the full rectangle.
         If BackgroundTransparent = True Then
-            ClipBackground()
+            ClipBackground(gr)
         Else
-            Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, gr) Then Me.Region = full
         End If
     End Sub
 
@@ -253,7 +254,7 @@ Public Class VOldSwitch
     ''' cut off the drawn lever. When on, the lever's knob fills the square 0..Width at the top;
     ''' when off, it fills Height-Width..Height at the bottom (160..200 in the 40 x 200 example).
     ''' </summary>
-    Private Sub ClipBackground()
+    Private Sub ClipBackground(ByVal gr As Graphics)
         Dim cx As Single = CSng(Me.Width / 2)
         Dim cy As Single = CSng(Me.Height / 2)
         Dim r As Single = CSng(Me.Width / 3)
@@ -278,7 +279,7 @@ Public Class VOldSwitch
             FondoCurvoPath.CloseFigure()
 
             regCircle.Union(FondoCurvoPath)
-            Me.Region = regCircle
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(regCircle, gr) Then Me.Region = regCircle
 
             FondoCurvoPath.Dispose()
 
@@ -300,7 +301,7 @@ Public Class VOldSwitch
             FondoCurvoPath.CloseFigure()
 
             regCircle.Union(FondoCurvoPath)
-            Me.Region = regCircle
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(regCircle, gr) Then Me.Region = regCircle
 
             FondoCurvoPath.Dispose()
         End If

@@ -272,7 +272,9 @@ Partial Public Class VSlider
         ' reset to the full client rectangle, which also undoes any earlier shaped region.
         If Me.BackgroundTransparent = True And Me.ScaleProperties.OffsetFromBar > 0 Then
             SetTransparentRegion(e)
-        Else : Me.Region = New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+        Else
+            Dim full As New Region(New Rectangle(0, 0, Me.Width, Me.Height))
+            If IsNothing(Me.Region) OrElse Not Me.Region.Equals(full, e) Then Me.Region = full
         End If
 
     End Sub
@@ -1031,7 +1033,7 @@ err_:
 
         ' The cursor is added last, matching its place on top in DrawSlider.
         Me.AddCursorRegion(ret, e)
-        Me.Region = ret
+        If IsNothing(Me.Region) OrElse Not Me.Region.Equals(ret, e) Then Me.Region = ret
     End Sub
 
     ''' <summary>

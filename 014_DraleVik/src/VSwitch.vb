@@ -449,7 +449,9 @@ Public Class VSwitch
     Private Shadows WriteOnly Property Region() As Region
         Set(ByVal Value As Region)
             If Orizzontale Then Value.Transform(Giro(0))
-            MyBase.Region = Value
+            Using g As Graphics = CreateGraphics()
+                If IsNothing(MyBase.Region) OrElse Not MyBase.Region.Equals(Value, g) Then MyBase.Region = Value
+            End Using
         End Set
     End Property
 

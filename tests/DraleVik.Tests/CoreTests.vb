@@ -87,4 +87,21 @@ Public Class CoreTests
             Directory.Delete(folder, True)
         End Try
     End Sub
+
+    ' A repaint sets no new Region once the outline stands: Windows repaints a window whose region is set, so a paint
+    ' that sets one each time paints without end.
+    <Theory>
+    <InlineData("VSlider")> <InlineData("VSwitch")> <InlineData("HSlider")> <InlineData("HOldSwitch")> <InlineData("VOldSwitch")>
+    <InlineData("Led")> <InlineData("Meter")> <InlineData("Shape")> <InlineData("Tank")>
+    Public Sub ARepaintSetsNoNewRegion(ByVal name As String)
+        For Each transparent As Boolean In {False, True}
+            Dim c As Control = CType(Activator.CreateInstance(GetType(Meter).Assembly.GetType("DraleVik." & name)), Control)
+            c.GetType().GetProperty("BackgroundTransparent").SetValue(c, transparent)
+            Ui.Shot(c).Dispose()
+            Dim changes As Integer = 0
+            AddHandler c.RegionChanged, Sub() changes += 1
+            Ui.Shot(c).Dispose()
+            Assert.Equal(0, changes)
+        Next
+    End Sub
 End Class
