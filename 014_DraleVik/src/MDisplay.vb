@@ -146,8 +146,11 @@ Public Class MDisplay
         End Get
         Set(ByVal Value As MDisplayAppearance)
             ' Because m_Appearance is declared WithEvents, the property-changed handler follows
-            ' the new object and stops listening to the old one.
+            ' the new object and stops listening to the old one. Its dot size and colours are
+            ' applied at once.
             m_Appearance = Value
+            SetMatrixSize(Value.MatrixSize)
+            m_Appearance_MDisplayAppearancePropertyChanged("CharForeColor")
         End Set
     End Property
 
@@ -367,7 +370,7 @@ Public Class MDisplay
         textPrepared = True
         xOffset = 0
         yOffset = 0
-        scrollCounter = 1
+        scrollCounter = 0
         lineCounter = 1
         MyBase.Invalidate()
     End Sub
@@ -790,11 +793,11 @@ Public Class MDisplay
                         xStart = xStart + charWidth + hSpace
                         ' Once scrollCounter exceeds the free cells (lineChars - textLength), the
                         ' tail of the text is drawn again from x = 0. For example, with 22 cells,
-                        ' 8 characters and scrollCounter 17, j runs from 6 to 7.
+                        ' 8 characters and scrollCounter 17, j runs from 5 to 7.
                         If scrollCounter > lineChars - textLength And Start Then
                             '// Calculate the seconda parte starting point
                             xStart2 = 0
-                            For j = lineChars - scrollCounter + 1 To textLength - 1
+                            For j = lineChars - scrollCounter To textLength - 1
                                 '// Modify rectangle to extract
                                 destRect = New Rectangle(xStart2, yStart, charWidth, charHeight)
                                 GetCharRect(screenTextValue.Chars(j), sourceRect)
@@ -1112,12 +1115,12 @@ Public Class MDisplay
                         '// Compute Horizontal Coordinate
                         xStart = xStart + charWidth + hSpace
                         ' Once scrollCounter exceeds the free cells, the characters from index
-                        ' lineChars - scrollCounter + 1 are drawn again from the left edge.
+                        ' lineChars - scrollCounter are drawn again from the left edge.
                         If scrollCounter > lineChars - textLength Then
                             '// Calculate the seconda parte starting point
                             xStart2 = 0
                             '// Load remanent part of text
-                            For yConta = lineChars - scrollCounter + 1 To textLength - 1
+                            For yConta = lineChars - scrollCounter To textLength - 1
                                 destRect = New Rectangle(xStart2, yStart, charWidth, charHeight)
                                 '// Modify rectangle to extract
                                 GetCharRect(screenTextValue.Chars(yConta), sourceRect)

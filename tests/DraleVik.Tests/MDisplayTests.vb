@@ -73,6 +73,36 @@ Public Class MDisplayTests
         Assert.True(moved)
     End Sub
 
+    ' A started line shows its text as a stopped one does; scrolling right, the tail that passes the right edge
+    ' comes back whole at the left: after 8 ticks "ABCDEFGH" stands in cells 8 to 15 of 14, so G and H show in 0 and 1.
+    <Fact>
+    Public Sub AScrollingLineShowsEachCharacterOnce()
+        For Each wrap As Boolean In {True, False}
+            Dim d As MDisplay = Display("ABCDEFGH", w:=226)
+            d.WordWrap = wrap
+            d.Start = True
+            d.MDisplayTimer.Stop()
+            Assert.True(Same(Shot(d), Shot(Display("ABCDEFGH", w:=226))), "WordWrap " & wrap)
+            d.ScrollDirection = MDisplay.ScrollDirections.Right
+            For i As Integer = 1 To 8
+                Tick(d)
+            Next
+            Assert.True(Same(Shot(d), Shot(Display("GH      ABCDEF", w:=226))), "WordWrap " & wrap)
+        Next
+    End Sub
+
+    ' A new Appearance shows at once as its own dot size and colours.
+    <Fact>
+    Public Sub ANewAppearanceShowsItsDotSizeAndColours()
+        Dim d As MDisplay = Display("AB", w:=400, h:=130)
+        Shot(d)
+        d.Appearance = New MDisplayAppearance(Border3DStyle.Sunken, Sizes.Large, Color.Navy, Color.Yellow, 32)
+        Dim built As MDisplay = Display("AB", Sizes.Large, 400, 130)
+        built.Appearance.CharBackColor = Color.Navy
+        built.Appearance.CharForeColor = Color.Yellow
+        Assert.True(Same(Shot(d), Shot(built)))
+    End Sub
+
     <Fact>
     Public Sub MatrixSizeChangesTheCellSize()
         ' The distance between the lit columns of two '|' is the cell pitch.
