@@ -2768,9 +2768,7 @@ Namespace DraleVik
 
             lblFontHSlider.ForeColor = FD.Color
             lblFontHSlider.Text = slider.Font.Name & " - " & slider.Font.Size
-            ' Only the name and size reach the designed control. A style picked in the dialog stays on
-            ' the preview only.
-            Chg_Font(New Font(FD.Font.Name, FD.Font.Size))
+            Chg_Font(FD.Font)
             Chg_ForeColor(FD.Color)
         End If
 

@@ -454,7 +454,7 @@ Namespace DraleVik
             lblFontKnob.ForeColor = fd.Color
             lblFontKnob.Text = KnobPreview.Font.Name & " - " & KnobPreview.Font.Size
 
-            SetProp(New Font(fd.Font.Name, fd.Font.Size))
+            SetProp(fd.Font)
             SetProp(fd.Color)
         End If
         fd.Dispose()

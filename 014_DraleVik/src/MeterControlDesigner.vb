@@ -1491,7 +1491,7 @@ Friend Class MeterControlDesigner
             lblFontKnob.ForeColor = d.Color
             lblFontKnob.Text = meterPtr.Font.Name & " - " & meterPtr.Font.Size
 
-            changeAppearance(New System.Drawing.Font(d.Font.Name, d.Font.Size))
+            changeAppearance(d.Font)
             changeAppearance(d.Color)
         End If
 

@@ -2105,7 +2105,7 @@ Friend Class VSliderControlDesigner
             oObj.ForeColor = dlg.Color
             lblFontVSlider.ForeColor = dlg.Color
             lblFontVSlider.Text = oObj.Font.Name & " - " & oObj.Font.Size
-            SetFont(New Font(dlg.Font.Name, dlg.Font.Size))
+            SetFont(dlg.Font)
             SetColor(dlg.Color)
         End If
         dlg.Dispose()

@@ -188,6 +188,37 @@ Public Class DesignTests
         Varie.Lingua = 0
     End Sub
 
+    ' The font picked in a set-up dialog reaches the control with its style.
+    <Theory>
+    <InlineData("Knob")> <InlineData("Meter")> <InlineData("HSlider")> <InlineData("VSlider")>
+    Public Sub SetUpDialogGivesTheControlThePickedFontWithItsStyle(ByVal name As String)
+        Using surface As New DesignSurface()
+            Dim c As Control = DesignHost.Create(surface, name)
+            c.Font = New Font(c.Font, FontStyle.Bold)
+            Dim stage As Integer = 0
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If Not f.Modal Then Continue For
+                                       Dim label As Control() = f.Controls.Find("FontKnob", True)
+                                       ' A click on the font label opens the font dialog, whose OK a later tick presses.
+                                       If label.Length = 0 Then
+                                           f.AcceptButton.PerformClick() : stage = 2
+                                       ElseIf stage = 0 Then
+                                           stage = 1 : f.BeginInvoke(New Action(Sub() Ui.Fire(label(0), "OnClick", EventArgs.Empty)))
+                                       ElseIf stage = 2 Then
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(c).Verbs(0).Invoke()
+            t.Stop()
+            Assert.Equal(FontStyle.Bold, c.Font.Style)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
     ' After Set default properties the design view shows the control as it paints itself anew.
     <Theory>
     <InlineData("Led")> <InlineData("Shape")>
