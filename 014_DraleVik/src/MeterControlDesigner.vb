@@ -1650,13 +1650,13 @@ Friend Class MeterControlDesigner
         cboMax_Visible.Text = "True"
 
         meterPtr.Values.Min = 0
-        nudValues(2).Value = 0
+        nudValues(1).Value = 0
         meterPtr.Values.Min_Visible = True
         cboMin_Visible.Text = "True"
 
 
         meterPtr.Values.Value = 0
-        nudValues(1).Value = 0
+        nudValues(2).Value = 0
 
         'Tooltip
         meterPtr.Values.Tooltip = True

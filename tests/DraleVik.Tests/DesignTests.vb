@@ -219,6 +219,38 @@ Public Class DesignTests
         Varie.Lingua = 0
     End Sub
 
+    ' Meter's set-up defaults put Min and Value back in their own boxes, from a Min above the default Value.
+    <Fact>
+    Public Sub MeterSetUpDefaultsPutMinAndValueInTheirOwnBoxes()
+        Using surface As New DesignSurface()
+            Dim m As Meter = CType(DesignHost.Create(surface, "Meter"), Meter)
+            Dim boxes As Decimal() = Nothing
+            Dim failure As Exception = Nothing
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If Not f.Modal Then Continue For
+                                       Dim box = Function(n As String) CType(f.Controls.Find(n, True)(0), NumericUpDown)
+                                       box("val1").Value = 5
+                                       Try
+                                           f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Set default properties").PerformClick()
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
+                                       boxes = {box("val0").Value, box("val1").Value, box("val2").Value}
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            CType(surface.GetService(GetType(IDesignerHost)), IDesignerHost).GetDesigner(m).Verbs(0).Invoke()
+            t.Stop()
+            Assert.Null(failure)
+            Assert.Equal({10D, 0D, 0D}, boxes)
+            Assert.Equal(0, m.Values.Min)
+        End Using
+        Varie.Lingua = 0
+    End Sub
+
     ' After Set default properties the design view shows the control as it paints itself anew.
     <Theory>
     <InlineData("Led")> <InlineData("Shape")>
