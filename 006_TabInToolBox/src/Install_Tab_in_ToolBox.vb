@@ -158,6 +158,9 @@ Module Install_Tab_in_ToolBox
                     Else
                         InstallControls("DraleVik", s + "DraleVik\WinForm Suite\DraleVik.dll", typ3)
                     End If
+                Else
+                    ' No Visual Studio 2008 is registered: the warning below says so.
+                    GoTo ErrLarge
                 End If
 
             End If
